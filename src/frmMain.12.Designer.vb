@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents customer_Button34 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button35 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button36 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button37 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button38 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button39 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button28 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button27 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button25 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button13 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button26 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button12 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button3 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button14 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button17 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button11 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button4 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button15 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button18 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button10 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button5 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button16 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button19 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button9 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button6 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button24 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button20 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button8 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button7 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button23 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button21 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button22 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button40 As System.Windows.Forms.Button
+    Friend WithEvents customer_Button41 As System.Windows.Forms.Button
+    Friend WithEvents dgSearchResults As System.Windows.Forms.DataGridView
+    Friend WithEvents lbl5_customer As System.Windows.Forms.Label
+    Friend WithEvents lbl4_customer As System.Windows.Forms.Label
+    Friend WithEvents lbl3_customer As System.Windows.Forms.Label
+    Friend WithEvents lbl2_customer As System.Windows.Forms.Label
+    Friend WithEvents lbl1_customer As System.Windows.Forms.Label
+    Friend WithEvents btnSearch_customer As System.Windows.Forms.Button
+    Friend WithEvents t_search_customer As System.Windows.Forms.TextBox
+    Friend WithEvents Label1_customer As System.Windows.Forms.Label
+    Friend WithEvents Label2_customer As System.Windows.Forms.Label
+    Friend WithEvents cboSearchOption_customer As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents POSMenuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents btnHelp2 As System.Windows.Forms.Button
+    Friend WithEvents btnPayTakeaway As System.Windows.Forms.Button
+    Friend WithEvents btnShowFloor As System.Windows.Forms.Button
+End Class

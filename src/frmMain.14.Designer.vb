@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_P18_Genius As System.Windows.Forms.Button
+    Friend WithEvents btn_P17_Genius As System.Windows.Forms.Button
+    Friend WithEvents btn_P16_Genius As System.Windows.Forms.Button
+    Friend WithEvents btn_P15_Genius As System.Windows.Forms.Button
+    Friend WithEvents btn_P14_Genius As System.Windows.Forms.Button
+    Friend WithEvents btn_P13_Genius As System.Windows.Forms.Button
+    Friend WithEvents btn_P20 As System.Windows.Forms.Button
+    Friend WithEvents btn_P19 As System.Windows.Forms.Button
+    Friend WithEvents btn_P18 As System.Windows.Forms.Button
+    Friend WithEvents btn_P17 As System.Windows.Forms.Button
+    Friend WithEvents btn_P16 As System.Windows.Forms.Button
+    Friend WithEvents btn_P15 As System.Windows.Forms.Button
+    Friend WithEvents btn_P14 As System.Windows.Forms.Button
+    Friend WithEvents btn_P13 As System.Windows.Forms.Button
+    Friend WithEvents lblKeyboard As System.Windows.Forms.Label
+    Friend WithEvents t_old_description As System.Windows.Forms.TextBox
+    Friend WithEvents lblCost As System.Windows.Forms.Label
+    Friend WithEvents lnkSearchBookings As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnPreview As System.Windows.Forms.Button
+    Friend WithEvents Panel1_Login_New As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox2_Login_New As System.Windows.Forms.PictureBox
+    Friend WithEvents lnkFacebook_Login_New As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label2_Login_New As System.Windows.Forms.Label
+    Friend WithEvents xPanel_LoginFirst As System.Windows.Forms.Panel
+    Friend WithEvents lblClock_Login_New As System.Windows.Forms.Label
+    Friend WithEvents btnClockOut_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btnClockIn_Login_New As System.Windows.Forms.Button
+    Friend WithEvents Panel2_Login_New As System.Windows.Forms.Panel
+    Friend WithEvents lblNumberEntered_Login_New As System.Windows.Forms.Label
+    Friend WithEvents lblLogin_Login_New As System.Windows.Forms.Label
+    Friend WithEvents lblWrongPass_Login_New As System.Windows.Forms.Label
+    Friend WithEvents btnClear_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_7_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btnLogin_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_8_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_9_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_0_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_4_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_3_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_5_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_2_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_6_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_1_Login_New As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_12 As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_11 As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_10 As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_9 As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_8 As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_7 As System.Windows.Forms.Button
+    Friend WithEvents btn_delete_6 As System.Windows.Forms.Button
+    Friend WithEvents xPanel_PrinterStatus As System.Windows.Forms.Panel
+    Friend WithEvents printerStatus1 As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,60 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbl31 As System.Windows.Forms.Button
+    Friend WithEvents tbl23 As System.Windows.Forms.Button
+    Friend WithEvents tbl24 As System.Windows.Forms.Button
+    Friend WithEvents tbl25 As System.Windows.Forms.Button
+    Friend WithEvents tbl26 As System.Windows.Forms.Button
+    Friend WithEvents tbl27 As System.Windows.Forms.Button
+    Friend WithEvents tbl28 As System.Windows.Forms.Button
+    Friend WithEvents tbl29 As System.Windows.Forms.Button
+    Friend WithEvents tbl30 As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents btnGetTakeaway As System.Windows.Forms.Button
+    Friend WithEvents lbl_select_table As System.Windows.Forms.Label
+    Friend WithEvents lblCartEmpty As System.Windows.Forms.Label
+    Friend WithEvents btnPrintBill As System.Windows.Forms.Button
+    Friend WithEvents xPanel_PayTable As System.Windows.Forms.Panel
+    Friend WithEvents lblTotal_2_2 As System.Windows.Forms.Label
+    Friend WithEvents btnClearLast_2 As System.Windows.Forms.Button
+    Friend WithEvents btnLoyalty_2 As System.Windows.Forms.Button
+    Friend WithEvents btn50Dollars_2 As System.Windows.Forms.Button
+    Friend WithEvents btn20Dollars_2 As System.Windows.Forms.Button
+    Friend WithEvents btn10Dollars_2 As System.Windows.Forms.Button
+    Friend WithEvents btn5Dollars_2 As System.Windows.Forms.Button
+    Friend WithEvents lblAlreadyPaid_2 As System.Windows.Forms.TextBox
+    Friend WithEvents btnVisa_2 As System.Windows.Forms.Button
+    Friend WithEvents btnMastercard_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_7_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_8_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_9_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_4_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_5_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_6_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_1_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_2_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_3_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_0_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_Dot_2 As System.Windows.Forms.Button
+    Friend WithEvents btnAccount_2_2 As System.Windows.Forms.Button
+    Friend WithEvents btnEftpos_2_2 As System.Windows.Forms.Button
+    Friend WithEvents btnCash_2_2 As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtTotal_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtChange_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAmountEntered_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents btnAmex_2 As System.Windows.Forms.Button
+    Friend WithEvents btnCancelTablePay As System.Windows.Forms.Button
+    Friend WithEvents btnCancelPay As System.Windows.Forms.Button
+    Friend WithEvents xPanel_TableOptions As System.Windows.Forms.Panel
+    Friend WithEvents btnCancelTableOptions As System.Windows.Forms.Button
+    Friend WithEvents lblTableTotal As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents btnPayTableOrder As System.Windows.Forms.Button
+    Friend WithEvents btnAddToTable As System.Windows.Forms.Button
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents dgTableCart As System.Windows.Forms.DataGridView
+    Friend WithEvents lblTableNumber As System.Windows.Forms.Label
+    Friend WithEvents btnMerge As System.Windows.Forms.Button
+    Friend WithEvents btnAwayLogs As System.Windows.Forms.Button
+    Friend WithEvents btnAddTips As System.Windows.Forms.Button
+    Friend WithEvents btnDiscountOrder As System.Windows.Forms.Button
+    Friend WithEvents lblTipsTotal As System.Windows.Forms.Label
+    Friend WithEvents lblTips As System.Windows.Forms.Label
+    Friend WithEvents btnDeleteItem As System.Windows.Forms.Button
+    Friend WithEvents x_Panel_popup As System.Windows.Forms.Panel
+    Friend WithEvents x_btn_pro_1 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_2 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_35 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_3 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_34 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_4 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_33 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_5 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_32 As System.Windows.Forms.Button
+    Friend WithEvents lblStatic As System.Windows.Forms.Label
+    Friend WithEvents lblSelect As System.Windows.Forms.Label
+    Friend WithEvents x_btn_pro_6 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_31 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_7 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_30 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_8 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_29 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_9 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_28 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_10 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_27 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_11 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_26 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_12 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_25 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_13 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_24 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_14 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_23 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_15 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_22 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_16 As System.Windows.Forms.Button
+    Friend WithEvents x_btn_pro_21 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnTillExpenses As System.Windows.Forms.Button
+    Friend WithEvents btnTillReport As System.Windows.Forms.Button
+    Friend WithEvents btnReCallOrder As System.Windows.Forms.Button
+    Friend WithEvents btnActivateSoftware As System.Windows.Forms.Button
+    Friend WithEvents btnReprintTable As System.Windows.Forms.Button
+    Friend WithEvents tbl101 As System.Windows.Forms.Button
+    Friend WithEvents tbl130 As System.Windows.Forms.Button
+    Friend WithEvents tbl129 As System.Windows.Forms.Button
+    Friend WithEvents tbl128 As System.Windows.Forms.Button
+    Friend WithEvents tbl114 As System.Windows.Forms.Button
+    Friend WithEvents tbl102 As System.Windows.Forms.Button
+    Friend WithEvents tbl140 As System.Windows.Forms.Button
+    Friend WithEvents tbl127 As System.Windows.Forms.Button
+    Friend WithEvents tbl139 As System.Windows.Forms.Button
+    Friend WithEvents tbl103 As System.Windows.Forms.Button
+    Friend WithEvents tbl113 As System.Windows.Forms.Button
+    Friend WithEvents tbl126 As System.Windows.Forms.Button
+    Friend WithEvents tbl115 As System.Windows.Forms.Button
+    Friend WithEvents tbl150 As System.Windows.Forms.Button
+    Friend WithEvents tbl141 As System.Windows.Forms.Button
+    Friend WithEvents tbl125 As System.Windows.Forms.Button
+    Friend WithEvents tbl138 As System.Windows.Forms.Button
+    Friend WithEvents tbl104 As System.Windows.Forms.Button
+    Friend WithEvents tbl112 As System.Windows.Forms.Button
+    Friend WithEvents tbl124 As System.Windows.Forms.Button
+    Friend WithEvents tbl116 As System.Windows.Forms.Button
+    Friend WithEvents tbl149 As System.Windows.Forms.Button
+    Friend WithEvents tbl142 As System.Windows.Forms.Button
+    Friend WithEvents tbl123 As System.Windows.Forms.Button
+    Friend WithEvents tbl137 As System.Windows.Forms.Button
+    Friend WithEvents tbl105 As System.Windows.Forms.Button
+    Friend WithEvents tbl111 As System.Windows.Forms.Button
+    Friend WithEvents tbl131 As System.Windows.Forms.Button
+    Friend WithEvents tbl117 As System.Windows.Forms.Button
+    Friend WithEvents tbl148 As System.Windows.Forms.Button
+    Friend WithEvents tbl143 As System.Windows.Forms.Button
+    Friend WithEvents tbl122 As System.Windows.Forms.Button
+    Friend WithEvents tbl136 As System.Windows.Forms.Button
+    Friend WithEvents tbl106 As System.Windows.Forms.Button
+    Friend WithEvents tbl110 As System.Windows.Forms.Button
+    Friend WithEvents tbl132 As System.Windows.Forms.Button
+    Friend WithEvents tbl118 As System.Windows.Forms.Button
+    Friend WithEvents tbl147 As System.Windows.Forms.Button
+    Friend WithEvents tbl144 As System.Windows.Forms.Button
+    Friend WithEvents tbl121 As System.Windows.Forms.Button
+    Friend WithEvents tbl135 As System.Windows.Forms.Button
+    Friend WithEvents tbl107 As System.Windows.Forms.Button
+    Friend WithEvents tbl109 As System.Windows.Forms.Button
+    Friend WithEvents tbl133 As System.Windows.Forms.Button
+    Friend WithEvents tbl119 As System.Windows.Forms.Button
+    Friend WithEvents tbl146 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbl145 As System.Windows.Forms.Button
+    Friend WithEvents tbl120 As System.Windows.Forms.Button
+    Friend WithEvents tbl134 As System.Windows.Forms.Button
+    Friend WithEvents tbl108 As System.Windows.Forms.Button
+    Friend WithEvents btn5 As System.Windows.Forms.Button
+    Friend WithEvents xPanel_Tap As System.Windows.Forms.Panel
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents btnCovers_2 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_7 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_3 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_1 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_8 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_6 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_10 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_9 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_5 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_12 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_11 As System.Windows.Forms.Button
+    Friend WithEvents btnCovers_4 As System.Windows.Forms.Button
+    Friend WithEvents t_number As System.Windows.Forms.TextBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents t_name As System.Windows.Forms.TextBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents btnGo As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button31 As System.Windows.Forms.Button
+    Friend WithEvents Button32 As System.Windows.Forms.Button
+    Friend WithEvents Button33 As System.Windows.Forms.Button
+    Friend WithEvents Button34 As System.Windows.Forms.Button
+    Friend WithEvents Button35 As System.Windows.Forms.Button
+    Friend WithEvents Button36 As System.Windows.Forms.Button
+    Friend WithEvents Button37 As System.Windows.Forms.Button
+    Friend WithEvents Button38 As System.Windows.Forms.Button
+    Friend WithEvents Button39 As System.Windows.Forms.Button
+    Friend WithEvents Button28 As System.Windows.Forms.Button
+    Friend WithEvents Button27 As System.Windows.Forms.Button
+    Friend WithEvents Button25 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button26 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button23 As System.Windows.Forms.Button
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents Button22 As System.Windows.Forms.Button
+    Friend WithEvents Button40 As System.Windows.Forms.Button
+    Friend WithEvents Button41 As System.Windows.Forms.Button
+    Friend WithEvents lblTapNumber As System.Windows.Forms.Label
+    Friend WithEvents xPanel_Customize As System.Windows.Forms.Panel
+    Friend WithEvents customize_lnkLong As System.Windows.Forms.LinkLabel
+    Friend WithEvents customize_btnFree As System.Windows.Forms.Button
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents btn_P12 As System.Windows.Forms.Button
+    Friend WithEvents btn_P11 As System.Windows.Forms.Button
+    Friend WithEvents btn_P10 As System.Windows.Forms.Button
+    Friend WithEvents btn_P9 As System.Windows.Forms.Button
+    Friend WithEvents btn_P8 As System.Windows.Forms.Button
+    Friend WithEvents btn_P7 As System.Windows.Forms.Button
+    Friend WithEvents btn_P6 As System.Windows.Forms.Button
+    Friend WithEvents btn_P5 As System.Windows.Forms.Button
+    Friend WithEvents btn_P4 As System.Windows.Forms.Button
+    Friend WithEvents btn_P3 As System.Windows.Forms.Button
+    Friend WithEvents btn_P2 As System.Windows.Forms.Button
+    Friend WithEvents btn_P1 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_7 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_8 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_9 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_4 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_5 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_6 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_1 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_2 As System.Windows.Forms.Button
+    Friend WithEvents customize_btn_3 As System.Windows.Forms.Button
+    Friend WithEvents customize_btnDelete As System.Windows.Forms.Button
+    Friend WithEvents t_qty As System.Windows.Forms.TextBox
+    Friend WithEvents customize_t_sellingPrice As System.Windows.Forms.TextBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents customize_t_product As System.Windows.Forms.TextBox
+    Friend WithEvents lbl1 As System.Windows.Forms.Label
+    Friend WithEvents customize_btnCancel As System.Windows.Forms.Button
+    Friend WithEvents customize_btnOK As System.Windows.Forms.Button
+    Friend WithEvents customize_Button1 As System.Windows.Forms.Button
+    Friend WithEvents customize_Button31 As System.Windows.Forms.Button
+    Friend WithEvents customize_Button32 As System.Windows.Forms.Button
+    Friend WithEvents customize_Button33 As System.Windows.Forms.Button
+    Friend WithEvents customize_Button34 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_pro_24 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_23 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_22 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_21 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_19 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_18 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_17 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_16 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_14 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_13 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_12 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_11 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_9 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_8 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_7 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_6 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_3 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_pro_1 As System.Windows.Forms.Button
+    Friend WithEvents btn_cat_2 As System.Windows.Forms.Button
+    Friend WithEvents btn_cat_6 As System.Windows.Forms.Button
+    Friend WithEvents btn_cat_4 As System.Windows.Forms.Button
+    Friend WithEvents btn_cat_5 As System.Windows.Forms.Button
+    Friend WithEvents btn_cat_3 As System.Windows.Forms.Button
+    Friend WithEvents btn_cat_1 As System.Windows.Forms.Button
+    Friend WithEvents btnAmex As System.Windows.Forms.Button
+    Friend WithEvents btnVisa As System.Windows.Forms.Button
+    Friend WithEvents btnMastercard As System.Windows.Forms.Button
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents lblAlreadyPaid As System.Windows.Forms.TextBox
+    Friend WithEvents btn5Dollars As System.Windows.Forms.Button
+    Friend WithEvents btn20Dollars As System.Windows.Forms.Button
+    Friend WithEvents btn10Dollars As System.Windows.Forms.Button
+    Friend WithEvents btn50Dollars As System.Windows.Forms.Button
+    Friend WithEvents btnNoSale As System.Windows.Forms.Button
+    Friend WithEvents btnLoyalty As System.Windows.Forms.Button
+    Friend WithEvents btnExitEftpos As System.Windows.Forms.Button
+    Friend WithEvents btnReprint As System.Windows.Forms.Button
+    Friend WithEvents btn_print_half_way As System.Windows.Forms.Button
+    Friend WithEvents btnAppend As System.Windows.Forms.Button
+    Friend WithEvents lblLastOrderTotal As System.Windows.Forms.Label
+    Friend WithEvents lblLastOrder As System.Windows.Forms.Label
+    Friend WithEvents xPanel_Main As System.Windows.Forms.Panel
+    Friend WithEvents btn_show_pay As System.Windows.Forms.Button
+    Friend WithEvents btnClearLast As System.Windows.Forms.Button
+    Friend WithEvents btn_show_options As System.Windows.Forms.Button
+    Friend WithEvents pnlBottomRight As System.Windows.Forms.Panel
+    Friend WithEvents lblTotal_2 As System.Windows.Forms.Label
+    Friend WithEvents btnAddDiscount As System.Windows.Forms.Button
+    Friend WithEvents btnAccount_2 As System.Windows.Forms.Button
+    Friend WithEvents lblTot As System.Windows.Forms.Label
+    Friend WithEvents xPanel_Change As System.Windows.Forms.Panel
+End Class
