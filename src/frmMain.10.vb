@@ -5,8 +5,6 @@ Imports Tyro.Integ
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private ReadOnly Property adapter As TerminalAdapter
-
     ''' <summary>
     ''' With barcodeFlag set to 1 the click is treated as the end of a barcode entry, and no payment
     ''' is started.

@@ -468,10 +468,8 @@ Partial Public Class frmMain
             noItemExtra = 0
 
             For i As Integer = 0 To cartDTO.Count - 1
-                ' The order only proceeds if at least one line's product text exactly equals one
-                ' of these separator strings; asterisk counts and case must match. A cart of
-                ' products alone stops below with the "add at least 1 item" message.
-                If cartDTO(i).t_productProperty = "************************" Or _
+                ' The order only proceeds if at least one line is not one of these separator strings.
+                If Not (cartDTO(i).t_productProperty = "************************" Or _
                 cartDTO(i).t_productProperty = "******** ENTREE ********" Or _
                 cartDTO(i).t_productProperty = "********* MAIN *********" Or _
                 cartDTO(i).t_productProperty = "****** DESSERTS ******" Or _
@@ -488,7 +486,7 @@ Partial Public Class frmMain
                 cartDTO(i).t_productProperty = "****** Hold Kitchen ******" Or _
                 cartDTO(i).t_productProperty = "*** Ignore Beverages ***" Or _
                 cartDTO(i).t_productProperty = "**** Ignore Kitchen ****" Or _
-                cartDTO(i).t_productProperty = "****** Hurry Please ******" Then
+                cartDTO(i).t_productProperty = "****** Hurry Please ******") Then
 
                     noItemExtra = 1
                     Exit For

@@ -426,8 +426,8 @@ Partial Public Class frmMain
 
         ' Receipt printing starts only after everything above has been stored. It runs on its own
         ' thread so the form stays responsive.
-        doPrint = New System.Threading.Thread(New ThreadStart(AddressOf checkPrintStatus))
-        doPrint.Start()
+        doPrintThread = New System.Threading.Thread(New ThreadStart(AddressOf checkPrintStatus))
+        doPrintThread.Start()
 
     End Sub
 

@@ -28,7 +28,7 @@ Partial Public Class frmMain
             If xPanel_Floor.Location = New Point(CInt(screenSize / 2 - 487), 82) Then Exit Sub
             Dim whereStart = 0
             For i = 0 To cartDTO.Count - 1
-                If cartDTO(i).t_productProperty = "************************" _
+                If Not (cartDTO(i).t_productProperty = "************************" _
                 Or cartDTO(i).t_productProperty = "******** ENTREE ********" _
                 Or cartDTO(i).t_productProperty = "********* MAIN *********" _
                 Or cartDTO(i).t_productProperty = "****** DESSERTS ******" _
@@ -45,15 +45,13 @@ Partial Public Class frmMain
                 Or cartDTO(i).t_productProperty = "****** Hold Kitchen ******" _
                 Or cartDTO(i).t_productProperty = "*** Ignore Beverages ***" _
                 Or cartDTO(i).t_productProperty = "**** Ignore Kitchen ****" _
-                Or cartDTO(i).t_productProperty = "****** Hurry Please ******" Then
+                Or cartDTO(i).t_productProperty = "****** Hurry Please ******") Then
                     whereStart = 1
                     Exit For
                 End If
             Next
 
-            ' Going on needs at least one separator row (the course and instruction lines matched
-            ' above) in the cart, so a cart without one is reported as empty even if it holds
-            ' products.
+            ' Going on needs at least one line that is not a separator row.
             If whereStart = 1 Then
                 ' Cleared before the dialog, so only a positive order ID set during this dialog
                 ' leads to saving. A value of 0 afterwards means nothing is appended.
@@ -206,8 +204,8 @@ Partial Public Class frmMain
                         Try
                             appendOrderItemsLastID = lastItemID
                             appendOrderItemsLastID_2 = lastItemID_2
-                            doPrint = New Thread(AddressOf Me.checkPrintStatus)
-                            doPrint.Start()
+                            doPrintThread = New Thread(AddressOf Me.checkPrintStatus)
+                            doPrintThread.Start()
                         Catch ex As Exception
                         End Try
 

@@ -31,7 +31,6 @@ Partial Public Class frmMain
     '   MODULE B: Your variables go here...
     '       These are members which your class may need to maintain state.
     '   
-    Private WithEvents YYadapter As TerminalAdapter
 #End Region
 
 #End Region

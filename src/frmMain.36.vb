@@ -30,7 +30,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "TYRO EFTPOS"
-    Dim WithEvents adapter As Tyro.Integ.TerminalAdapter
 #End Region
 
 #Region "SPLIT BILL"

@@ -171,13 +171,14 @@ Partial Public Class frmMain
     ''' started it. Code running on it must go through Invoke or BeginInvoke before touching any
     ''' control, because Windows Forms controls may only be used from the thread that created them.
     ''' </summary>
-    Public Shared doPrint As Thread
+    Public Shared doPrintThread As Thread
 
     'Tyro Variables
     ''' <summary>
     ''' _adapter and _posInfo start as Nothing and must be assigned before any member is called on
     ''' them.
     ''' </summary>
+    Dim _adapter As Tyro.Integ.TerminalAdapter
     Dim _posInfo As Tyro.Integ.Domain.POSInformation
 
     ''' <summary>
@@ -234,7 +235,7 @@ Partial Public Class frmMain
     Dim AmountEntered_Login_New As Integer
     Dim barcodeData_Login_New As String
     ''' <summary>
-    ''' Shared thread reference, like doPrint. Controls must be updated from it through Invoke or
+    ''' Shared thread reference, like doPrintThread. Controls must be updated from it through Invoke or
     ''' BeginInvoke.
     ''' </summary>
     Public Shared doLoad_Login_New As Thread

@@ -1318,7 +1318,7 @@ Public Class ProductDAOImpl
     ''' </summary>
     Public Function wasItemSoldToday(ByVal productID As Integer) As Integer Implements DAO.Product.productDAO.wasItemSoldToday
         Dim theCommand As SqlCommand
-        Dim sqlStatement As String = "Select count(*) as totalCount from orderItems where t_productID = " & productID & " and t_orderID in (select t_orderID from orders where year(t_date) = " & Year(Now) & " and month(t_date) = " & Month(Now) & " and day(t_date) = " & Day(Now) & ")"
+        Dim sqlStatement As String = "Select count(*) as totalCount from orderItems where t_productID = " & productID & " and t_orderID in (select t_orderID from orders where year(t_date) = " & Year(Now) & " and month(t_date) = " & Month(Now) & " and day(t_date) = " & DateAndTime.Day(Now) & ")"
         theCommand = New SqlCommand(sqlStatement, DBConnection)
         Dim totalCount As Double = 0.0
         Try
