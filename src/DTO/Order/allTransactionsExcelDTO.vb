@@ -1,0 +1,6 @@
+Namespace DTO.Order
+Public Class allTransactionsExcelDTO
+
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace DTO.Order
+Public Class kitchenDisplayGetDTO
+
+
+End Class
+End Namespace

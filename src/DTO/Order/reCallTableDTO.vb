@@ -1,0 +1,6 @@
+Namespace DTO.Order
+Public Class reCallTableDTO
+
+
+End Class
+End Namespace

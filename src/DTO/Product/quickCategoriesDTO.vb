@@ -1,0 +1,27 @@
+Namespace DTO.Product
+Public Class quickCategoriesDTO
+
+    Public category As String
+    Public t_show As Integer
+    Public ID As Integer
+
+    Public Property categoryProperty() As String
+        Get
+            Return category
+        End Get
+        Set(ByVal Value As String)
+            category = Value
+        End Set
+    End Property
+
+    Public Property t_showProperty() As Integer
+        Get
+            Return t_show
+        End Get
+        Set(ByVal Value As Integer)
+            t_show = Value
+        End Set
+    End Property
+
+End Class
+End Namespace

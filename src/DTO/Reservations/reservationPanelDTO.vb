@@ -1,0 +1,96 @@
+Namespace DTO.Reservations
+Public Class reservationPanelDTO
+
+    Private t_table As String
+    Private t_time As String
+    Private t_covers As String
+    Private t_name As String
+    Private t_phone As String
+    Private t_starting As Integer
+    Private t_end As Integer
+    Private t_isdue As Integer
+    Private t_bookingID As Integer
+
+    Public Property t_tableProperty() As String
+        Get
+            Return t_table
+        End Get
+        Set(ByVal Value As String)
+            t_table = Value
+        End Set
+    End Property
+
+    Public Property t_timeProperty() As String
+        Get
+            Return t_time
+        End Get
+        Set(ByVal Value As String)
+            t_time = Value
+        End Set
+    End Property
+
+    Public Property t_coversProperty() As String
+        Get
+            Return t_covers
+        End Get
+        Set(ByVal Value As String)
+            t_covers = Value
+        End Set
+    End Property
+
+    Public Property t_nameProperty() As String
+        Get
+            Return t_name
+        End Get
+        Set(ByVal Value As String)
+            t_name = Value
+        End Set
+    End Property
+
+    Public Property t_phoneProperty() As String
+        Get
+            Return t_phone
+        End Get
+        Set(ByVal Value As String)
+            t_phone = Value
+        End Set
+    End Property
+
+    Public Property t_startingProperty() As Integer
+        Get
+            Return t_starting
+        End Get
+        Set(ByVal Value As Integer)
+            t_starting = Value
+        End Set
+    End Property
+
+    Public Property t_endProperty() As Integer
+        Get
+            Return t_end
+        End Get
+        Set(ByVal Value As Integer)
+            t_end = Value
+        End Set
+    End Property
+
+    Public Property t_isdueProperty() As Integer
+        Get
+            Return t_isdue
+        End Get
+        Set(ByVal Value As Integer)
+            t_isdue = Value
+        End Set
+    End Property
+
+    Public Property t_bookingIDProperty() As Integer
+        Get
+            Return t_bookingID
+        End Get
+        Set(ByVal Value As Integer)
+            t_bookingID = Value
+        End Set
+    End Property
+
+End Class
+End Namespace

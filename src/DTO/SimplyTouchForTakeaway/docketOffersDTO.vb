@@ -1,0 +1,6 @@
+Namespace DTO.SimplyTouchForTakeaway
+Public Class docketOffersDTO
+
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace DTO.SimplyTouchForTakeaway
+Public Class happyHourDTO
+
+
+End Class
+End Namespace

@@ -1,0 +1,106 @@
+Namespace DTO.SimplyTouchForTakeaway
+Public Class otherSettingsDTO
+
+    Private t_downstairs As String
+    Private t_font As Integer
+    Private t_inside As String
+    Private t_orderOrTakeaway As Integer
+    Private t_outside As String
+    Private t_page_1 As String
+    Private t_page_2 As String
+    Private t_page_3 As String
+    Private t_page_4 As String
+    Private t_upstairs As String
+
+    Public Property t_downstairsProperty() As String
+        Get
+            Return t_downstairs
+        End Get
+        Set(ByVal Value As String)
+            t_downstairs = Value
+        End Set
+    End Property
+
+    Public Property t_fontProperty() As Integer
+        Get
+            Return t_font
+        End Get
+        Set(ByVal Value As Integer)
+            t_font = Value
+        End Set
+    End Property
+
+    Public Property t_insideProperty() As String
+        Get
+            Return t_inside
+        End Get
+        Set(ByVal Value As String)
+            t_inside = Value
+        End Set
+    End Property
+
+    Public Property t_orderOrTakeawayProperty() As Integer
+        Get
+            Return t_orderOrTakeaway
+        End Get
+        Set(ByVal Value As Integer)
+            t_orderOrTakeaway = Value
+        End Set
+    End Property
+
+    Public Property t_outsideProperty() As String
+        Get
+            Return t_outside
+        End Get
+        Set(ByVal Value As String)
+            t_outside = Value
+        End Set
+    End Property
+
+    Public Property t_page_1Property() As String
+        Get
+            Return t_page_1
+        End Get
+        Set(ByVal Value As String)
+            t_page_1 = Value
+        End Set
+    End Property
+
+    Public Property t_page_2Property() As String
+        Get
+            Return t_page_2
+        End Get
+        Set(ByVal Value As String)
+            t_page_2 = Value
+        End Set
+    End Property
+
+    Public Property t_page_3Property() As String
+        Get
+            Return t_page_3
+        End Get
+        Set(ByVal Value As String)
+            t_page_3 = Value
+        End Set
+    End Property
+
+    Public Property t_page_4Property() As String
+        Get
+            Return t_page_4
+        End Get
+        Set(ByVal Value As String)
+            t_page_4 = Value
+        End Set
+    End Property
+
+    Public Property t_upstairsProperty() As String
+        Get
+            Return t_upstairs
+        End Get
+        Set(ByVal Value As String)
+            t_upstairs = Value
+        End Set
+    End Property
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace DTO.SimplyTouchForTakeaway
+Public Class tillHistoryDTO
+
+
+End Class
+End Namespace
