@@ -46,7 +46,7 @@ Public Interface cacheDAO
     ''' </summary>
     Function getAllAppendsCache() As List(Of DTO.Product.appendDTO)
 
-    Function getProductCache(ByVal productID As Integer) As List(Of DTO.Product.productDTO)
+    Function getProductCache(ByVal productID As Integer) As List(Of DTO.Cache.productsDTO)
 
     Function getProductCostCache(ByVal productID As Integer) As Double
 
@@ -99,7 +99,7 @@ Public Interface cacheDAO
     Function getPizzaCondimentsCache(ByVal productID As Integer) As List(Of DTO.Product.customProducts)
 
 
-    Function getStaffCache() As List(Of DTO.Staff.staffDTO)
+    Function getStaffCache() As List(Of DTO.Cache.staffDTO)
     Function getCustomerCache() As List(Of DTO.Customer.customerDTO)
     Function getCustomerSearchCache(ByVal name As String) As List(Of DTO.Customer.customerDTO)
 

@@ -48,8 +48,7 @@ Partial Class floorPlanTables
         '
         'floorPlanTables
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(880, 560)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.pnlTables)

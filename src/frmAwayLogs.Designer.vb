@@ -58,8 +58,7 @@ Partial Class frmAwayLogs
         '
         'frmAwayLogs
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(440, 360)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnSend)

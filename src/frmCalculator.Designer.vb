@@ -161,16 +161,15 @@ Partial Class frmCalculator
         '
         'btnCancel
         '
-        Me.btnCancel.Location = New System.Drawing.Point(134, 355)
+        Me.btnCancel.Location = New System.Drawing.Point(20, 355)
         Me.btnCancel.Name = "btnCancel"
-        Me.btnCancel.Size = New System.Drawing.Size(108, 55)
+        Me.btnCancel.Size = New System.Drawing.Size(222, 55)
         Me.btnCancel.TabIndex = 15
-        Me.btnCancel.Text = "&Cancel"
+        Me.btnCancel.Text = "&Close"
         '
         'frmCalculator
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(510, 425)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.lblEach)

@@ -467,7 +467,7 @@ Partial Public Class frmMain
         Dim cacheDAOImpl As New DAO.Cache.cacheDAOImpl
 
         Dim cartItem As New DTO.Product.cartDTO
-        Dim productDTO As New List(Of DTO.Product.productDTO)
+        Dim productDTO As New List(Of DTO.Cache.productsDTO)
 
         Dim productDAOImpl As New DAO.Product.ProductDAOImpl
 

@@ -232,7 +232,7 @@ Partial Public Class frmMain
         If x_cartDTO.t_ignoreStockProperty = 0 Then
             Dim cacheDAO As New jalraTix.DAO.Cache.cacheDAOImpl()
             Dim productDAO As New jalraTix.DAO.Product.ProductDAOImpl()
-            Dim checkProductList As New List(Of jalraTix.DTO.Product.productDTO)()
+            Dim checkProductList As New List(Of DTO.Cache.productsDTO)()
 
             ' The checks below read element 0, so this lookup must return at least one product. An
             ' empty list throws.

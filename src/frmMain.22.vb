@@ -366,7 +366,7 @@ Partial Public Class frmMain
         Dim p_category As String
         Dim objDao1 As jalraTix.DAO.Product.ProductDAOImpl
 
-        Dim items As List(Of jalraTix.DTO.Product.productDTO)
+        Dim items As List(Of DTO.Cache.productsDTO)
         Dim p_productID As Integer
         Dim objDao2 As New jalraTix.DAO.simplyTouchForTakeaway.simplyTouchDAOImpl
         Dim itemWeight As jalraTix.DTO.Product.productWeightDTO
@@ -463,7 +463,7 @@ Partial Public Class frmMain
                 p_category = ""
                 p_product = ""
                 objDao1 = New jalraTix.DAO.Product.ProductDAOImpl
-                items = New List(Of jalraTix.DTO.Product.productDTO)
+                items = New List(Of DTO.Cache.productsDTO)
                 Dim catVal As Integer = 0
                 ' This is the same category mapping as in populateAllProducts, so the product
                 ' looked up belongs to the category whose buttons are on screen.

@@ -478,8 +478,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub YYReceiptReturned(ByVal receipt As Receipt)
         If receipt.IsSignatureRequired Then
-            Dim cartDTO_ As New List(Of jalraTix.DTO.Product.productDTO)
-            Dim tempDTO_ As New jalraTix.DTO.Product.productDTO
+            Dim cartDTO_ As New List(Of DTO.Cache.productsDTO)
+            Dim tempDTO_ As New DTO.Cache.productsDTO
             tempDTO_.t_productProperty = receipt.Text & vbNewLine & vbNewLine & vbNewLine & "Customer Signature: .........................." & vbNewLine & vbNewLine & "** Merchant Copy **"
             cartDTO_.Add(tempDTO_)
 

@@ -248,7 +248,7 @@ Partial Public Class frmMain
             ' added yet.
             objProductID = objCacheDAO.getPopupProductIDCache(objCacheDAO.getpopupIDCache(1, popupID, allpopups.Item(allClicks.Count).t_nameProperty), popupName)
             If objProductID > 0 Then
-                Dim tempproduct As New List(Of productDTO)
+                Dim tempproduct As New List(Of DTO.Cache.productsDTO)
                 tempproduct = objCacheDAO.getProductCache(objProductID)
                 If tempproduct.Count > 0 Then
                     ' comingFromMain is 1 only while this dialog is open and is set back to 0

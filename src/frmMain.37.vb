@@ -165,7 +165,7 @@ Partial Public Class frmMain
 
         If theID >= 0 Then
             Dim theStaffDao As New staffDAOImpl
-            Dim theStaffDTO As staffDTO = New staffDTO
+            Dim theStaffDTO As DTO.Cache.staffDTO = New DTO.Cache.staffDTO
             theStaffDTO = theStaffDao.staffLogin(theID)
 
             ' CHECK IF CLOCKED IN

@@ -145,7 +145,7 @@ Partial Public Class frmMain
         If barcodeFlag = 1 Then
             enterKeyPressed()
         Else
-            Dim theProductDTO As New List(Of DTO.Product.productDTO)
+            Dim theProductDTO As New List(Of DTO.Cache.productsDTO)
             Dim productDAO As New DAO.Cache.cacheDAOImpl
             theProductDTO = productDAO.getProductCache(customize_t_productID)
 
@@ -271,7 +271,7 @@ Partial Public Class frmMain
 
         cboStaff_delivery.Items.Clear()
         Dim theCacheDAO As New DAO.Cache.cacheDAOImpl
-        Dim theStaffDTO As New List(Of DTO.Staff.staffDTO)
+        Dim theStaffDTO As New List(Of DTO.Cache.staffDTO)
         theStaffDTO = theCacheDAO.getStaffCache
 
         For i As Integer = 0 To theStaffDTO.Count - 1

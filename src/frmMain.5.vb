@@ -27,7 +27,7 @@ Partial Public Class frmMain
         lblWrongPass_Login_New.Visible = False
         If theID >= 0 Then
             Dim theStaff As New DAO.Staff.staffDAOImpl
-            Dim staffDTO As New DTO.Staff.staffDTO
+            Dim staffDTO As New DTO.Cache.staffDTO
             staffDTO = theStaff.staffLogin(theID)
 
             Constants.isLoggedIn = 1
@@ -156,7 +156,7 @@ Partial Public Class frmMain
             enterKeyPressed_Login_New()
         Else
             Dim theStaff As New DAO.Staff.staffDAOImpl
-            Dim staffDTO As New DTO.Staff.staffDTO
+            Dim staffDTO As New DTO.Cache.staffDTO
             staffDTO = theStaff.staffLogin(AmountEntered_Login_New)
 
             If staffDTO.t_staffIDProperty > 0 Then
@@ -206,7 +206,7 @@ Partial Public Class frmMain
             enterKeyPressed_Login_New()
         Else
             Dim theStaff As New DAO.Staff.staffDAOImpl
-            Dim staffDTO As New DTO.Staff.staffDTO
+            Dim staffDTO As New DTO.Cache.staffDTO
             staffDTO = theStaff.staffLogin(AmountEntered_Login_New)
             If staffDTO.t_staffIDProperty > 0 Then
                 'check if staff is already clocked out

@@ -185,8 +185,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ReceiptReturned(ByVal receipt As Tyro.Integ.Domain.Receipt)
         If receipt.IsSignatureRequired() Then
-            Dim printList As New List(Of productDTO)
-            Dim hisDTO As New productDTO
+            Dim printList As New List(Of DTO.Cache.productsDTO)
+            Dim hisDTO As New DTO.Cache.productsDTO
             hisDTO.t_productProperty = receipt.Text + vbNewLine + vbNewLine + vbNewLine + "Customer Signature: .........................." + vbNewLine + vbNewLine + "** Merchant Copy **"
             printList.Add(hisDTO)
             Common.doPrint.printTyroSignature(printList)

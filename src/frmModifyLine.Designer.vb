@@ -159,8 +159,7 @@ Partial Class frmModifyLine
         '
         'frmModifyLine
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(262, 425)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOK)

@@ -157,8 +157,7 @@ Partial Class frmPayOrder
         '
         'frmPayOrder
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(460, 400)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnAmex)

@@ -74,8 +74,7 @@ Partial Class frmPrinterLogsPreview
         '
         'frmPrinterLogsPreview
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1000, 560)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.txtPrinter4)

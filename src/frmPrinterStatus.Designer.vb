@@ -56,8 +56,7 @@ Partial Class frmPrinterStatus
         '
         'frmPrinterStatus
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(460, 420)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnClearQueue)

@@ -64,8 +64,7 @@ Partial Class frmReCall
         '
         'frmReCall
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(640, 470)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnReOpen)

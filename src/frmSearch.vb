@@ -417,7 +417,7 @@ Public Class frmSearch
                 If isProduct > 0 Then
 
                     Dim aProductsDAO As Product.ProductDAOImpl = New Product.ProductDAOImpl
-                    Dim aProducts As New List(Of DTO.Product.productDTO)
+                    Dim aProducts As New List(Of DTO.Cache.productsDTO)
 
                     If cboSearchOption_customer.Text = "Show All" Then
 

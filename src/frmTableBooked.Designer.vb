@@ -48,8 +48,7 @@ Partial Class frmTableBooked
         '
         'frmTableBooked
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(440, 220)
         Me.Controls.Add(Me.btnNo)
         Me.Controls.Add(Me.btnYes)

@@ -83,8 +83,7 @@ Partial Class frmTillExpense
         '
         'frmTillExpense
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(460, 300)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnSave)

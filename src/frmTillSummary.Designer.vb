@@ -48,8 +48,7 @@ Partial Class frmTillSummary
         '
         'frmTillSummary
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(460, 640)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.lblTotal)

@@ -179,8 +179,7 @@ Partial Class frmUpdateReservation
         '
         'frmUpdateReservation
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(460, 560)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnCancelBooking)

@@ -29,8 +29,7 @@ Partial Class pcEftpos
         '
         'pcEftpos
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(300, 120)
         Me.Controls.Add(Me.AxCsdEft1)
         Me.Font = New System.Drawing.Font("Segoe UI", 12.0!)

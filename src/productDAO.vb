@@ -5,30 +5,30 @@ Public Interface productDAO
     ''' <summary>
     ''' theSupplier is passed beside the DTO rather than inside it, in both add and update.
     ''' </summary>
-    Function addProduct(ByVal theProduct As DTO.Product.productDTO, ByVal theSupplier As String) As Integer
+    Function addProduct(ByVal theProduct As DTO.Cache.productsDTO, ByVal theSupplier As String) As Integer
 
-    Function updateProduct(ByVal theProduct As DTO.Product.productDTO, ByVal theSupplier As String) As Integer
+    Function updateProduct(ByVal theProduct As DTO.Cache.productsDTO, ByVal theSupplier As String) As Integer
 
     Function deleteProduct(ByVal ProductID As Integer) As Integer
 
-    Function getProduct(ByVal searchQuery As String, ByVal searchOption As String, ByVal nextID As Integer, ByVal nextDirection As Integer) As List(Of DTO.Product.productDTO)
+    Function getProduct(ByVal searchQuery As String, ByVal searchOption As String, ByVal nextID As Integer, ByVal nextDirection As Integer) As List(Of DTO.Cache.productsDTO)
 
 
     Function getAllCategories() As List(Of String)
 
-    Function getLastProduct() As DTO.Product.productDTO
+    Function getLastProduct() As DTO.Cache.productsDTO
 
     ''' <summary>
     ''' The name is spelled getProductsForCateogory, and callers must use it as written.
     ''' </summary>
-    Function getProductsForCateogory(ByVal categoryName As String) As List(Of DTO.Product.productDTO)
-    Function getProductsForCateogoryPopular() As List(Of DTO.Product.productDTO)
+    Function getProductsForCateogory(ByVal categoryName As String) As List(Of DTO.Cache.productsDTO)
+    Function getProductsForCateogoryPopular() As List(Of DTO.Cache.productsDTO)
 
     Function checkBarcode(ByVal t_barcode As String) As Integer
 
 #Region "Syncing"
 
-    Function syncGetProducts() As List(Of Product.productDTO)
+    Function syncGetProducts() As List(Of DTO.Cache.productsDTO)
 
     Function getAllDeletedProducts() As List(Of Integer)
 
@@ -154,3 +154,9 @@ Public Interface productDAO
     Function getAllSuppliers() As List(Of String)
 
 End Interface
+
+Namespace DAO.Product
+    Public Interface productDAO
+        Inherits Global.jalraTix.productDAO
+    End Interface
+End Namespace

@@ -10,7 +10,7 @@ Public Interface quickDAO
 
     Function updateCategory(ByVal category As String, ByVal ID As Integer) As Integer
 
-    Function getAllProductForCategory(ByVal category As String) As List(Of DTO.Product.productDTO)
+    Function getAllProductForCategory(ByVal category As String) As List(Of DTO.Cache.productsDTO)
 
     ''' <summary>
     ''' ID, Column and productID are three Integers in a row, so their order is not checked by type.

@@ -8,7 +8,7 @@ Public Interface staffDAO
     ''' <param name="t_pass"></param>
     ''' <returns></returns>
     ''' <remarks>If staffID = 0 then the password is incorrect</remarks>
-    Function staffLogin(ByVal t_pass As Integer) As Staff.staffDTO
+    Function staffLogin(ByVal t_pass As Integer) As DTO.Cache.staffDTO
 
     Function checkClock(ByVal staffID As Integer) As Integer
 

@@ -208,7 +208,7 @@ Public Class doPrint
     ''' <summary>
     ''' Errors are discarded silently, and the slip goes to the template's default printer.
     ''' </summary>
-    Public Shared Function printTyroSignature(ByVal theText As List(Of productDTO)) As Integer
+    Public Shared Function printTyroSignature(ByVal theText As List(Of DTO.Cache.productsDTO)) As Integer
         Try
 
             ' Create an instant of the report

@@ -102,3 +102,27 @@ INSERT INTO options (t_printerName, t_sentToPrinterBar, t_sentToPrinterPizza, t_
   VALUES (N'', N'', N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0,
   N'', N'', N'', N'', N'', N'', N'', N'', N'', N'', N'', N'', 10, N'', N'', N'', N'', 0);
 INSERT INTO invoice (t_businessName, t_abn, t_address, t_phone) VALUES (N'', N'', N'', N'');
+
+-- orderDAOImpl
+-- t_isPrinted: 0 marks an online order not printed yet (searchUnprintedOrders); the program's own orders leave it null.
+ALTER TABLE orders ADD t_isPrinted int;
+-- every cart line of an order, course markers included, with its positions P1..P20 (the dockets' list)
+CREATE TABLE orderItems_2 (ID int IDENTITY(1,1) PRIMARY KEY, t_orderID int, t_productID int, t_dsca nvarchar(max),
+  t_amta float, t_copr float, t_qana float, t_tax int, t_itemCategory int,
+  P1 int, P2 int, P3 int, P4 int, P5 int, P6 int, P7 int, P8 int, P9 int, P10 int,
+  P11 int, P12 int, P13 int, P14 int, P15 int, P16 int, P17 int, P18 int, P19 int, P20 int, t_date datetime);
+CREATE TABLE kitchenMonitor (ID int IDENTITY(1,1) PRIMARY KEY, t_orderID int, t_monitor int, t_text nvarchar(max), t_qty int, t_date datetime, t_show int);
+CREATE TABLE awayLogs (ID int IDENTITY(1,1) PRIMARY KEY, t_staff nvarchar(255), t_message nvarchar(255), t_table nvarchar(255), t_date datetime);
+CREATE TABLE orderTips (ID int IDENTITY(1,1) PRIMARY KEY, t_orderID int, t_amount float, t_date datetime);
+CREATE TABLE discountNotes (ID int IDENTITY(1,1) PRIMARY KEY, t_orderID int, t_note nvarchar(max), t_date datetime);
+CREATE TABLE tyroTransactions (ID int IDENTITY(1,1) PRIMARY KEY, t_amount float, t_status nvarchar(100), t_result nvarchar(100),
+  t_auth_code nvarchar(100), t_trans_ref nvarchar(100), t_card_type nvarchar(100), t_gen_trans_id nvarchar(100), t_date datetime);
+-- a table's bill printed (t_tableName "TABLE: 5")
+CREATE TABLE printLogs (ID int IDENTITY(1,1) PRIMARY KEY, t_tableName nvarchar(255), t_date datetime);
+CREATE TABLE rePrintTables (ID int IDENTITY(1,1) PRIMARY KEY, t_table nvarchar(255), t_count int, t_date datetime);
+CREATE TABLE rePrintInvoices (ID int IDENTITY(1,1) PRIMARY KEY, t_rePrintID int, t_orderID int);
+-- bar tabs on tables 101-150
+CREATE TABLE tapDetails (ID int IDENTITY(1,1) PRIMARY KEY, t_tableNumber int, t_tapName nvarchar(255), t_tapNumber nvarchar(100), t_date datetime);
+-- t_itemID is orderItems.ID; t_paidBy 0 Cash, 1 VISA, 2 MasterCard, 3 Amex, 4 Eftpos
+CREATE TABLE partialPays (ID int IDENTITY(1,1) PRIMARY KEY, t_itemID int, t_paidBy int, t_date datetime);
+CREATE TABLE deleteLogs (ID int IDENTITY(1,1) PRIMARY KEY, t_orderID int, t_reason nvarchar(max), t_date datetime);

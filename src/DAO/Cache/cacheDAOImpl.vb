@@ -1311,19 +1311,19 @@ TheEnd:
         ''' Returns a new productDTO for every cached row with this ID. Normally that is one row;
         ''' the list is empty when the product is missing or hidden. t_show is not copied.
         ''' </summary>
-        Public Function getProductCache(ByVal productID As Integer) As List(Of DTO.Product.productDTO) Implements cacheDAO.getProductCache
+        Public Function getProductCache(ByVal productID As Integer) As List(Of DTO.Cache.productsDTO) Implements cacheDAO.getProductCache
             If Constants.cachedDTO_Products.Count = 0 Then
                 Dim aDAO As New cache.cacheDAOImpl
                 aDAO.doProducts()
             End If
-            Dim allProductsk As New List(Of DTO.Product.productDTO)
+            Dim allProductsk As New List(Of DTO.Cache.productsDTO)
             For i As Integer = 0 To Constants.cachedDTO_Products.Count - 1
                 Dim haveReturned As Integer = 0
                 If Constants.cachedDTO_Products(i).t_productID = productID Then
                     haveReturned = 1
                 End If
                 If haveReturned = 1 Then
-                    Dim aProduct As New DTO.Product.productDTO
+                    Dim aProduct As New DTO.Cache.productsDTO
                     aProduct.t_productID = Constants.cachedDTO_Products(i).t_productID
                     aProduct.t_product = Constants.cachedDTO_Products(i).t_product
                     aProduct.t_barcode = Constants.cachedDTO_Products(i).t_barcode
@@ -1920,16 +1920,16 @@ TheEnd:
         End Function
 
         '--STAFF
-        Public Function getStaffCache() As List(Of DTO.Staff.staffDTO) Implements cacheDAO.getStaffCache
+        Public Function getStaffCache() As List(Of DTO.Cache.staffDTO) Implements cacheDAO.getStaffCache
             ' Returns new DTOs for every cached staff member, in t_staffID order, with every
             ' loaded field copied, T_pass included.
             If Constants.cachedDTO_Staff.Count = 0 Then
                 Dim allStaffK As New cache.cacheDAOImpl
                 allStaffK.doStaff()
             End If
-            Dim allStaff As New List(Of DTO.Staff.staffDTO)
+            Dim allStaff As New List(Of DTO.Cache.staffDTO)
             For i As Integer = 0 To Constants.cachedDTO_Staff.Count - 1
-                Dim aStaff As New DTO.Staff.staffDTO
+                Dim aStaff As New DTO.Cache.staffDTO
                 aStaff.t_staffID = Constants.cachedDTO_Staff(i).t_staffID
                 aStaff.t_name = Constants.cachedDTO_Staff(i).t_name
                 aStaff.t_position = Constants.cachedDTO_Staff(i).t_position

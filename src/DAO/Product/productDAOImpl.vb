@@ -24,7 +24,7 @@ Public Class ProductDAOImpl
     ''' current time. isPizza and t_half are not written here and take the table's defaults;
     ''' updateProduct writes both. Returns rows inserted, 0 on a database error.
     ''' </summary>
-    Public Function addProduct(ByVal theProduct As DTO.Product.productDTO, ByVal theSupplier As String) As Integer Implements DAO.Product.productDAO.addProduct
+    Public Function addProduct(ByVal theProduct As DTO.Cache.productsDTO, ByVal theSupplier As String) As Integer Implements DAO.Product.productDAO.addProduct
         Dim theCommand As SqlCommand = New SqlCommand
         ' Text values have single quotes doubled before they go into a quoted literal, so Baker's
         ' becomes Baker''s. A Nothing string throws here, before the Try, so every text property
@@ -106,7 +106,7 @@ Public Class ProductDAOImpl
     ''' is not touched, so a hidden product stays hidden. Returns rows changed: 0 when the ID does
     ''' not exist or on a database error.
     ''' </summary>
-    Public Function updateProduct(ByVal theProduct As DTO.Product.productDTO, ByVal theSupplier As String) As Integer Implements DAO.Product.productDAO.updateProduct
+    Public Function updateProduct(ByVal theProduct As DTO.Cache.productsDTO, ByVal theSupplier As String) As Integer Implements DAO.Product.productDAO.updateProduct
         Dim theCommand As SqlCommand = New SqlCommand
         theCommand.CommandText = "update products set t_supplier = N'" & theSupplier.Replace("'", "''") & "', t_IncTax_hh = " & theProduct.t_IncTax_hhProperty & ", t_product_long = N'" & theProduct.t_product_longProperty.Replace("'", "''") & "', t_Tax_h = " & theProduct.t_Tax_hProperty & ", t_ExTax_h = " & theProduct.t_ExTax_hProperty & ", t_IncTax_h = " & theProduct.t_IncTax_hProperty & ", " _
                                 & "t_itemCategory = " & theProduct.t_itemCategoryProperty & ", t_scale = " & theProduct.t_scaleProperty & ", t_half = " & theProduct.t_halfProperty & ", isPizza = " & theProduct.isPizzaProperty & ", t_sentToPrinter_a = " & theProduct.chkAProperty & ", t_sentToPrinter_b = " & theProduct.chkBProperty & ", t_sentToPrinter_c = " & theProduct.chkCProperty & ", t_sentToPrinter_d = " & theProduct.chkDProperty & ", t_sentToPrinter_e = " & theProduct.chkEProperty & ", lastUpdate = {fn now() }, doNotDiscount = " & theProduct.doNotDiscountProperty & ", t_popupID = " & theProduct.t_popupIDProperty & ", " _
@@ -160,7 +160,7 @@ Public Class ProductDAOImpl
     ''' matches none of the named options. Direction 1 is the first visible product, 2 the nearest
     ''' lower ID, 3 the nearest higher ID, 4 the last. Hidden products are never returned.
     ''' </summary>
-    Public Function getProduct(ByVal searchQuery As String, ByVal searchOption As String, ByVal nextID As Integer, ByVal nextDirection As Integer) As List(Of DTO.Product.productDTO) Implements DAO.Product.productDAO.getProduct
+    Public Function getProduct(ByVal searchQuery As String, ByVal searchOption As String, ByVal nextID As Integer, ByVal nextDirection As Integer) As List(Of DTO.Cache.productsDTO) Implements DAO.Product.productDAO.getProduct
         Dim theCommand As SqlCommand
         Dim sqlStatement As String = ""
 
@@ -206,14 +206,14 @@ Public Class ProductDAOImpl
         theCommand = New SqlCommand(sqlStatement, DBConnection)
         ' Added for every branch, but only the Product ID query refers to @searchQuery.
         theCommand.Parameters.AddWithValue("@searchQuery", searchQuery)
-        Dim theProducts As New List(Of DTO.Product.productDTO)
+        Dim theProducts As New List(Of DTO.Cache.productsDTO)
 
         Try
             theCommand.Connection.Open()
 
             Dim reader As SqlDataReader = theCommand.ExecuteReader()
             While reader.Read
-                Dim theProduct As New DTO.Product.productDTO
+                Dim theProduct As New DTO.Cache.productsDTO
                 ' Lookup by column name falls back to a case-insensitive match, so t_ProductID
                 ' finds the t_productID alias.
                 theProduct.t_productIDProperty = reader("t_ProductID")
@@ -291,11 +291,11 @@ Public Class ProductDAOImpl
     ''' The highest t_productID, hidden products included. With an empty table the newly built DTO
     ''' comes back unchanged.
     ''' </summary>
-    Public Function getLastProduct() As DTO.Product.productDTO Implements DAO.Product.productDAO.getLastProduct
+    Public Function getLastProduct() As DTO.Cache.productsDTO Implements DAO.Product.productDAO.getLastProduct
         Dim theCommand As SqlCommand
         Dim sqlStatement As String = "SELECT top 1 isnull([t_IncTax_hh], '0') as [t_IncTax_hh], isnull([t_product_long], '') as [t_product_long], isnull([t_Tax_h], '0') as [t_Tax_h], isnull([t_ExTax_h], '0') as [t_ExTax_h], isnull([t_IncTax_h], '0') as [t_IncTax_h], isnull([t_itemCategory], '0') as [t_itemCategory], isnull([t_scale], '0') as [t_scale], isnull([t_half], '99') as [t_half], isnull([isPizza], '0') as [isPizza], isnull([t_sentToPrinter_a], '0') as [t_sentToPrinter_a], isnull([t_sentToPrinter_b], '0') as [t_sentToPrinter_b], isnull([t_sentToPrinter_c], '0') as [t_sentToPrinter_c], isnull([t_sentToPrinter_d], '0') as [t_sentToPrinter_d], isnull([t_sentToPrinter_e], '0') as [t_sentToPrinter_e], isnull([doNotDiscount], '0') as [doNotDiscount], isnull([t_popupID], '0') as [t_popupID], isnull([t_sentToPrinterPizza], '0') as [t_sentToPrinterPizza], isnull([t_sentToPrinterBar], '0') as [t_sentToPrinterBar], isnull([t_sentToPrinter], '0') as [t_sentToPrinter], isnull([t_productID], '0') as [t_productID],isnull([t_product], '') as [t_product],isnull([t_barcode], '') as [t_barcode],isnull([t_line1], '') as [t_line1],isnull([t_line2], '') as [t_line2],isnull([t_category], '') as [t_category],isnull([t_location], '') as [t_location],isnull([t_stock], '0') as [t_stock],isnull([t_notify], '0') as [t_notify],isnull([t_Tax_c], '0') as [t_Tax_c],isnull([t_ExTax_c], '0') as [t_ExTax_c],isnull([t_IncTax_c], '0') as [t_IncTax_c],isnull([t_Tax_s], '0') as [t_Tax_s],isnull([t_ExTax_s], '0') as [t_ExTax_s],isnull([t_IncTax_s], '0') as [t_IncTax_s],isnull([t_picture], '') as [t_picture],isnull([t_ignoreStock], '0') as [t_ignoreStock] FROM [products] order by t_productID desc"
         theCommand = New SqlCommand(sqlStatement, DBConnection)
-        Dim theProduct As New DTO.Product.productDTO
+        Dim theProduct As New DTO.Cache.productsDTO
         Try
             theCommand.Connection.Open()
             Dim reader As SqlDataReader = theCommand.ExecuteReader()
@@ -350,16 +350,16 @@ Public Class ProductDAOImpl
     ''' the highest ID is kept. Only ID, name and picture are filled, sorted by the kept ID
     ''' ascending.
     ''' </summary>
-    Public Function getProductsForCateogory(ByVal categoryName As String) As List(Of DTO.Product.productDTO) Implements DAO.Product.productDAO.getProductsForCateogory
+    Public Function getProductsForCateogory(ByVal categoryName As String) As List(Of DTO.Cache.productsDTO) Implements DAO.Product.productDAO.getProductsForCateogory
         Dim theCommand As SqlCommand
         Dim sqlStatement As String = "Select B.* from (select max(t_productID) as t_productID from [products] where t_show = 1 and t_category = '" & categoryName.Replace("'", "''") & "' group by t_product) A, (Select t_productID, t_product, t_picture from products) B where A.t_productID = B.t_productID order by A.t_productID asc"
         theCommand = New SqlCommand(sqlStatement, DBConnection)
-        Dim theCategories As New List(Of DTO.Product.productDTO)
+        Dim theCategories As New List(Of DTO.Cache.productsDTO)
         Try
             theCommand.Connection.Open()
             Dim reader As SqlDataReader = theCommand.ExecuteReader()
             While reader.Read
-                Dim theProduct As New DTO.Product.productDTO
+                Dim theProduct As New DTO.Cache.productsDTO
                 theProduct.t_productIDProperty = reader("t_ProductID")
                 theProduct.t_productProperty = reader("t_product")
                 theProduct.t_pictureProperty = reader("t_picture")
@@ -377,16 +377,16 @@ Public Class ProductDAOImpl
     ''' Up to 15 visible products, ranked by how many orderItems rows refer to them, which counts
     ''' order lines rather than quantities. Products never ordered are left out by the join.
     ''' </summary>
-    Public Function getProductsForCateogoryPopular() As List(Of DTO.Product.productDTO) Implements DAO.Product.productDAO.getProductsForCateogoryPopular
+    Public Function getProductsForCateogoryPopular() As List(Of DTO.Cache.productsDTO) Implements DAO.Product.productDAO.getProductsForCateogoryPopular
         Dim theCommand As SqlCommand
         Dim sqlStatement As String = "Select top 15 B.* from (select max(t_productID) as t_productID from [products] where t_show = 1 group by t_productID) A, (Select t_productID, t_product, t_picture from products) B, (select t_productID, COUNT(*) as totalCount from [orderItems] group by t_productID) C where A.t_productID = B.t_productID and A.t_productID = C.t_productID order by C.totalCount desc"
         theCommand = New SqlCommand(sqlStatement, DBConnection)
-        Dim theCategories As New List(Of DTO.Product.productDTO)
+        Dim theCategories As New List(Of DTO.Cache.productsDTO)
         Try
             theCommand.Connection.Open()
             Dim reader As SqlDataReader = theCommand.ExecuteReader()
             While reader.Read
-                Dim theProduct As New DTO.Product.productDTO
+                Dim theProduct As New DTO.Cache.productsDTO
                 theProduct.t_productIDProperty = reader("t_ProductID")
                 theProduct.t_productProperty = reader("t_product")
                 theProduct.t_pictureProperty = reader("t_picture")
@@ -427,16 +427,16 @@ Public Class ProductDAOImpl
     ''' Only stock-tracked products (t_ignoreStock = 0), hidden ones included, with t_show returned
     ''' for each. A null t_show is reported as 1.
     ''' </summary>
-    Public Function syncGetProducts() As List(Of DTO.Product.productDTO) Implements DAO.Product.productDAO.syncGetProducts
+    Public Function syncGetProducts() As List(Of DTO.Cache.productsDTO) Implements DAO.Product.productDAO.syncGetProducts
         Dim theCommand As SqlCommand
         Dim sqlStatement As String = "SELECT isnull([t_line1], '') as [t_line1], isnull([t_line2], '') as [t_line2], isnull([t_show], '1') as [t_show], isnull([t_productID], '0') as [t_productID],isnull([t_product], '') as [t_product],isnull([t_barcode], '') as [t_barcode],isnull([t_stock], '0') as [t_stock],isnull([t_notify], '0') as [t_notify],isnull([t_ignoreStock], '0') as [t_ignoreStock] FROM [products] where [t_ignoreStock] = 0 order by t_productID asc"
         theCommand = New SqlCommand(sqlStatement, DBConnection)
-        Dim theCategories As New List(Of DTO.Product.productDTO)
+        Dim theCategories As New List(Of DTO.Cache.productsDTO)
         Try
             theCommand.Connection.Open()
             Dim reader As SqlDataReader = theCommand.ExecuteReader()
             While reader.Read
-                Dim theProduct As New DTO.Product.productDTO
+                Dim theProduct As New DTO.Cache.productsDTO
                 theProduct.t_productIDProperty = reader("t_ProductID")
                 theProduct.t_productProperty = reader("t_product")
                 theProduct.t_barcodeProperty = reader("t_barcode")

@@ -11,11 +11,11 @@ Namespace DAO.Staff
         Public errorDAO As New simplyTouchDAOImpl
 
         ' A PIN that matches no shown staff member leaves t_staffID at 0.
-        Public Function staffLogin(ByVal t_pass As Integer) As DTO.Staff.staffDTO Implements staffDAO.staffLogin
+        Public Function staffLogin(ByVal t_pass As Integer) As DTO.Cache.staffDTO Implements staffDAO.staffLogin
             Dim query As String = "select top 1 t_staffID, isnull(t_name, '') as t_name, isnull(t_admin, 0) as t_admin from staff where t_pass = @t_pass and t_show = 1 order by t_staffID asc"
             Dim command As New SqlCommand(query, DBConnection)
             command.Parameters.AddWithValue("@t_pass", t_pass)
-            Dim theStaff As New DTO.Staff.staffDTO
+            Dim theStaff As New DTO.Cache.staffDTO
             theStaff.t_staffIDProperty = 0
             Try
                 command.Connection.Open()

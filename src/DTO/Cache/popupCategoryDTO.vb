@@ -5,10 +5,10 @@ Namespace DTO.Cache
 ''' </summary>
 Public Class popupCategoryDTO
 
-    Private ID As Integer
-    Private t_popupID As Integer
-    Private t_name As String
-    Private t_loop As Integer
+    Public ID As Integer
+    Public t_popupID As Integer
+    Public t_name As String
+    Public t_loop As Integer
 
     Public Sub New()
 

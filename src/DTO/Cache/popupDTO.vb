@@ -5,8 +5,8 @@ Namespace DTO.Cache
 ''' </summary>
 Public Class popupDTO
 
-    Private ID As Integer
-    Private t_popup As String
+    Public ID As Integer
+    Public t_popup As String
 
 
     Public Sub New()

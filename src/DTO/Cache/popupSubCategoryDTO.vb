@@ -5,13 +5,13 @@ Namespace DTO.Cache
 ''' </summary>
 Public Class popupSubCategoryDTO
 
-    Private ID As Integer
-    Private t_popupCatID As Integer
-    Private t_name As String
-    Private t_color As Integer
-    Private t_extra As Double
-    Private t_extraString As String
-    Private t_productID As Integer
+    Public ID As Integer
+    Public t_popupCatID As Integer
+    Public t_name As String
+    Public t_color As Integer
+    Public t_extra As Double
+    Public t_extraString As String
+    Public t_productID As Integer
 
 
     Public Sub New()

@@ -5,40 +5,40 @@ Namespace DTO.Cache
 ''' </summary>
 Public Class productsDTO
 
-    Private t_productID As Integer
-    Private t_product As String
-    Private t_barcode As String
-    Private t_line1 As String
-    Private t_line2 As String
-    Private t_category As String
-    Private t_location As String
+    Public t_productID As Integer
+    Public t_product As String
+    Public t_barcode As String
+    Public t_line1 As String
+    Public t_line2 As String
+    Public t_category As String
+    Public t_location As String
     ''' <summary>
     ''' Stock is held in whole units. A fractional quantity set through t_stockProperty would have
     ''' to be converted to Integer first.
     ''' </summary>
-    Private t_stock As Integer
-    Private t_notify As Integer
-    Private t_Tax_c As Integer
+    Public t_stock As Integer
+    Public t_notify As Integer
+    Public t_Tax_c As Integer
     ''' <summary>
     ''' The _c, _s and _h groups each hold a tax Integer plus ex-tax and inc-tax Doubles. No group
     ''' is computed from another. Changing t_ExTax_c leaves t_IncTax_c as it was.
     ''' </summary>
-    Private t_ExTax_c As Double
-    Private t_IncTax_c As Double
-    Private t_Tax_s As Integer
-    Private t_ExTax_s As Double
-    Private t_IncTax_s As Double
-    Private t_picture As String
+    Public t_ExTax_c As Double
+    Public t_IncTax_c As Double
+    Public t_Tax_s As Integer
+    Public t_ExTax_s As Double
+    Public t_IncTax_s As Double
+    Public t_picture As String
     ''' <summary>
     ''' The flag-like values here and below are Integers, not Booleans, and all start at 0. Code
     ''' testing them should compare against the values the database layer writes, not True and
     ''' False.
     ''' </summary>
-    Private t_ignoreStock As Integer
-    Private t_show As Integer
-    Private t_sentToPrinter As Integer
-    Private t_sentToPrinterBar As Integer
-    Private t_sentToPrinterPizza As Integer
+    Public t_ignoreStock As Integer
+    Public t_show As Integer
+    Public t_sentToPrinter As Integer
+    Public t_sentToPrinterBar As Integer
+    Public t_sentToPrinterPizza As Integer
     ''' <summary>
     ''' This text is kept apart from the numeric prices. Updating t_IncTax_s or any other price does
     ''' not change it.
@@ -50,25 +50,25 @@ Public Class productsDTO
     ''' </summary>
     Private barcodeByte As Byte()
     Private t_index As Integer
-    Private t_popupID As Integer
-    Private doNotDiscount As Integer
-    Private chkA As Integer
-    Private chkB As Integer
-    Private chkC As Integer
-    Private chkD As Integer
-    Private chkE As Integer
-    Private isPizza As Integer
-    Private t_half As String
-    Private t_scale As Integer
-    Private t_itemCategory As Integer
-    Private t_product_long As String
-    Private t_Tax_h As Integer
-    Private t_ExTax_h As Double
-    Private t_IncTax_h As Double
+    Public t_popupID As Integer
+    Public doNotDiscount As Integer
+    Public chkA As Integer
+    Public chkB As Integer
+    Public chkC As Integer
+    Public chkD As Integer
+    Public chkE As Integer
+    Public isPizza As Integer
+    Public t_half As String
+    Public t_scale As Integer
+    Public t_itemCategory As Integer
+    Public t_product_long As String
+    Public t_Tax_h As Integer
+    Public t_ExTax_h As Double
+    Public t_IncTax_h As Double
     ''' <summary>
     ''' t_IncTax_hh is a separate stored value. Nothing here ties it to t_IncTax_h.
     ''' </summary>
-    Private t_IncTax_hh As Double
+    Public t_IncTax_hh As Double
 
     Public Sub New()
 

@@ -5,9 +5,9 @@ Namespace DTO.Cache
 ''' </summary>
 Public Class quickCategoryDTO
 
-    Private ID As Integer
-    Private category As String
-    Private t_show As Integer
+    Public ID As Integer
+    Public category As String
+    Public t_show As Integer
 
     Public Sub New()
 

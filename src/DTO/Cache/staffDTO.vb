@@ -5,53 +5,53 @@ Namespace DTO.Cache
 ''' </summary>
 Public Class staffDTO
 
-    Private t_staffID As Integer
-    Private t_name As String
-    Private t_position As String
+    Public t_staffID As Integer
+    Public t_name As String
+    Public t_position As String
     ''' <summary>
     ''' t_default and t_defaultString, and likewise t_admin and t_adminString, are stored
     ''' separately. Changing the number leaves the text as it was.
     ''' </summary>
-    Private t_default As Integer
-    Private t_admin As Integer
+    Public t_default As Integer
+    Public t_admin As Integer
     Private t_defaultString As String
     Private t_adminString As String
     ''' <summary>
     ''' t_pass is an Integer, so leading zeros are lost. An entry of 0123 is held as 123, and any
     ''' text containing a non-digit cannot be stored here.
     ''' </summary>
-    Private t_pass As Integer
-    Private t_priority As Integer
+    Public t_pass As Integer
+    Public t_priority As Integer
     ''' <summary>
     ''' The phone number is kept as a String, so leading zeros and a leading "+" survive.
     ''' </summary>
-    Private t_phone As String
+    Public t_phone As String
     ''' <summary>
     ''' Day, month and year are three plain Integers, and any combination is accepted. Building a
     ''' date from 31, 2 and a year with New DateTime throws ArgumentOutOfRangeException, so check
     ''' the values before converting.
     ''' </summary>
-    Private t_day As Integer
-    Private t_month As Integer
-    Private t_year As Integer
-    Private t_cat As Integer
-    Private t_sub_cat As Integer
-    Private t_genius As Integer
-    Private t_cat_2 As Integer
-    Private t_sub_cat_2 As Integer
+    Public t_day As Integer
+    Public t_month As Integer
+    Public t_year As Integer
+    Public t_cat As Integer
+    Public t_sub_cat As Integer
+    Public t_genius As Integer
+    Public t_cat_2 As Integer
+    Public t_sub_cat_2 As Integer
     ''' <summary>
     ''' Nothing here requires t_from to be at most t_until, or t_from_2 to be at most t_until_2.
     ''' Code using them as ranges must handle a reversed pair.
     ''' </summary>
-    Private t_from As Integer
-    Private t_until As Integer
-    Private t_from_2 As Integer
-    Private t_until_2 As Integer
+    Public t_from As Integer
+    Public t_until As Integer
+    Public t_from_2 As Integer
+    Public t_until_2 As Integer
     ''' <summary>
     ''' Wages are a Double, so amounts such as 0.1 are held inexactly. Round before display or
     ''' comparison.
     ''' </summary>
-    Private t_wages As Double
+    Public t_wages As Double
 
     Public Sub New()
 

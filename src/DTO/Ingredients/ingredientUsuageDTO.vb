@@ -5,10 +5,10 @@ Namespace DTO.Ingredients
 ''' </summary>
 Public Class ingredientUsuageDTO
 
-    Private ID As Integer
-    Private t_usage As Double
-    Private t_price As Double
-    Private t_stock As Double
+    Public ID As Integer
+    Public t_usage As Double
+    Public t_price As Double
+    Public t_stock As Double
 
     Public Sub New()
 

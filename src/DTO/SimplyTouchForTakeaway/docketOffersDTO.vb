@@ -1,6 +1,5 @@
 Namespace DTO.SimplyTouchForTakeaway
 Public Class docketOffersDTO
 
-
 End Class
 End Namespace

@@ -1,6 +1,5 @@
 Namespace DTO.SimplyTouchForTakeaway
 Public Class tillHistoryDTO
 
-
 End Class
 End Namespace

@@ -1,0 +1,131 @@
+Imports System.Data.SqlClient
+Imports System.Threading
+
+' What the tests share: the SQL Server stand-in that .ci/run starts on 127.0.0.1,1433, and one
+' thread that runs the program's forms with a message loop, as the program's own UI thread does.
+Public Module TestSupport
+
+    ' The stand-in's port: JALRATIX_SQL_PORT, else 1433.
+    Public ReadOnly Port As String = If(Environment.GetEnvironmentVariable("JALRATIX_SQL_PORT"), "1433")
+    Public ReadOnly ConnectionString As String = "Data Source=127.0.0.1," & Port & "\SIMPLYTOUCH;Initial Catalog=simplyTouch;Persist Security Info=True;User ID=sa;Password=x"
+
+    Private ReadOnly random As New Random()
+
+    Public Sub UseDatabase()
+        Common.Constants.dbConnectionString = ConnectionString
+    End Sub
+
+    ' Runs one statement with @p0, @p1 ... and returns the first column of its first row.
+    Public Function Sql(ByVal statement As String, ParamArray values() As Object) As Object
+        Using connection As New SqlConnection(ConnectionString)
+            Dim command As New SqlCommand(statement, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            connection.Open()
+            Return command.ExecuteScalar()
+        End Using
+    End Function
+
+    ' A number no row of the table's column holds yet, so reruns on one database don't clash.
+    Public Function Unique(ByVal table As String, ByVal column As String) As Integer
+        Dim value As Integer
+        Do
+            value = random.Next(100000000, 999999999)
+        Loop While CInt(Sql("select count(*) from " & table & " where " & column & " = @p0", value)) > 0
+        Return value
+    End Function
+
+End Module
+
+Public Module Ui
+
+    Private uiThread As Thread
+    Private host As Form
+    Private ReadOnly answers As New List(Of Func(Of Form, Boolean))
+    ' The modal dialogs no test answered, closed so the run goes on: "type: text".
+    Public ReadOnly Unanswered As New List(Of String)
+
+    ' Runs the action on the UI thread and waits for it.
+    Public Sub Run(ByVal action As Action)
+        If uiThread Is Nothing Then start()
+        Dim failure As Exception = Nothing
+        host.Invoke(New Action(Sub()
+                                   Try
+                                       action()
+                                   Catch ex As Exception
+                                       failure = ex
+                                   End Try
+                               End Sub))
+        If failure IsNot Nothing Then Throw New Exception("On the UI thread: " & failure.Message, failure)
+    End Sub
+
+    Public Function Run(Of T)(ByVal read As Func(Of T)) As T
+        Dim result As T
+        Run(Sub() result = read())
+        Return result
+    End Function
+
+    ' The next time a dialog of type T is shown modally, respond is called with it (on the UI
+    ' thread); respond closes it, e.g. by a button's PerformClick.
+    Public Sub Answer(Of T As Form)(ByVal respond As Action(Of T))
+        SyncLock answers
+            answers.Add(Function(f As Form)
+                            If TypeOf f Is T Then
+                                respond(DirectCast(f, T))
+                                Return True
+                            End If
+                            Return False
+                        End Function)
+        End SyncLock
+    End Sub
+
+    ' Waits (pumping the UI thread) until the condition holds, at most the given seconds.
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim deadline = DateTime.Now.AddSeconds(seconds)
+        While DateTime.Now < deadline
+            If Run(Function() condition()) Then Return True
+            Thread.Sleep(100)
+        End While
+        Return False
+    End Function
+
+    Private Sub start()
+        Dim ready As New ManualResetEvent(False)
+        uiThread = New Thread(Sub()
+                                  host = New Form With {.ShowInTaskbar = False}
+                                  Dim handle = host.Handle
+                                  Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
+                                  AddHandler timer.Tick, AddressOf answerDialogs
+                                  timer.Start()
+                                  ready.Set()
+                                  Application.Run()
+                              End Sub)
+        uiThread.IsBackground = True
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private ReadOnly seen As New Dictionary(Of Form, DateTime)
+
+    Private Sub answerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not (f.Visible AndAlso f.Modal) Then Continue For
+            Dim answer As Func(Of Form, Boolean) = Nothing
+            SyncLock answers
+                answer = answers.FirstOrDefault(Function(a) a(f))
+                If answer IsNot Nothing Then answers.Remove(answer)
+            End SyncLock
+            If answer IsNot Nothing Then Exit Sub
+            If Not seen.ContainsKey(f) Then seen(f) = DateTime.Now
+            If DateTime.Now - seen(f) > TimeSpan.FromSeconds(2) Then
+                seen.Remove(f)
+                Unanswered.Add(f.GetType().Name & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Where(Function(c) TypeOf c Is Label).Select(Function(c) c.Text)))
+                f.Close()
+            End If
+            Exit Sub
+        Next
+    End Sub
+
+End Module
