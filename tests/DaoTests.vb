@@ -1,42 +1,20 @@
-Imports System.Data.SqlClient
-
-' Staff, till report and options DAOs against the SQL Server stand-in on 127.0.0.1,1433.
+' Staff, till report and options DAOs against the SQL Server stand-in (TestSupport).
 ' Each test inserts its own rows with unique values, so reruns on the same database don't clash.
 Public Class DaoTests
 
-    Const connectionString As String = "Data Source=127.0.0.1,1433;Initial Catalog=simplyTouch;Persist Security Info=True;User ID=sa;Password=x"
     Shared ReadOnly rnd As New Random()
 
     Public Sub New()
-        Common.Constants.dbConnectionString = connectionString
+        TestSupport.UseDatabase()
     End Sub
 
-    Private Function runScalar(ByVal sql As String, ParamArray values() As Object) As Object
-        Using connection As New SqlConnection(connectionString)
-            Dim command As New SqlCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            connection.Open()
-            Return command.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Function newPin() As Integer
-        Dim pin As Integer
-        Do
-            pin = rnd.Next(100000000, 999999999)
-        Loop While CInt(runScalar("select count(*) from staff where t_pass = @p0", pin)) > 0
-        Return pin
-    End Function
-
     Private Function addStaff(ByVal name As String, ByVal pin As Integer) As Integer
-        Return CInt(runScalar("insert into staff (t_name, t_pass, t_admin, t_show) values (@p0, @p1, 1, 1); select scope_identity() as ID;", name, pin))
+        Return CInt(TestSupport.Sql("insert into staff (t_name, t_pass, t_admin, t_show) values (@p0, @p1, 1, 1); select scope_identity() as ID;", name, pin))
     End Function
 
     <Fact>
     Public Sub StaffLogin_RightPinFindsStaff_WrongPinGivesZero()
-        Dim pin As Integer = newPin()
+        Dim pin As Integer = TestSupport.Unique("staff", "t_pass")
         Dim name As String = "login" & pin
         Dim staffID As Integer = addStaff(name, pin)
         Dim dao As New DAO.Staff.staffDAOImpl
@@ -45,14 +23,14 @@ Public Class DaoTests
         Assert.Equal(staffID, found.t_staffIDProperty)
         Assert.Equal(name, found.t_nameProperty)
         Assert.Equal(1, found.t_adminProperty)
-        Assert.Equal(0, dao.staffLogin(newPin()).t_staffIDProperty)
+        Assert.Equal(0, dao.staffLogin(TestSupport.Unique("staff", "t_pass")).t_staffIDProperty)
         Assert.Equal(staffID, dao.getStaffID(name))
         Assert.Equal(9, dao.getStaffDefaultPage(staffID).Count)
     End Sub
 
     <Fact>
     Public Sub ClockIn_ThenClockOut()
-        Dim pin As Integer = newPin()
+        Dim pin As Integer = TestSupport.Unique("staff", "t_pass")
         Dim staffID As Integer = addStaff("clock" & pin, pin)
         Dim dao As New DAO.Staff.staffDAOImpl
         Assert.Equal(0, dao.checkClock(staffID))
@@ -68,11 +46,11 @@ Public Class DaoTests
     <Fact>
     Public Sub TillReport_SumsByPaymentType()
         Dim tag As String = rnd.Next(100000000, 999999999).ToString()
-        Dim lastPaymentID As Integer = CInt(runScalar("select isnull(max(ID), 0) as ID from payments"))
+        Dim lastPaymentID As Integer = CInt(TestSupport.Sql("select isnull(max(ID), 0) as ID from payments"))
         Dim insertPayment As String = "insert into payments (t_orderID, t_paymentMethod, t_paid, t_date) values (0, @p0, @p1, {fn now()})"
-        runScalar(insertPayment, "Cash" & tag, 10.0)
-        runScalar(insertPayment, "Cash" & tag, 5.5)
-        runScalar(insertPayment, "EFTPOS" & tag, 20.25)
+        TestSupport.Sql(insertPayment, "Cash" & tag, 10.0)
+        TestSupport.Sql(insertPayment, "Cash" & tag, 5.5)
+        TestSupport.Sql(insertPayment, "EFTPOS" & tag, 20.25)
 
         Dim rows = New DAO.Printing.printDAOImpl().printTillReport(0, "", 0, lastPaymentID)
         Dim cash = rows.Single(Function(r) r.PaymentTypeProperty = "Cash" & tag)

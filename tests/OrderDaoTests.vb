@@ -1,12 +1,11 @@
-' orderDAOImpl against the SQL Server stand-in on 127.0.0.1,1433. Each test uses its own table
+' orderDAOImpl against the SQL Server stand-in (TestSupport). Each test uses its own table
 ' label or customer name; takeaway orders it opens are deleted (hidden) again at the end.
 Public Class OrderDaoTests
 
-    Const connectionString As String = "Data Source=127.0.0.1,1433;Initial Catalog=simplyTouch;Persist Security Info=True;User ID=sa;Password=x"
     Shared ReadOnly rnd As New Random()
 
     Public Sub New()
-        Common.Constants.dbConnectionString = connectionString
+        TestSupport.UseDatabase()
     End Sub
 
     Private Function newOrder(ByVal dao As DAO.Order.orderDAOImpl, ByVal label As String, ByVal customer As String, ByVal total As Double) As Integer

@@ -476,6 +476,8 @@ Public Class Session
                     If Wd(t(p)) <> "" Then t(p) = "'" & Wd(t(p)) & "'"
                 Case "substring"
                     t(i) = "substr"
+                Case "nchar"
+                    t(i) = "char"
             End Select
         Next
         ' TOP n -> LIMIT n at the end of that SELECT
@@ -513,7 +515,7 @@ Public Class Session
                      End While
                      Dim f = Wd(t(Math.Max(0, Pv(t, o))))
                      If f = "cast" Then Return t(Pv(t, j)) = "TEXT"
-                     If {"substr", "upper", "lower", "ltrim", "rtrim", "trim", "replace"}.Contains(f) Then Return True
+                     If {"substr", "upper", "lower", "ltrim", "rtrim", "trim", "replace", "char"}.Contains(f) Then Return True
                      Return (f = "" OrElse f = "coalesce") AndAlso isText(Pv(t, j))
                  End Function
         For i = 0 To t.Count - 1

@@ -175,7 +175,11 @@ Public Class reservationDAOImpl
                 theDTO.t_tableProperty = DBReader("tableName")
                 theDTO.t_phoneProperty = DBReader("t_contact")
                 theDTO.t_bookingIDProperty = DBReader("ID")
-                If DBReader("t_8") = 1 Then
+                If DBReader("t_7") = 1 Then
+                    theDTO.t_startingProperty = 700
+                ElseIf DBReader("t_7_half") = 1 Then
+                    theDTO.t_startingProperty = 750
+                ElseIf DBReader("t_8") = 1 Then
                     theDTO.t_startingProperty = 800
                 ElseIf DBReader("t_8_half") = 1 Then
                     theDTO.t_startingProperty = 850
