@@ -50,13 +50,17 @@ Public Module Ui
     Public Sub Run(ByVal action As Action)
         If uiThread Is Nothing Then start()
         Dim failure As Exception = Nothing
-        host.Invoke(New Action(Sub()
+        ' Without the test thread's execution context, so what the action sets on the UI thread
+        ' (the culture frmMain_Load sets) stays, as it does in the program.
+        Using ExecutionContext.SuppressFlow()
+            host.Invoke(New Action(Sub()
                                    Try
                                        action()
                                    Catch ex As Exception
                                        failure = ex
                                    End Try
                                End Sub))
+        End Using
         If failure IsNot Nothing Then Throw New Exception("On the UI thread: " & failure.Message, failure)
     End Sub
 
@@ -126,6 +130,72 @@ Public Module Ui
             End If
             Exit Sub
         Next
+    End Sub
+
+End Module
+
+' The program started as My.Application starts it: frmStartup on the UI thread, with the settings
+' key (in the run's own registry, MONO_REGISTRY_PATH) pointing at the stand-in.
+Public Module TheProgram
+
+    Private started As Boolean
+
+    ' The program's default form instances (My.Forms), which its forms use among themselves.
+    Friend ReadOnly Property Forms As Global.jalraTix.My.MyProject.MyForms
+        Get
+            Return Global.jalraTix.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public ReadOnly Property Main As frmMain
+        Get
+            Return Forms.frmMain
+        End Get
+    End Property
+
+    ' The values the program's first run writes, with serverIP at the stand-in.
+    Public Sub WriteSettings(Optional ByVal exePath As String = "wilplda.dll", Optional ByVal localDate As Object = Nothing)
+        Dim key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\POS Inc.")
+        For Each pair In {"cashDrawer=Main Till", "display=1", "interval=300", "isHoliday=0", "isHolidayBy=1", "isMobile=0", "isSQL=1",
+                          "isStep1=1", "isStep2=1", "isStep3=1", "isStep4=1", "iSync=0", "onlineID=5000", "reIns=0", "report=54321",
+                          "storeID=0", "tillFloat=0", "printer1=", "printer2=", "printer3=", "printerA=", "printerB=", "printerC=",
+                          "printerD=", "printerE="}
+            key.SetValue(pair.Split("="c)(0), pair.Split("="c)(1))
+        Next
+        key.SetValue("exe_path", exePath)
+        key.SetValue("local_date", If(localDate, Now))
+        key.SetValue("lastOrder", Format(Now, "dd MMM, yyyy"))
+        key.SetValue("serverIP", "127.0.0.1," & TestSupport.Port)
+        key.Close()
+    End Sub
+
+    ' Starts the program once and waits for the PIN panel.
+    Public Sub Start()
+        If started Then Return
+        If Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH") Is Nothing Then
+            Throw New InvalidOperationException("Set MONO_REGISTRY_PATH to a folder of the run's own (as .ci/run does).")
+        End If
+        WriteSettings()
+        Ui.Run(Sub() Forms.frmStartup.Show())
+        Assert.True(Ui.WaitFor(Function() Main.Visible AndAlso Main.xPanel_LoginFirst.Location.X < 5000 AndAlso Not Forms.frmStartup.Visible), "the PIN panel did not come up")
+        started = True
+    End Sub
+
+    ' A staff member with a PIN no other holds; returns the PIN.
+    Public Function AddStaff(Optional ByVal admin As Integer = 1) As Integer
+        Dim pin As Integer = TestSupport.Unique("staff", "t_pass")
+        TestSupport.Sql("insert into staff (t_name, t_pass, t_admin, t_show) values (@p0, @p1, @p2, 1)", "Staff " & pin, pin, admin)
+        Return pin
+    End Function
+
+    ' Types the PIN on the keypad of the PIN panel and presses Login.
+    Public Sub LogIn(ByVal pin As Integer)
+        Ui.Run(Sub()
+                   For Each digit As Char In pin.ToString()
+                       DirectCast(Main.xPanel_LoginFirst.Controls.Find("btn_" & digit & "_Login_New", True)(0), Button).PerformClick()
+                   Next
+                   Main.btnLogin_Login_New.PerformClick()
+               End Sub)
     End Sub
 
 End Module
