@@ -26,6 +26,25 @@ Public Class frmFloorReservation
         If slot Mod 2 = 1 Then slotColumn &= "_half"
     End Function
 
+    ''' <summary>
+    ''' The slot columns of a booking from slot first for duration hours, up to 23:30.
+    ''' </summary>
+    Shared Function slotColumns(ByVal first As Integer, ByVal duration As Double) As List(Of String)
+        slotColumns = New List(Of String)
+        For slot As Integer = first To Math.Min(33, first + CInt(duration * 2) - 1)
+            slotColumns.Add(slotColumn(slot))
+        Next
+    End Function
+
+    ' The slot columns are fixed names from slotColumn and the values are numbers.
+    Shared Function timeSQL(ByVal bookingID As Integer, ByVal columns As List(Of String)) As String
+        Return "insert into reservationTime (reservationID, " & String.Join(", ", columns) & ") values (" & bookingID & String.Concat(Enumerable.Repeat(", 1", columns.Count)) & ")"
+    End Function
+
+    Shared Function whereBooked(ByVal columns As List(Of String)) As String
+        Return " where " & String.Join(" = 1 or ", columns) & " = 1"
+    End Function
+
     Private Sub frmFloorReservation_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If cboTable.Items.Count = 0 Then
             For i As Integer = 1 To 50
@@ -81,13 +100,10 @@ Public Class frmFloorReservation
         Dim tableID As Integer = cboTable.SelectedIndex + 1
         Dim theDate As Date = dtDate.Value.Date
         Dim duration As Double = Val(cboDuration.Text)
-        Dim columns As New List(Of String)
-        For slot As Integer = cboTime.SelectedIndex To Math.Min(33, cboTime.SelectedIndex + CInt(duration * 2) - 1)
-            columns.Add(slotColumn(slot))
-        Next
+        Dim columns As List(Of String) = slotColumns(cboTime.SelectedIndex, duration)
 
         Dim dao As New reservationDAOImpl
-        If dao.isAvailable(theDate.Year, theDate.Month, theDate.Day, tableID, " where " & String.Join(" = 1 or ", columns) & " = 1") = 1 Then
+        If dao.isAvailable(theDate.Year, theDate.Month, theDate.Day, tableID, whereBooked(columns)) = 1 Then
             frmInformation.lblInformation.Text = "Table " & cboTable.Text & " is already booked at this time!"
             frmInformation.ShowDialog()
             Exit Sub
@@ -112,13 +128,7 @@ Public Class frmFloorReservation
             contact.t_emailProperty = custEmail
             contact.t_coversProperty = CStr(CInt(Val(t_covers.Text)))
             dao.addReservationContact(contact)
-
-            ' The slot columns are fixed names from slotColumn and the values are numbers.
-            Dim ones As String = ""
-            For i As Integer = 1 To columns.Count
-                ones &= ", 1"
-            Next
-            dao.addReservationTime("insert into reservationTime (reservationID, " & String.Join(", ", columns) & ") values (" & bookingID & ones & ")")
+            dao.addReservationTime(timeSQL(bookingID, columns))
         End If
 
         Me.Close()

@@ -31,6 +31,8 @@ Partial Class frmUpdateReservation
         Me.t_covers = New System.Windows.Forms.TextBox()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.t_notes = New System.Windows.Forms.TextBox()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.cboTime = New System.Windows.Forms.ComboBox()
         Me.btnSave = New System.Windows.Forms.Button()
         Me.btnSeated = New System.Windows.Forms.Button()
         Me.btnCancelBooking = New System.Windows.Forms.Button()
@@ -145,9 +147,25 @@ Partial Class frmUpdateReservation
         Me.t_notes.Size = New System.Drawing.Size(300, 70)
         Me.t_notes.TabIndex = 13
         '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(20, 375)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(110, 28)
+        Me.Label8.TabIndex = 18
+        Me.Label8.Text = "Time:"
+        '
+        'cboTime
+        '
+        Me.cboTime.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboTime.Location = New System.Drawing.Point(140, 372)
+        Me.cboTime.Name = "cboTime"
+        Me.cboTime.Size = New System.Drawing.Size(300, 33)
+        Me.cboTime.TabIndex = 19
+        '
         'btnSave
         '
-        Me.btnSave.Location = New System.Drawing.Point(20, 375)
+        Me.btnSave.Location = New System.Drawing.Point(20, 420)
         Me.btnSave.Name = "btnSave"
         Me.btnSave.Size = New System.Drawing.Size(205, 55)
         Me.btnSave.TabIndex = 14
@@ -155,7 +173,7 @@ Partial Class frmUpdateReservation
         '
         'btnSeated
         '
-        Me.btnSeated.Location = New System.Drawing.Point(235, 375)
+        Me.btnSeated.Location = New System.Drawing.Point(235, 420)
         Me.btnSeated.Name = "btnSeated"
         Me.btnSeated.Size = New System.Drawing.Size(205, 55)
         Me.btnSeated.TabIndex = 15
@@ -163,7 +181,7 @@ Partial Class frmUpdateReservation
         '
         'btnCancelBooking
         '
-        Me.btnCancelBooking.Location = New System.Drawing.Point(20, 440)
+        Me.btnCancelBooking.Location = New System.Drawing.Point(20, 485)
         Me.btnCancelBooking.Name = "btnCancelBooking"
         Me.btnCancelBooking.Size = New System.Drawing.Size(205, 55)
         Me.btnCancelBooking.TabIndex = 16
@@ -171,7 +189,7 @@ Partial Class frmUpdateReservation
         '
         'btnClose
         '
-        Me.btnClose.Location = New System.Drawing.Point(235, 440)
+        Me.btnClose.Location = New System.Drawing.Point(235, 485)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(205, 55)
         Me.btnClose.TabIndex = 17
@@ -185,6 +203,8 @@ Partial Class frmUpdateReservation
         Me.Controls.Add(Me.btnCancelBooking)
         Me.Controls.Add(Me.btnSeated)
         Me.Controls.Add(Me.btnSave)
+        Me.Controls.Add(Me.cboTime)
+        Me.Controls.Add(Me.Label8)
         Me.Controls.Add(Me.t_notes)
         Me.Controls.Add(Me.Label7)
         Me.Controls.Add(Me.t_covers)
@@ -225,6 +245,8 @@ Partial Class frmUpdateReservation
     Friend WithEvents t_covers As System.Windows.Forms.TextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents t_notes As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cboTime As System.Windows.Forms.ComboBox
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnSeated As System.Windows.Forms.Button
     Friend WithEvents btnCancelBooking As System.Windows.Forms.Button

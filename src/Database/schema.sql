@@ -126,3 +126,6 @@ CREATE TABLE tapDetails (ID int IDENTITY(1,1) PRIMARY KEY, t_tableNumber int, t_
 -- t_itemID is orderItems.ID; t_paidBy 0 Cash, 1 VISA, 2 MasterCard, 3 Amex, 4 Eftpos
 CREATE TABLE partialPays (ID int IDENTITY(1,1) PRIMARY KEY, t_itemID int, t_paidBy int, t_date datetime);
 CREATE TABLE deleteLogs (ID int IDENTITY(1,1) PRIMARY KEY, t_orderID int, t_reason nvarchar(max), t_date datetime);
+
+-- Reservations: a tableRename row for each floor table 1-50, named by its number (getReservations joins it)
+INSERT INTO tableRename (tableNumber, tableName) VALUES (1, N'1'), (2, N'2'), (3, N'3'), (4, N'4'), (5, N'5'), (6, N'6'), (7, N'7'), (8, N'8'), (9, N'9'), (10, N'10'), (11, N'11'), (12, N'12'), (13, N'13'), (14, N'14'), (15, N'15'), (16, N'16'), (17, N'17'), (18, N'18'), (19, N'19'), (20, N'20'), (21, N'21'), (22, N'22'), (23, N'23'), (24, N'24'), (25, N'25'), (26, N'26'), (27, N'27'), (28, N'28'), (29, N'29'), (30, N'30'), (31, N'31'), (32, N'32'), (33, N'33'), (34, N'34'), (35, N'35'), (36, N'36'), (37, N'37'), (38, N'38'), (39, N'39'), (40, N'40'), (41, N'41'), (42, N'42'), (43, N'43'), (44, N'44'), (45, N'45'), (46, N'46'), (47, N'47'), (48, N'48'), (49, N'49'), (50, N'50');

@@ -1,0 +1,140 @@
+' The ordering jobs on a takeaway: product buttons fed by the cache loads, the pizza builder, the
+' MISC. price, sub-products, usuals, appending to an open takeaway and the change after a cash sale.
+Public Class OrderingTests
+
+    Public Sub New()
+        TheProgram.Start()
+    End Sub
+
+    ' A shown product (price incl. tax) in a category of its own; returns its ID.
+    Private Shared Function AddProduct(ByVal name As String, ByVal price As Double, Optional ByVal category As String = Nothing, Optional ByVal line1 As String = "", Optional ByVal isPizza As Integer = 0) As Integer
+        If category Is Nothing Then category = "Cat " & TestSupport.Unique("products", "t_productID")
+        Return CInt(TestSupport.Sql("insert into products (t_product, t_line1, t_line2, t_category, t_barcode, t_IncTax_s, t_ExTax_s, t_Tax_s, t_IncTax_h, t_IncTax_hh, t_stock, t_ignoreStock, t_popupID, isPizza, t_show, t_picture, t_itemCategory) " &
+                                    "values (@p0, @p1, '', @p2, '', @p3, @p3, 0, @p3, @p3, 100, 1, 0, @p4, 1, '', 1); select scope_identity()", name, line1, category, price, isPizza))
+    End Function
+
+    ' Puts the product on the first button of the first category, reloads the cache as the login
+    ' does, starts a takeaway with an empty cart and presses the button.
+    Private Shared Sub PressProduct(ByVal productID As Integer)
+        If CInt(TestSupport.Sql("select count(*) from quickCategories")) = 0 Then TestSupport.Sql("insert into quickCategories (category, t_show) values ('Food', 1)")
+        If CInt(TestSupport.Sql("select count(*) from quickProducts")) = 0 Then TestSupport.Sql("insert into quickProducts (productID_1) values (0)")
+        TestSupport.Sql("update quickCategories set t_show = 1 where ID = (select min(ID) from quickCategories)")
+        TestSupport.Sql("update quickProducts set productID_1 = @p0, description_1 = 'Test', t_show_1 = 1 where ID = (select min(ID) from quickProducts)", productID)
+        StartTakeaway()
+        Ui.Run(Sub()
+                   Dim cache As New DAO.Cache.cacheDAOImpl
+                   cache.doProducts()
+                   cache.doQuickCategory()
+                   cache.doQuickProduct()
+                   cache.doPizza()
+                   TheProgram.Main.btn_left_cat_1.PerformClick()
+                   TheProgram.Main.btn_pro_1.Focus()
+                   TheProgram.Main.btn_pro_1.PerformClick()
+               End Sub)
+    End Sub
+
+    ' Logs in if the PIN panel shows, and opens a new takeaway with an empty cart.
+    Private Shared Sub StartTakeaway()
+        If Ui.Run(Function() TheProgram.Main.xPanel_LoginFirst.Location.X < 5000) Then
+            TheProgram.LogIn(TheProgram.AddStaff())
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor did not come up")
+        End If
+        Ui.Run(Sub()
+                   If TheProgram.Main.xPanel_Floor.Location.X < 5000 Then
+                       TheProgram.Main.btnGetTakeaway.PerformClick()
+                   Else
+                       TheProgram.Main.btnClearSale.PerformClick()
+                   End If
+               End Sub)
+        Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Main.Location.X < 5000), "the order screen did not come up")
+        Assert.Equal(0, Ui.Run(Function() frmMain.cartDTO.Count))
+    End Sub
+
+    Private Shared Function CartLine(ByVal productID As Integer) As DTO.Product.cartDTO
+        Return Ui.Run(Function() frmMain.cartDTO.LastOrDefault(Function(c) c.t_productIDProperty = productID))
+    End Function
+
+    <Fact>
+    Public Sub APizzaWithASizeAndTwoToppingsLandsInTheCartAtItsPrice()
+        Dim pizza = AddProduct("Pizza " & TestSupport.Unique("products", "t_productID"), 12.0, isPizza:=1)
+        TestSupport.Sql("insert into pizzaSize (productID, t_item, t_itemCost) values (@p0, 'REGULAR', 0), (@p0, 'LARGE', 4)", pizza)
+        TestSupport.Sql("insert into pizzaAdditional (productID, t_item, t_itemCost) values (@p0, 'Olives', 1.5), (@p0, 'Ham', 2), (@p0, 'Egg', 1)", pizza)
+        Ui.Answer(Of frmCustomizePizza)(Sub(f)
+                                            f.lstSize.SelectedIndex = 1
+                                            f.chkAdditional.SetItemChecked(0, True)
+                                            f.chkAdditional.SetItemChecked(1, True)
+                                            f.btnOK.PerformClick()
+                                        End Sub)
+        PressProduct(pizza)
+
+        Assert.True(Ui.WaitFor(Function() CartLine(pizza) IsNot Nothing AndAlso CartLine(pizza).t_productProperty.Contains("(+) Ham")), "no built pizza in the cart: " & String.Join(", ", Ui.Unanswered))
+        Dim line = CartLine(pizza)
+        Assert.Equal(19.5, line.t_sellingPriceProperty, 2)
+        Assert.Contains("** LARGE | ", line.t_productProperty)
+        Assert.Contains("(+) Olives", line.t_productProperty)
+        Assert.Equal(1, Ui.Run(Function() frmMain.cartDTO.Count))
+        Assert.Equal(19.5, Ui.Run(Function() frmMain.orderTotal), 2)
+    End Sub
+
+    <Fact>
+    Public Sub AMiscItemTakesTheTypedPrice()
+        Dim misc = AddProduct("MISC.", 0)
+        Ui.Answer(Of frmMisc)(Sub(f)
+                                  For Each key In {"1", "2", ".", "5", "."}
+                                      DirectCast(f.pnlKeys.Controls("btn_" & key), Button).PerformClick()
+                                  Next
+                                  f.btnOK.PerformClick()
+                              End Sub)
+        PressProduct(misc)
+
+        Assert.True(Ui.WaitFor(Function() CartLine(misc) IsNot Nothing), "no MISC. line: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(12.5, frmMain.miscPrice, 2)
+        Assert.Equal(12.5, CartLine(misc).t_sellingPriceProperty, 2)
+    End Sub
+
+    <Fact>
+    Public Sub ASubProductVariantIsAdded()
+        Dim name = "Coffee " & TestSupport.Unique("products", "t_productID")
+        Dim small = AddProduct(name, 3.5, "Drinks " & name, "Small")
+        Dim large = AddProduct(name, 4.8, "Drinks " & name, "Large")
+        Ui.Answer(Of frmSelectSubProduct)(Sub(f) DirectCast(f.pnlList.Controls("btnSub_" & large), Button).PerformClick())
+        PressProduct(small)
+
+        Assert.True(Ui.WaitFor(Function() CartLine(large) IsNot Nothing), "the large variant is not in the cart: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(4.8, CartLine(large).t_sellingPriceProperty, 2)
+        Assert.Null(CartLine(small))
+    End Sub
+
+    <Fact>
+    Public Sub TheCartIsAppendedToAnOpenTakeaway()
+        Dim open = CInt(TestSupport.Sql("insert into orders (t_date, t_orderNotes, t_orderTotal, t_gst, t_discount, t_show) values (getdate(), 'TAKEAWAY: 77', 10, 0, 0, 1); select scope_identity()"))
+        Dim chips = AddProduct("Chips " & open, 6.0)
+        PressProduct(chips)
+        Assert.True(Ui.WaitFor(Function() CartLine(chips) IsNot Nothing))
+        Ui.Answer(Of frmAppendTakeaway)(Sub(f) DirectCast(f.pnlList.Controls("btnOrder_" & open), Button).PerformClick())
+        Ui.Run(Sub() TheProgram.Main.btnAppendTakeaway.PerformClick())
+
+        Assert.True(Ui.WaitFor(Function() CInt(TestSupport.Sql("select count(*) from orderItems where t_orderID = @p0 and t_productID = @p1", open, chips)) = 1), "no item appended: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(16.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderID = @p0", open)), 2)
+    End Sub
+
+    <Fact>
+    Public Sub TheChangeAfterACashSaleIsTenderedMinusTotal()
+        Dim burger = AddProduct("Burger " & TestSupport.Unique("products", "t_productID"), 7.5)
+        PressProduct(burger)
+        Assert.True(Ui.WaitFor(Function() CartLine(burger) IsNot Nothing))
+        Dim change As String = Nothing
+        Ui.Answer(Of frmChangeSimple)(Sub(f)
+                                          change = f.lblChange.Text
+                                          f.btnNo.PerformClick()
+                                      End Sub)
+        Ui.Run(Sub()
+                   TheProgram.Main.btn_show_pay.PerformClick()
+                   TheProgram.Main.btn20Dollars.PerformClick()
+               End Sub)
+
+        Assert.True(Ui.WaitFor(Function() change IsNot Nothing), "no change shown: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(12.5, Double.Parse(change, Globalization.NumberStyles.Currency), 2)
+    End Sub
+
+End Class
