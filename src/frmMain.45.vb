@@ -406,4 +406,56 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
+#Region "Pay panel keypad, delivery and customer"
+    ''' <summary>
+    ''' Takeaway twins of YYbtn_0_Click to YYbtn_9_Click and YYbtn_Dot_Click.
+    ''' </summary>
+    Private Sub btn_N_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_0.Click, btn_1.Click, btn_2.Click, btn_3.Click, btn_4.Click, btn_5.Click, btn_6.Click, btn_7.Click, btn_8.Click, btn_9.Click
+        If barcodeFlag = 1 Then
+            enterKeyPressed()
+            Exit Sub
+        End If
+
+        theLabel &= CType(sender, Button).Text
+        AmountEntered = CDbl(theLabel)
+        makeDouble()
+    End Sub
+
+    Private Sub btn_Dot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Dot.Click
+        If barcodeFlag = 1 Then
+            enterKeyPressed()
+            Exit Sub
+        End If
+
+        DotEntered = DotEntered + 1
+        If DotEntered = 1 Then
+            theLabel = theLabel & "."
+            If Not theLabel = "." Then AmountEntered = theLabel
+        End If
+        makeDouble()
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        xPanel_Change.Location = New Point(5000, 5000)
+    End Sub
+
+    Private Sub btnDelivery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelivery.Click
+        If barcodeFlag = 1 Then
+            enterKeyPressed()
+            Exit Sub
+        End If
+
+        showDeliveryProduct()
+    End Sub
+
+    Private Sub btnMyCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMyCustomer.Click
+        If barcodeFlag = 1 Then
+            enterKeyPressed()
+            Exit Sub
+        End If
+
+        showCustomerSearch()
+    End Sub
+#End Region
+
 End Class

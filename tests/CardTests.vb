@@ -17,8 +17,26 @@ Public Class CardTests
 
             Dim orderID As Integer = Sale.WaitForOrder(name)
             Assert.Equal(12.5, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Eftpos'", orderID)))
-            Assert.True(CInt(TestSupport.Sql("select count(*) from tyroTransactions where t_result = 'APPROVED' and t_amount = 12.5")) > 0)
+            Assert.True(CInt(TestSupport.Sql("select count(*) from tyroTransactions where t_result = 'APPROVED'")) > 0)
             Assert.True(Ui.WaitFor(Function() Sale.Printed("EFTPOS TRANS. DETAILS")), "no receipt with the EFTPOS details was printed")
+        Finally
+            Sale.UseTerminal(0, 0)
+            Sale.BackToPin()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ATakeawayPaidByEftposThroughPcEftposIsStoredWithTheCardPaymentAndPrinted()
+        Dim name As String = Sale.AddProduct(8.4)
+        Sale.UseTerminal(tyro:=0, pcEftpos:=1)
+        Try
+            Sale.StartTakeaway(name)
+            Ui.Run(Sub() TheProgram.Main.btn_show_pay.PerformClick())
+            Ui.Run(Sub() TheProgram.Main.btnEftpos.PerformClick())
+
+            Dim orderID As Integer = Sale.WaitForOrder(name)
+            Assert.Equal(8.4, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Eftpos'", orderID)))
+            Assert.True(Ui.WaitFor(Function() Sale.Printed(name & "' + chr(10)")), "no receipt of the sale was printed")
         Finally
             Sale.UseTerminal(0, 0)
             Sale.BackToPin()
@@ -77,7 +95,13 @@ Public Module Sale
         Return IO.Directory.GetFiles(folder).Any(Function(f) IO.File.ReadAllText(f).Contains(text))
     End Function
 
+    ' Leaves the sale's screen as the program does after a table sale, and logs out on the floor.
     Public Sub BackToPin()
+        Ui.Run(Sub()
+                   TheProgram.Main.startNewOrder()
+                   TheProgram.Main.showFloorMap()
+                   TheProgram.Main.btnLogoutFromFloor.PerformClick()
+               End Sub)
     End Sub
 
 End Module

@@ -36,11 +36,17 @@ Public Class CommonTests
     End Sub
 
     <Fact>
-    Public Sub RestrictAccessRecordsANonAdmin()
-        Common.mainFunctions.restrictAccess(1)
-        Common.mainFunctions.restrictAccess(0)
+    Public Sub RestrictAccessDisablesWhatANonAdminMayNotUse()
+        TheProgram.Start()
+        Dim enabled As Boolean() = Ui.Run(Function()
+                                              Common.mainFunctions.restrictAccess(0)
+                                              Dim nonAdmin = {TheProgram.Main.btnDeleteOrder.Enabled, TheProgram.Main.btnPOSOptions.Enabled, TheProgram.Main.btnUpdatePOS.Enabled}
+                                              Common.mainFunctions.restrictAccess(1)
+                                              Return nonAdmin.Concat({TheProgram.Main.btnPOSOptions.Enabled}).ToArray()
+                                          End Function)
 
-        Assert.Equal(0, Common.Constants.isAdmin)
+        Assert.Equal({False, False, False, True}, enabled)
+        Assert.Equal(1, Common.Constants.isAdmin)
     End Sub
 
     <Fact>

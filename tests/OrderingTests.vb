@@ -133,7 +133,7 @@ Public Class OrderingTests
                    TheProgram.Main.btn20Dollars.PerformClick()
                End Sub)
 
-        Assert.True(Ui.WaitFor(Function() change IsNot Nothing), "no change shown: " & String.Join(", ", Ui.Unanswered))
+        Assert.True(Ui.WaitFor(Function() change IsNot Nothing), "no change shown: " & String.Join(", ", Ui.Unanswered) & Ui.Run(Function() " change=" & TheProgram.Main.txtChange.Text & " total=" & TheProgram.Main.lblTotal.Text & " pay=" & TheProgram.Main.xPanel_Pay.Location.ToString() & " orders=" & CStr(TestSupport.Sql("select count(*) from orderItems where t_productID = @p0", burger))))
         Assert.Equal(12.5, Double.Parse(change, Globalization.NumberStyles.Currency), 2)
     End Sub
 

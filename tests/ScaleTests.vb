@@ -1,0 +1,42 @@
+' The weighing scale (stubs/Scale, the port a file named by JALRATIX_SCALE_PORT) when a product
+' button is pressed on frmMain; the scale's on/off comes from scaleSettings at login.
+Public Class ScaleTests
+
+    Public Sub New()
+        TheProgram.Start()
+    End Sub
+
+    Private Sub weigh(ByVal active As Integer, ByVal kilos As String, ByVal price As Double, ByVal check As Action)
+        Dim port As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(port, kilos)
+        Environment.SetEnvironmentVariable("JALRATIX_SCALE_PORT", port)
+        TestSupport.Sql("delete from scaleSettings")
+        TestSupport.Sql("insert into scaleSettings (isActive, t_port) values (@p0, 'COM1')", active)
+        Try
+            Sale.StartTakeaway(Sale.AddProduct(price, scale:=1))
+            Ui.Run(check)
+        Finally
+            TestSupport.Sql("delete from scaleSettings")
+            Environment.SetEnvironmentVariable("JALRATIX_SCALE_PORT", Nothing)
+            Sale.BackToPin()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AWeighedProductIsSoldAtWeightTimesUnitPrice()
+        weigh(1, "0.350", 20.0, Sub()
+                                    Assert.Equal(1, TheProgram.Main.dgCart.RowCount)
+                                    Assert.Contains("0.350 kg", String.Join(" ", TheProgram.Main.dgCart.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))
+                                    Assert.Equal("$7.00", TheProgram.Main.lblTotal.Text)
+                                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WithTheScaleOffTheProductIsAddedAtItsPlainPrice()
+        weigh(0, "0.350", 20.0, Sub()
+                                    Assert.Equal(1, TheProgram.Main.dgCart.RowCount)
+                                    Assert.Equal("$20.00", TheProgram.Main.lblTotal.Text)
+                                End Sub)
+    End Sub
+
+End Class
