@@ -113,23 +113,27 @@ Public Module Ui
 
     Private ReadOnly seen As New Dictionary(Of Form, DateTime)
 
+    ' Looks at the innermost modal dialog: answers it when a test asked to, else closes it after 2 s.
     Private Sub answerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not (f.Visible AndAlso f.Modal) Then Continue For
-            Dim answer As Func(Of Form, Boolean) = Nothing
-            SyncLock answers
-                answer = answers.FirstOrDefault(Function(a) a(f))
-                If answer IsNot Nothing Then answers.Remove(answer)
-            End SyncLock
-            If answer IsNot Nothing Then Exit Sub
-            If Not seen.ContainsKey(f) Then seen(f) = DateTime.Now
-            If DateTime.Now - seen(f) > TimeSpan.FromSeconds(2) Then
-                seen.Remove(f)
-                Unanswered.Add(f.GetType().Name & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Where(Function(c) TypeOf c Is Label).Select(Function(c) c.Text)))
-                f.Close()
-            End If
-            Exit Sub
+        For Each gone In seen.Keys.Where(Function(f) Not (f.Visible AndAlso f.Modal)).ToList()
+            seen.Remove(gone)
         Next
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+        If dialog Is Nothing Then Exit Sub
+        Dim answer As Func(Of Form, Boolean) = Nothing
+        SyncLock answers
+            answer = answers.FirstOrDefault(Function(a) a(dialog))
+            If answer IsNot Nothing Then answers.Remove(answer)
+        End SyncLock
+        If answer IsNot Nothing Then
+            seen.Remove(dialog)
+        ElseIf Not seen.ContainsKey(dialog) Then
+            seen(dialog) = DateTime.Now
+        ElseIf DateTime.Now - seen(dialog) > TimeSpan.FromSeconds(2) Then
+            seen.Remove(dialog)
+            Unanswered.Add(dialog.GetType().Name & ": " & String.Join(" ", dialog.Controls.Cast(Of Control)().Where(Function(c) TypeOf c Is Label).Select(Function(c) c.Text)))
+            dialog.Close()
+        End If
     End Sub
 
 End Module
