@@ -360,6 +360,7 @@ Partial Public Class frmMain
 
         xPanel_Main.Visible = False
         xPanel_PayTable.Location = New Size(((Constants.screenSize) / 2) - 408, 43)
+        xPanel_PayTable.Visible = True
 
         voucherToUse = New List(Of DTO.Customer.voucherToUseDTO)
         btnGiftVoucher2.Text = "Gift Voucher" & vbNewLine

@@ -2,7 +2,7 @@ Imports jalraTix.DAO.Reservations
 Imports jalraTix.DTO.Reservations
 
 ''' <summary>
-''' Changes, seats or cancels the booking bookingID. The callers set tableName and the booking's
+''' Changes (its time too), seats or cancels the booking bookingID. The callers set tableName and the booking's
 ''' day (theYear, theMonth, theDay) for display.
 ''' </summary>
 Public Class frmUpdateReservation

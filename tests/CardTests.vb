@@ -8,45 +8,84 @@ Public Class CardTests
 
     <Fact>
     Public Sub ATakeawayPaidByEftposThroughTyroIsStoredWithTheCardPaymentAndPrinted()
-        Dim name As String = Sale.AddProduct(12.5)
-        Sale.UseTerminal(tyro:=1, pcEftpos:=0)
+        Dim name As String = CardSale.AddProduct(12.5)
+        CardSale.UseTerminal(tyro:=1, pcEftpos:=0)
+        Dim approved As Integer = CInt(TestSupport.Sql("select count(*) from tyroTransactions where t_result = 'APPROVED'"))
         Try
-            Sale.StartTakeaway(name)
+            CardSale.StartTakeaway(name)
             Ui.Run(Sub() TheProgram.Main.btn_show_pay.PerformClick())
             Ui.Run(Sub() TheProgram.Main.btnEftpos.PerformClick())
 
-            Dim orderID As Integer = Sale.WaitForOrder(name)
+            Dim orderID As Integer = CardSale.WaitForOrder(name)
             Assert.Equal(12.5, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Eftpos'", orderID)))
-            Assert.True(CInt(TestSupport.Sql("select count(*) from tyroTransactions where t_result = 'APPROVED'")) > 0)
-            Assert.True(Ui.WaitFor(Function() Sale.Printed("EFTPOS TRANS. DETAILS")), "no receipt with the EFTPOS details was printed")
+            Assert.Equal(approved + 1, CInt(TestSupport.Sql("select count(*) from tyroTransactions where t_result = 'APPROVED'")))
+            Assert.True(Ui.WaitFor(Function() CardSale.Printed(name, "Eftpos: $12.50", "EFTPOS TRANS. DETAILS", "PURCHASE  AUD 12.50")), "no receipt with the terminal's slip was printed")
         Finally
-            Sale.UseTerminal(0, 0)
-            Sale.BackToPin()
+            CardSale.UseTerminal(0, 0)
+            CardSale.BackToPin()
         End Try
     End Sub
 
     <Fact>
     Public Sub ATakeawayPaidByEftposThroughPcEftposIsStoredWithTheCardPaymentAndPrinted()
-        Dim name As String = Sale.AddProduct(8.4)
-        Sale.UseTerminal(tyro:=0, pcEftpos:=1)
+        Dim name As String = CardSale.AddProduct(8.4)
+        CardSale.UseTerminal(tyro:=0, pcEftpos:=1)
         Try
-            Sale.StartTakeaway(name)
+            CardSale.StartTakeaway(name)
             Ui.Run(Sub() TheProgram.Main.btn_show_pay.PerformClick())
             Ui.Run(Sub() TheProgram.Main.btnEftpos.PerformClick())
 
-            Dim orderID As Integer = Sale.WaitForOrder(name)
+            Dim orderID As Integer = CardSale.WaitForOrder(name)
             Assert.Equal(8.4, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Eftpos'", orderID)))
-            Assert.True(Ui.WaitFor(Function() Sale.Printed(name & "' + chr(10)")), "no receipt of the sale was printed")
+            Assert.True(Ui.WaitFor(Function() CardSale.Printed(name, "Eftpos: $8.40")), "no receipt of the sale was printed")
         Finally
-            Sale.UseTerminal(0, 0)
-            Sale.BackToPin()
+            CardSale.UseTerminal(0, 0)
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub APartOfASplitTableBillIsPaidByCard()
+        Dim first As String = CardSale.AddProduct(10.0)
+        Dim second As String = CardSale.AddProduct(6.0)
+        Dim table As Integer = CardSale.AddTable()
+        CardSale.UseTerminal(tyro:=1, pcEftpos:=0)
+        Try
+            TheProgram.LogIn(TheProgram.AddStaff())
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor panel is not on screen")
+            CardSale.Press("tbl" & table)
+            CardSale.Press("btn_2_covers")
+            CardSale.Press(first)
+            CardSale.Press(second)
+            CardSale.Press("btnAccount_2")
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the order was not sent; unanswered: " & String.Join(" | ", Ui.Unanswered))
+            CardSale.Press("tbl" & table)
+            CardSale.Press("btnPayTableOrder")
+            CardSale.Press("btnSplit")
+            CardSale.MoveToBill(first)
+            CardSale.Press("btnBill_2")
+            CardSale.MoveToBill(second)
+            CardSale.Press("btnBill_1")
+            CardSale.Press("btnEFTPOS_Split")
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.btnBill_1.Text = "PAID"), "bill 1 is not paid")
+            CardSale.Press("btnBill_2")
+            Ui.Answer(Of frmChangeSimplePayTable)(Sub(f) f.btnOK.PerformClick())
+            CardSale.Press("btnCASH_Split")
+
+            Dim orderID As Integer = CardSale.WaitForOrder(first)
+            Assert.True(Ui.WaitFor(Function() Not IsDBNull(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Cash'", orderID))), "the bill was not paid")
+            Assert.Equal(10.0, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Eftpos'", orderID)))
+            Assert.Equal(6.0, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Cash'", orderID)))
+        Finally
+            CardSale.UseTerminal(0, 0)
+            CardSale.BackToPin()
         End Try
     End Sub
 
 End Class
 
 ' Sale set-up through the program: a product on a quick button, a takeaway, the terminal option.
-Public Module Sale
+Public Module CardSale
 
     ' A product on every category's quick buttons, at a unique name; returns the name.
     Public Function AddProduct(ByVal price As Double, Optional ByVal scale As Integer = 0) As String
@@ -62,6 +101,36 @@ Public Module Sale
         Return name
     End Function
 
+    ' A table on the first floor's map, placed last; returns its number (its tbl button).
+    Public Function AddTable() As Integer
+        TestSupport.Sql("insert into floorMap (tableNumber, theX, theY, t_level, t_style) values (0, 100, 100, 1, 1)")
+        Dim table As Integer = CInt(TestSupport.Sql("select count(*) from floorMap"))
+        TestSupport.Sql("update floorMap set tableNumber = @p0 where ID = (select max(ID) from floorMap)", table)
+        Return table
+    End Function
+
+    ' Presses a button of frmMain by name, or the product button showing that text.
+    Public Sub Press(ByVal nameOrText As String)
+        Ui.Run(Sub()
+                   Dim field = GetType(frmMain).GetProperty(nameOrText, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
+                   Dim button As Button = If(field IsNot Nothing, DirectCast(field.GetValue(TheProgram.Main), Button), Enumerable.Range(1, 35).Select(Function(i) DirectCast(TheProgram.Main.Controls.Find("btn_pro_" & i, True)(0), Button)).FirstOrDefault(Function(b) b.Text = nameOrText))
+                   If button Is Nothing Then Throw New Exception("no button " & nameOrText)
+                   button.Focus()
+                   button.PerformClick()
+               End Sub)
+    End Sub
+
+    ' Clicks the split bill's main grid on the line of the product, moving it to the selected bill.
+    Public Sub MoveToBill(ByVal productName As String)
+        Ui.Run(Sub()
+                   Dim grid As DataGridView = TheProgram.Main.dgSplitMain
+                   Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.FormattedValue).Contains(productName)))
+                   grid.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                   GetType(frmMain).GetMethod("dgSplitMain_CellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(TheProgram.Main,
+                       {grid, New DataGridViewCellMouseEventArgs(grid.CurrentCell.ColumnIndex, row.Index, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+               End Sub)
+    End Sub
+
     ' Sets the options table's terminal flags and loads the options as the start-up does.
     Public Sub UseTerminal(ByVal tyro As Integer, ByVal pcEftpos As Integer)
         TestSupport.Sql("update options set isTyro = @p0, isPCEftpos = @p1, alwaysPrint = 1", tyro, pcEftpos)
@@ -72,31 +141,30 @@ Public Module Sale
     Public Sub StartTakeaway(ByVal productName As String)
         TheProgram.LogIn(TheProgram.AddStaff())
         Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor panel is not on screen")
-        Ui.Run(Sub() TheProgram.Main.btnGetTakeaway.PerformClick())
-        Ui.Run(Sub()
-                   Dim button As Button = Enumerable.Range(1, 35).Select(Function(i) DirectCast(TheProgram.Main.Controls.Find("btn_pro_" & i, True)(0), Button)).First(Function(b) b.Text = productName)
-                   button.Focus()
-                   button.PerformClick()
-               End Sub)
+        Press("btnGetTakeaway")
+        Press(productName)
     End Sub
 
-    ' The order holding the product, once stored.
+    ' The order holding the product, once stored with its payment.
     Public Function WaitForOrder(ByVal productName As String) As Integer
         Dim orderID As Object = Nothing
         Assert.True(Ui.WaitFor(Function()
-                                   orderID = TestSupport.Sql("select max(t_orderID) from orderItems where t_dsca like @p0", "%" & productName & "%")
+                                   orderID = TestSupport.Sql("select max(p.t_orderID) from orderItems i, payments p where p.t_orderID = i.t_orderID and i.t_dsca like @p0", "%" & productName & "%")
                                    Return orderID IsNot Nothing AndAlso Not IsDBNull(orderID)
                                End Function), "no order was stored; unanswered: " & String.Join(" | ", Ui.Unanswered))
         Return CInt(orderID)
     End Function
 
-    Public Function Printed(ByVal text As String) As Boolean
+    ' Whether one print job in the spool folder holds all the texts.
+    Public Function Printed(ParamArray texts() As String) As Boolean
         Dim folder As String = Environment.GetEnvironmentVariable("JALRATIX_PRINT_DIR")
-        Return IO.Directory.GetFiles(folder).Any(Function(f) IO.File.ReadAllText(f).Contains(text))
+        Return IO.Directory.GetFiles(folder).Any(Function(f) texts.All(Function(t) IO.File.ReadAllText(f).Contains(t)))
     End Function
 
     ' Leaves the sale's screen as the program does after a table sale, and logs out on the floor.
+    ' The test's quick buttons go, so later tests' buttons stay among the first 35.
     Public Sub BackToPin()
+        TestSupport.Sql("delete from quickProducts where description_1 like 'Item %' and description_24 = description_1")
         Ui.Run(Sub()
                    TheProgram.Main.startNewOrder()
                    TheProgram.Main.showFloorMap()

@@ -1,9 +1,15 @@
 ' The ordering jobs on a takeaway: product buttons fed by the cache loads, the pizza builder, the
 ' MISC. price, sub-products, usuals, appending to an open takeaway and the change after a cash sale.
 Public Class OrderingTests
+    Implements IDisposable
 
     Public Sub New()
         TheProgram.Start()
+    End Sub
+
+    ' Each test ends back on the PIN panel with an empty cart.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub() TheProgram.Main.showNumpad())
     End Sub
 
     ' A shown product (price incl. tax) in a category of its own; returns its ID.
@@ -14,13 +20,13 @@ Public Class OrderingTests
     End Function
 
     ' Puts the product on the first button of the first category, reloads the cache as the login
-    ' does, starts a takeaway with an empty cart and presses the button.
-    Private Shared Sub PressProduct(ByVal productID As Integer)
+    ' does, starts a takeaway with an empty cart (unless told not to) and presses the button.
+    Private Shared Sub PressProduct(ByVal productID As Integer, Optional ByVal newTakeaway As Boolean = True)
         If CInt(TestSupport.Sql("select count(*) from quickCategories")) = 0 Then TestSupport.Sql("insert into quickCategories (category, t_show) values ('Food', 1)")
         If CInt(TestSupport.Sql("select count(*) from quickProducts")) = 0 Then TestSupport.Sql("insert into quickProducts (productID_1) values (0)")
         TestSupport.Sql("update quickCategories set t_show = 1 where ID = (select min(ID) from quickCategories)")
         TestSupport.Sql("update quickProducts set productID_1 = @p0, description_1 = 'Test', t_show_1 = 1 where ID = (select min(ID) from quickProducts)", productID)
-        StartTakeaway()
+        If newTakeaway Then StartTakeaway()
         Ui.Run(Sub()
                    Dim cache As New DAO.Cache.cacheDAOImpl
                    cache.doProducts()
@@ -33,21 +39,35 @@ Public Class OrderingTests
                End Sub)
     End Sub
 
-    ' Logs in if the PIN panel shows, and opens a new takeaway with an empty cart.
+    ' Locks the till as Escape does, logs in (which loads the cache) and opens a new takeaway.
     Private Shared Sub StartTakeaway()
-        If Ui.Run(Function() TheProgram.Main.xPanel_LoginFirst.Location.X < 5000) Then
-            TheProgram.LogIn(TheProgram.AddStaff())
-            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor did not come up")
-        End If
-        Ui.Run(Sub()
-                   If TheProgram.Main.xPanel_Floor.Location.X < 5000 Then
-                       TheProgram.Main.btnGetTakeaway.PerformClick()
-                   Else
-                       TheProgram.Main.btnClearSale.PerformClick()
-                   End If
-               End Sub)
+        Ui.Run(Sub() TheProgram.Main.showNumpad())
+        TheProgram.LogIn(TheProgram.AddStaff())
+        Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor did not come up")
+        Ui.Run(Sub() TheProgram.Main.btnGetTakeaway.PerformClick())
         Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Main.Location.X < 5000), "the order screen did not come up")
         Assert.Equal(0, Ui.Run(Function() frmMain.cartDTO.Count))
+    End Sub
+
+    ' Finds the customer by loyalty card on frmMain's customer panel and takes them for the order.
+    Private Shared Sub TakeCustomer(ByVal card As String)
+        Ui.Run(Sub()
+                   Dim m = TheProgram.Main
+                   m.btnMyCustomer.PerformClick()
+                   m.cboSearchOption_customer.SelectedIndex = 1
+                   m.t_search_customer.Text = card
+                   m.btnSearch_customer.PerformClick()
+                   m.dgSearchResults.CurrentCell = m.dgSearchResults.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                   m.btnSave_customer.PerformClick()
+               End Sub)
+    End Sub
+
+    ' Pays the cart with a $20 note on the pay panel.
+    Private Shared Sub PayTwentyCash()
+        Ui.Run(Sub()
+                   TheProgram.Main.btn_show_pay.PerformClick()
+                   TheProgram.Main.btn20Dollars.PerformClick()
+               End Sub)
     End Sub
 
     Private Shared Function CartLine(ByVal productID As Integer) As DTO.Product.cartDTO
@@ -74,6 +94,16 @@ Public Class OrderingTests
         Assert.Contains("(+) Olives", line.t_productProperty)
         Assert.Equal(1, Ui.Run(Function() frmMain.cartDTO.Count))
         Assert.Equal(19.5, Ui.Run(Function() frmMain.orderTotal), 2)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteInThePizzaBuilderTakesThePizzaOut()
+        Dim pizza = AddProduct("Pizza " & TestSupport.Unique("products", "t_productID"), 11.0, isPizza:=1)
+        Ui.Answer(Of frmCustomizePizza)(Sub(f) f.btnDelete.PerformClick())
+        PressProduct(pizza)
+
+        Assert.True(Ui.WaitFor(Function() frmMain.cartDTO.Count = 0 AndAlso Not TheProgram.Forms.frmCustomizePizza.Visible), "the pizza stayed: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(0.0, Ui.Run(Function() frmMain.orderTotal), 2)
     End Sub
 
     <Fact>
@@ -128,13 +158,51 @@ Public Class OrderingTests
                                           change = f.lblChange.Text
                                           f.btnNo.PerformClick()
                                       End Sub)
-        Ui.Run(Sub()
-                   TheProgram.Main.btn_show_pay.PerformClick()
-                   TheProgram.Main.btn20Dollars.PerformClick()
-               End Sub)
+        PayTwentyCash()
 
-        Assert.True(Ui.WaitFor(Function() change IsNot Nothing), "no change shown: " & String.Join(", ", Ui.Unanswered) & Ui.Run(Function() " change=" & TheProgram.Main.txtChange.Text & " total=" & TheProgram.Main.lblTotal.Text & " pay=" & TheProgram.Main.xPanel_Pay.Location.ToString() & " orders=" & CStr(TestSupport.Sql("select count(*) from orderItems where t_productID = @p0", burger))))
-        Assert.Equal(12.5, Double.Parse(change, Globalization.NumberStyles.Currency), 2)
+        Assert.True(Ui.WaitFor(Function() change IsNot Nothing), "no change shown: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(12.5, Ui.Run(Function() Double.Parse(change, Globalization.NumberStyles.Currency)), 2)
+    End Sub
+
+    <Fact>
+    Public Sub AUsualIsSavedAfterASaleAndOrderedAgain()
+        ' The usuals are offered to customers above 1001 once any usual exists.
+        Dim filler = 1002 - CInt(TestSupport.Sql("select isnull(max(t_customerID), 0) from customers"))
+        If filler > 0 Then TestSupport.Sql("insert into customers (t_name, t_show) values " & String.Join(", ", Enumerable.Repeat("('Filler', 0)", filler)))
+        If CInt(TestSupport.Sql("select count(*) from customerUsuals")) = 0 Then TestSupport.Sql("insert into customerUsuals (customerID, t_orderID, t_name, t_date) values (0, 0, 'None', getdate())")
+        Dim n = TestSupport.Unique("customers", "t_customerID")
+        Dim card = "LC" & n
+        Dim customer = CInt(TestSupport.Sql("insert into customers (t_name, t_surname, t_loyaltyID, t_show) values ('Usual', @p0, @p1, 1); select scope_identity()", CStr(n), card))
+        Dim soup = AddProduct("Soup " & n, 7.5)
+
+        StartTakeaway()
+        Ui.Answer(Of frmSelectUsual)(Sub(f) f.btnCancel.PerformClick())
+        TakeCustomer(card)
+        PressProduct(soup, newTakeaway:=False)
+        Ui.Answer(Of frmUsual)(Sub(f)
+                                   f.t_name.Text = "Friday"
+                                   f.btnSave.PerformClick()
+                               End Sub)
+        Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
+        ' Only the till on the server itself (serverIP ".") offers to save a usual.
+        Dim wasServer = Common.Constants.isServer
+        Common.Constants.isServer = 0
+        Try
+            PayTwentyCash()
+            Assert.True(Ui.WaitFor(Function() CInt(TestSupport.Sql("select count(*) from customerUsuals where customerID = @p0", customer)) = 1), "no usual saved: " & String.Join(", ", Ui.Unanswered))
+        Finally
+            Common.Constants.isServer = wasServer
+        End Try
+        Dim usualID = CInt(TestSupport.Sql("select ID from customerUsuals where customerID = @p0 and t_name = 'Friday'", customer))
+        Dim usualOrder = CInt(TestSupport.Sql("select t_orderID from customerUsuals where ID = @p0", usualID))
+        Assert.Equal(1, CInt(TestSupport.Sql("select count(*) from orderItems where t_orderID = @p0 and t_productID = @p1", usualOrder, soup)))
+
+        StartTakeaway()
+        Ui.Answer(Of frmSelectUsual)(Sub(f) DirectCast(f.pnlList.Controls("btnUsual_" & usualID), Button).PerformClick())
+        TakeCustomer(card)
+
+        Assert.True(Ui.WaitFor(Function() CartLine(soup) IsNot Nothing), "the usual was not ordered again: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(7.5, CartLine(soup).t_sellingPriceProperty, 2)
     End Sub
 
 End Class

@@ -49,6 +49,33 @@ Public Class ReservationTests
     End Sub
 
     <Fact>
+    Public Sub ATableBookedAtAnOverlappingTimeIsRefused()
+        Dim table = FreeTable(46)
+        Book(table, "Guest " & TestSupport.Unique("reservations", "ID"))
+        Dim before = CInt(TestSupport.Sql("select count(*) from reservations"))
+        Dim message As String = Nothing
+        Ui.Answer(Of frmFloorReservation)(Sub(f)
+                                               f.cboTable.SelectedIndex = table - 1
+                                               f.cboTime.SelectedIndex = slot + 3
+                                               WhenShown(TheProgram.Forms.frmAddReservation, Sub(a)
+                                                                                                  a.t_name.Text = "Second Guest"
+                                                                                                  a.btnOK.PerformClick()
+                                                                                              End Sub)
+                                               f.btnCustomer.PerformClick()
+                                               WhenShown(TheProgram.Forms.frmInformation, Sub(i)
+                                                                                               message = i.lblInformation.Text
+                                                                                               i.btnOK.PerformClick()
+                                                                                           End Sub)
+                                               f.btnSave.PerformClick()
+                                               f.btnCancel.PerformClick()
+                                           End Sub)
+        Ui.Run(Sub() ClickLink(TheProgram.Main.lnkAddReservation))
+
+        Assert.Equal("Table " & table & " is already booked at this time!", message)
+        Assert.Equal(before, CInt(TestSupport.Sql("select count(*) from reservations")))
+    End Sub
+
+    <Fact>
     Public Sub AReservationIsMovedToAnotherTimeThenCancelled()
         Dim table = FreeTable(48)
         Dim bookingID = Book(table, "Guest " & TestSupport.Unique("reservations", "ID"))

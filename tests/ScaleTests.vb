@@ -13,12 +13,12 @@ Public Class ScaleTests
         TestSupport.Sql("delete from scaleSettings")
         TestSupport.Sql("insert into scaleSettings (isActive, t_port) values (@p0, 'COM1')", active)
         Try
-            Sale.StartTakeaway(Sale.AddProduct(price, scale:=1))
+            CardSale.StartTakeaway(CardSale.AddProduct(price, scale:=1))
             Ui.Run(check)
         Finally
             TestSupport.Sql("delete from scaleSettings")
             Environment.SetEnvironmentVariable("JALRATIX_SCALE_PORT", Nothing)
-            Sale.BackToPin()
+            CardSale.BackToPin()
         End Try
     End Sub
 

@@ -173,8 +173,10 @@ Public Module TheProgram
         key.Close()
     End Sub
 
-    ' Starts the program once and waits for the PIN panel.
+    ' Starts the program once and waits for the PIN panel; every test calls it first, so the
+    ' unanswered dialogs it sees are its own.
     Public Sub Start()
+        Ui.Unanswered.Clear()
         If started Then Return
         If Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH") Is Nothing Then
             Throw New InvalidOperationException("Set MONO_REGISTRY_PATH to a folder of the run's own (as .ci/run does).")
@@ -184,6 +186,12 @@ Public Module TheProgram
         Assert.True(Ui.WaitFor(Function() Main.Visible AndAlso Main.xPanel_LoginFirst.Location.X < 5000 AndAlso Not Forms.frmStartup.Visible), "the PIN panel did not come up")
         started = True
     End Sub
+
+    ' The floor's table button tblN, found by its field (the program renames a table's button once
+    ' it has held an order). On the UI thread.
+    Public Function Table(ByVal number As Integer) As Button
+        Return DirectCast(GetType(frmMain).GetProperty("tbl" & number, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(Main), Button)
+    End Function
 
     ' A staff member with a PIN no other holds; returns the PIN.
     Public Function AddStaff(Optional ByVal admin As Integer = 1) As Integer

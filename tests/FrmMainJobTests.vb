@@ -1,0 +1,268 @@
+' The frmMain jobs joined in frmMain.45.vb, driven through frmMain's own buttons: a takeaway paid
+' in cash, the barcode search, the line edit panel, and on a table order merge, tips and the table
+' discount, and the bar tab tables.
+Public Class FrmMainJobTests
+
+    Public Sub New()
+        TheProgram.Start()
+    End Sub
+
+    Private ReadOnly Property Main As frmMain
+        Get
+            Return TheProgram.Main
+        End Get
+    End Property
+
+    ' A product (shown, stock ignored) at the given price; returns its t_productID.
+    Private Function AddProduct(ByVal name As String, ByVal price As Double, Optional ByVal barcode As String = "") As Integer
+        TestSupport.Sql("insert into products (t_product, t_category, t_barcode, t_IncTax_s, t_ExTax_s, t_Tax_s, t_stock, t_ignoreStock, t_show, t_popupID, isPizza, t_itemCategory) values (@p0, 'TEST', @p1, @p2, @p3, 1, 100, 1, 1, 0, 0, 2)", name, barcode, price, price / 1.1)
+        Return CInt(TestSupport.Sql("select max(t_productID) from products where t_product = @p0", name))
+    End Function
+
+    ' Puts the product on btn_pro_<slot> of the first quick category (the slot-th quickProducts row).
+    Private Sub PutOnButton(ByVal slot As Integer, ByVal productID As Integer, ByVal name As String)
+        If CInt(TestSupport.Sql("select count(*) from quickCategories")) = 0 Then TestSupport.Sql("insert into quickCategories (category, t_show) values ('TEST', 1)")
+        While CInt(TestSupport.Sql("select count(*) from quickProducts")) < slot
+            TestSupport.Sql("insert into quickProducts (t_show_1) values (0)")
+        End While
+        Dim rowID As Integer = 0
+        For i = 1 To slot
+            rowID = CInt(TestSupport.Sql("select min(ID) from quickProducts where ID > @p0", rowID))
+        Next
+        TestSupport.Sql("update quickProducts set productID_1 = @p0, description_1 = @p1, color_1 = 'green', t_show_1 = 1 where ID = @p2", productID, name, rowID)
+    End Sub
+
+    ' Back to the PIN panel, as Escape does, then a new login, which loads the cache again.
+    Private Sub LogInAgain()
+        Ui.Run(Sub() Main.showNumpad())
+        TheProgram.LogIn(TheProgram.AddStaff())
+        Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not on screen")
+    End Sub
+
+    Private Sub Press(ByVal button As Button)
+        button.Focus()
+        button.PerformClick()
+    End Sub
+
+    ' Presses product button btn_pro_<slot> of the first category.
+    Private Sub PressProduct(ByVal slot As Integer)
+        Ui.Run(Sub()
+                   Press(Main.btn_left_cat_1)
+                   Press(Main.btn_cat_1)
+                   Press(DirectCast(Main.Controls.Find("btn_pro_" & slot, True)(0), Button))
+               End Sub)
+    End Sub
+
+    Private Function CartLines() As List(Of String)
+        Return Ui.Run(Function() frmMain.cartDTO.Select(Function(l) l.t_productProperty & " x" & l.t_qtyProperty & " @" & l.t_sellingPriceProperty).ToList())
+    End Function
+
+    <Fact>
+    Public Sub ATakeawayOfPlainProductsIsPaidInCashWithChange()
+        Dim name1 = "Pie " & TestSupport.Unique("products", "t_stock")
+        Dim name2 = "Tea " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name1, 4.5), name1)
+        PutOnButton(2, AddProduct(name2, 3), name2)
+        LogInAgain()
+
+        Ui.Run(Sub() Press(Main.btnGetTakeaway))
+        PressProduct(1)
+        PressProduct(2)
+        Assert.Equal({name1 & " x1 @4.5", name2 & " x1 @3"}, CartLines())
+
+        Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
+        Ui.Run(Sub()
+                   Press(Main.btn_show_pay)
+                   Press(Main.btn_1)
+                   Press(Main.btn_0)
+                   Press(Main.btn_Dot)
+                   Press(Main.btn_5)
+               End Sub)
+        Assert.Equal("$3.00", Ui.Run(Function() Main.txtChange.Text))
+        Ui.Run(Sub() Press(Main.btnCash))
+        Assert.True(Ui.WaitFor(Function() frmMain.cartDTO.Count = 0), "no new takeaway after the sale")
+
+        Dim orderID = CInt(TestSupport.Sql("select t_orderID from orderItems where t_dsca = @p0", name1))
+        Assert.StartsWith("TAKEAWAY: ", CStr(TestSupport.Sql("select t_orderNotes from orders where t_orderID = @p0", orderID)))
+        Assert.Equal(7.5, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderID = @p0", orderID)))
+        Assert.Equal(7.5, CDbl(TestSupport.Sql("select t_paid from payments where t_orderID = @p0 and t_paymentMethod = 'Cash'", orderID)))
+        Assert.Equal(10.5, CDbl(TestSupport.Sql("select t_given from orders where t_orderID = @p0", orderID)))
+        Assert.Equal(3.0, CDbl(TestSupport.Sql("select t_change from orders where t_orderID = @p0", orderID)))
+        Assert.Equal(2, CInt(TestSupport.Sql("select count(*) from orderItems where t_orderID = @p0 and (t_dsca = @p1 or t_dsca = @p2)", orderID, name1, name2)))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    <Fact>
+    Public Sub TheBarcodeSearchAddsTheChosenProductToTheCart()
+        Dim code = CStr(TestSupport.Unique("products", "t_stock"))
+        AddProduct("Soup " & code, 5, code & "1")
+        AddProduct("Stew " & code, 7, code & "2")
+        LogInAgain()
+        Ui.Run(Sub() Press(Main.btnGetTakeaway))
+
+        Ui.Answer(Of frmBarcodeSearch)(Sub(f)
+                                           f.t_barcode.Text = code
+                                           f.doSearch()
+                                           For Each row As DataGridViewRow In f.dgAllStaff.Rows
+                                               row.Selected = (row.Cells(2).Value = "Stew " & code)
+                                           Next
+                                           f.btnSkip.PerformClick()
+                                       End Sub)
+        Ui.Run(Sub() Press(Main.btnBarcodeSearch))
+
+        Assert.Equal({"Stew " & code & " x1 @7"}, CartLines())
+        Assert.Empty(Ui.Unanswered)
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    ' Double-clicks cart row i, as the user does to open the line edit panel.
+    Private Sub DoubleClickCartRow(ByVal i As Integer)
+        Ui.Run(Sub()
+                   Main.dgCart.CurrentCell = Main.dgCart.Rows(i).Cells(1)
+                   Main.dgCart.Rows(i).Selected = True
+                   GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.dgCart, {EventArgs.Empty})
+               End Sub)
+        Assert.True(Ui.Run(Function() Main.xPanel_Customize.Location.X < 5000), "the line edit panel is not on screen")
+    End Sub
+
+    <Fact>
+    Public Sub TheLineEditPanelChangesQuantityAndPriceAndDeletesALine()
+        Dim name1 = "Cake " & TestSupport.Unique("products", "t_stock")
+        Dim name2 = "Juice " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name1, 4), name1)
+        PutOnButton(2, AddProduct(name2, 2), name2)
+        LogInAgain()
+        Ui.Run(Sub() Press(Main.btnGetTakeaway))
+        PressProduct(1)
+        PressProduct(2)
+
+        DoubleClickCartRow(0)
+        Ui.Run(Sub()
+                   Press(Main.customize_btn_3)
+                   Main.customize_t_sellingPrice.Text = "6.5"
+                   Press(Main.customize_btnOK)
+               End Sub)
+        Assert.Contains(name1 & " x3 @6.5", CartLines())
+        Assert.Equal(2, CartLines().Count)
+
+        DoubleClickCartRow(Ui.Run(Function() frmMain.cartDTO.FindIndex(Function(l) l.t_productProperty = name2)))
+        Ui.Run(Sub() Press(Main.customize_btnDelete))
+        Assert.Equal({name1 & " x3 @6.5"}, CartLines())
+        Assert.Equal("$19.50", Ui.Run(Function() Main.lblTotal.Text))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    ' The table button tbl<n> on the floor plan.
+    Private Function TableButton(ByVal n As Integer) As Button
+        Return DirectCast(GetType(frmMain).GetProperty("tbl" & n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(Main), Button)
+    End Function
+
+    ' A table from..till with no order yet.
+    Private Function FreeTable(ByVal from As Integer, ByVal till As Integer) As Integer
+        For n = from To till
+            If CInt(TestSupport.Sql("select count(*) from orders where t_orderNotes = @p0", "TABLE: " & n)) = 0 Then Return n
+        Next
+        Throw New InvalidOperationException("no free table left")
+    End Function
+
+    ' Opens a free table for two, sends one product to it and returns the table; the floor is on screen.
+    Private Function SendTableOrder(ByVal price As Double) As Integer
+        Dim name = "Steak " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name, price), name)
+        LogInAgain()
+        Dim table = FreeTable(1, 50)
+        Ui.Run(Sub()
+                   Press(TableButton(table))
+                   Press(Main.btn_2_covers)
+               End Sub)
+        PressProduct(1)
+        Ui.Run(Sub() Press(Main.btnAccount_2))
+        Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
+        Assert.Equal(price, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & table)))
+        Return table
+    End Function
+
+    ' Presses an open table on the floor, which shows its table options.
+    Private Sub OpenTableOptions(ByVal table As Integer)
+        Ui.Run(Sub() Press(TableButton(table)))
+        Assert.True(Ui.Run(Function() Main.xPanel_TableOptions.Location.X < 5000), "the table options are not on screen")
+    End Sub
+
+    <Fact>
+    Public Sub MergeMovesTheTableOrderToTheTablePicked()
+        Dim table = SendTableOrder(12)
+        Dim target = FreeTable(table + 1, 50)
+        OpenTableOptions(table)
+
+        Ui.Answer(Of frmInformation)(Sub(f) f.btnOK.PerformClick())
+        Ui.Answer(Of floorPlanTables)(Sub(f) DirectCast(f.pnlTables.Controls("tbl" & target), Button).PerformClick())
+        Ui.Run(Sub() Press(Main.btnMerge))
+
+        Assert.Equal(0, CInt(TestSupport.Sql("select count(*) from orders where t_orderNotes = @p0", "TABLE: " & table)))
+        Assert.Equal(12.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & target)))
+        Assert.True(Ui.Run(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    <Fact>
+    Public Sub ATipIsAddedToTheTableOrder()
+        Dim table = SendTableOrder(20)
+        OpenTableOptions(table)
+
+        Ui.Answer(Of frmTips)(Sub(f)
+                                  f.btn_2.PerformClick()
+                                  f.btn_Dot.PerformClick()
+                                  f.btn_5.PerformClick()
+                                  f.btnOK.PerformClick()
+                              End Sub)
+        Ui.Run(Sub() Press(Main.btnAddTips))
+
+        Dim orderID = CInt(TestSupport.Sql("select t_orderID from orders where t_orderNotes = @p0", "TABLE: " & table))
+        Assert.Equal(2.5, CDbl(TestSupport.Sql("select t_amount from orderTips where t_orderID = @p0", orderID)))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    <Fact>
+    Public Sub ATableDiscountLowersTheTableOrder()
+        Dim table = SendTableOrder(30)
+        OpenTableOptions(table)
+
+        Ui.Answer(Of frmDiscountTable)(Sub(f)
+                                           f.btn_5.PerformClick()
+                                           f.btnOK.PerformClick()
+                                       End Sub)
+        Ui.Run(Sub() Press(Main.btnDiscountOrder))
+
+        Assert.Equal(25.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & table)))
+        Assert.Equal(-5.0, CDbl(TestSupport.Sql("select t_discount from orders where t_orderNotes = @p0", "TABLE: " & table)))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    <Fact>
+    Public Sub ABarTabTableOpensWithItsName()
+        Dim name = "Beer " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name, 8), name)
+        LogInAgain()
+        Dim table = FreeTable(101, 150)
+        Dim tabName = "Tab " & TestSupport.Unique("products", "t_stock")
+
+        Ui.Run(Sub()
+                   Press(Main.btn5)
+                   Press(TableButton(table))
+               End Sub)
+        Assert.True(Ui.Run(Function() Main.xPanel_Tap.Location.X < 5000), "the tap panel is not on screen")
+        Ui.Run(Sub()
+                   Main.t_name.Text = tabName
+                   Press(Main.btnGo)
+               End Sub)
+        Assert.Equal("TABLE: " & table, Ui.Run(Function() Main.btnSelectTable.Text))
+        PressProduct(1)
+        Ui.Run(Sub() Press(Main.btnAccount_2))
+
+        Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
+        Assert.Equal(tabName, CStr(TestSupport.Sql("select top 1 t_tapName from tapDetails where t_tableNumber = @p0 order by ID desc", table)))
+        Assert.Contains(tabName, Ui.Run(Function() TableButton(table).Text))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+End Class
