@@ -103,9 +103,10 @@ Public Module CardSale
 
     ' A table on the first floor's map, placed last; returns its number (its tbl button).
     Public Function AddTable() As Integer
-        TestSupport.Sql("insert into floorMap (tableNumber, theX, theY, t_level, t_style) values (0, 100, 100, 1, 1)")
-        Dim table As Integer = CInt(TestSupport.Sql("select count(*) from floorMap"))
-        TestSupport.Sql("update floorMap set tableNumber = @p0 where ID = (select max(ID) from floorMap)", table)
+        ' A table no order and no floor-map row has used yet (other tests take tables too).
+        Dim table As Integer = Enumerable.Range(1, 50).First(Function(n) CInt(TestSupport.Sql("select count(*) from orders where t_orderNotes = @p0", "TABLE: " & n)) +
+                                                                        CInt(TestSupport.Sql("select count(*) from floorMap where tableNumber = @p0", n)) = 0)
+        TestSupport.Sql("insert into floorMap (tableNumber, theX, theY, t_level, t_style) values (@p0, 100, 100, 1, 1)", table)
         Return table
     End Function
 
