@@ -152,11 +152,6 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
-    ' The table button tbl<n> on the floor plan.
-    Private Function TableButton(ByVal n As Integer) As Button
-        Return DirectCast(GetType(frmMain).GetProperty("tbl" & n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(Main), Button)
-    End Function
-
     ' A table from..till with no order yet.
     Private Function FreeTable(ByVal from As Integer, ByVal till As Integer) As Integer
         For n = from To till
@@ -172,7 +167,7 @@ Public Class FrmMainJobTests
         LogInAgain()
         Dim table = FreeTable(1, 50)
         Ui.Run(Sub()
-                   Press(TableButton(table))
+                   Press(TheProgram.Table(table))
                    Press(Main.btn_2_covers)
                End Sub)
         PressProduct(1)
@@ -184,7 +179,7 @@ Public Class FrmMainJobTests
 
     ' Presses an open table on the floor, which shows its table options.
     Private Sub OpenTableOptions(ByVal table As Integer)
-        Ui.Run(Sub() Press(TableButton(table)))
+        Ui.Run(Sub() Press(TheProgram.Table(table)))
         Assert.True(Ui.Run(Function() Main.xPanel_TableOptions.Location.X < 5000), "the table options are not on screen")
     End Sub
 
@@ -248,7 +243,7 @@ Public Class FrmMainJobTests
 
         Ui.Run(Sub()
                    Press(Main.btn5)
-                   Press(TableButton(table))
+                   Press(TheProgram.Table(table))
                End Sub)
         Assert.True(Ui.Run(Function() Main.xPanel_Tap.Location.X < 5000), "the tap panel is not on screen")
         Ui.Run(Sub()
@@ -261,7 +256,7 @@ Public Class FrmMainJobTests
 
         Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
         Assert.Equal(tabName, CStr(TestSupport.Sql("select top 1 t_tapName from tapDetails where t_tableNumber = @p0 order by ID desc", table)))
-        Assert.Contains(tabName, Ui.Run(Function() TableButton(table).Text))
+        Assert.Contains(tabName, Ui.Run(Function() TheProgram.Table(table).Text))
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
