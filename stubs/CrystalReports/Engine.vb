@@ -39,8 +39,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Dim dir As String = Environment.GetEnvironmentVariable("JALRATIX_PRINT_DIR")
             If String.IsNullOrEmpty(dir) Then dir = Path.GetTempPath()
             Directory.CreateDirectory(dir)
-            File.WriteAllText(Path.Combine(dir, "print_" & DateTime.Now.ToString("yyyyMMddHHmmssfff") & "_" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt"), sb.ToString())
+            ' Named so that the jobs sort in the order they were printed.
+            File.WriteAllText(Path.Combine(dir, "print_" & DateTime.Now.ToString("yyyyMMddHHmmssfff") & "_" & System.Threading.Interlocked.Increment(jobNumber).ToString("D6") & "_" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt"), sb.ToString())
         End Sub
+
+        Private Shared jobNumber As Integer
     End Class
 
     Public Class ReportClass
