@@ -116,8 +116,7 @@ Public Module CardSale
                    Dim field = GetType(frmMain).GetProperty(nameOrText, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
                    Dim button As Button = If(field IsNot Nothing, DirectCast(field.GetValue(TheProgram.Main), Button), Enumerable.Range(1, 35).Select(Function(i) DirectCast(TheProgram.Main.Controls.Find("btn_pro_" & i, True)(0), Button)).FirstOrDefault(Function(b) b.Text = nameOrText))
                    If button Is Nothing Then Throw New Exception("no button " & nameOrText)
-                   button.Focus()
-                   button.PerformClick()
+                   TheProgram.Press(button)
                End Sub)
     End Sub
 

@@ -39,17 +39,12 @@ Public Class FrmMainJobTests
         Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not on screen")
     End Sub
 
-    Private Sub Press(ByVal button As Button)
-        button.Focus()
-        button.PerformClick()
-    End Sub
-
     ' Presses product button btn_pro_<slot> of the first category.
     Private Sub PressProduct(ByVal slot As Integer)
         Ui.Run(Sub()
-                   Press(Main.btn_left_cat_1)
-                   Press(Main.btn_cat_1)
-                   Press(DirectCast(Main.Controls.Find("btn_pro_" & slot, True)(0), Button))
+                   TheProgram.Press(Main.btn_left_cat_1)
+                   TheProgram.Press(Main.btn_cat_1)
+                   TheProgram.Press(DirectCast(Main.Controls.Find("btn_pro_" & slot, True)(0), Button))
                End Sub)
     End Sub
 
@@ -65,21 +60,21 @@ Public Class FrmMainJobTests
         PutOnButton(2, AddProduct(name2, 3), name2)
         LogInAgain()
 
-        Ui.Run(Sub() Press(Main.btnGetTakeaway))
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
         PressProduct(1)
         PressProduct(2)
         Assert.Equal({name1 & " x1 @4.5", name2 & " x1 @3"}, CartLines())
 
         Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
         Ui.Run(Sub()
-                   Press(Main.btn_show_pay)
-                   Press(Main.btn_1)
-                   Press(Main.btn_0)
-                   Press(Main.btn_Dot)
-                   Press(Main.btn_5)
+                   TheProgram.Press(Main.btn_show_pay)
+                   TheProgram.Press(Main.btn_1)
+                   TheProgram.Press(Main.btn_0)
+                   TheProgram.Press(Main.btn_Dot)
+                   TheProgram.Press(Main.btn_5)
                End Sub)
         Assert.Equal("$3.00", Ui.Run(Function() Main.txtChange.Text))
-        Ui.Run(Sub() Press(Main.btnCash))
+        Ui.Run(Sub() TheProgram.Press(Main.btnCash))
         Assert.True(Ui.WaitFor(Function() frmMain.cartDTO.Count = 0), "no new takeaway after the sale")
 
         Dim orderID = CInt(TestSupport.Sql("select t_orderID from orderItems where t_dsca = @p0", name1))
@@ -98,7 +93,7 @@ Public Class FrmMainJobTests
         AddProduct("Soup " & code, 5, code & "1")
         AddProduct("Stew " & code, 7, code & "2")
         LogInAgain()
-        Ui.Run(Sub() Press(Main.btnGetTakeaway))
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
 
         Ui.Answer(Of frmBarcodeSearch)(Sub(f)
                                            f.t_barcode.Text = code
@@ -108,7 +103,7 @@ Public Class FrmMainJobTests
                                            Next
                                            f.btnSkip.PerformClick()
                                        End Sub)
-        Ui.Run(Sub() Press(Main.btnBarcodeSearch))
+        Ui.Run(Sub() TheProgram.Press(Main.btnBarcodeSearch))
 
         Assert.Equal({"Stew " & code & " x1 @7"}, CartLines())
         Assert.Empty(Ui.Unanswered)
@@ -132,21 +127,21 @@ Public Class FrmMainJobTests
         PutOnButton(1, AddProduct(name1, 4), name1)
         PutOnButton(2, AddProduct(name2, 2), name2)
         LogInAgain()
-        Ui.Run(Sub() Press(Main.btnGetTakeaway))
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
         PressProduct(1)
         PressProduct(2)
 
         DoubleClickCartRow(0)
         Ui.Run(Sub()
-                   Press(Main.customize_btn_3)
+                   TheProgram.Press(Main.customize_btn_3)
                    Main.customize_t_sellingPrice.Text = "6.5"
-                   Press(Main.customize_btnOK)
+                   TheProgram.Press(Main.customize_btnOK)
                End Sub)
         Assert.Contains(name1 & " x3 @6.5", CartLines())
         Assert.Equal(2, CartLines().Count)
 
         DoubleClickCartRow(Ui.Run(Function() frmMain.cartDTO.FindIndex(Function(l) l.t_productProperty = name2)))
-        Ui.Run(Sub() Press(Main.customize_btnDelete))
+        Ui.Run(Sub() TheProgram.Press(Main.customize_btnDelete))
         Assert.Equal({name1 & " x3 @6.5"}, CartLines())
         Assert.Equal("$19.50", Ui.Run(Function() Main.lblTotal.Text))
         Ui.Run(Sub() Main.showNumpad())
@@ -167,11 +162,11 @@ Public Class FrmMainJobTests
         LogInAgain()
         Dim table = FreeTable(1, 50)
         Ui.Run(Sub()
-                   Press(TheProgram.Table(table))
-                   Press(Main.btn_2_covers)
+                   TheProgram.Press(TheProgram.Table(table))
+                   TheProgram.Press(Main.btn_2_covers)
                End Sub)
         PressProduct(1)
-        Ui.Run(Sub() Press(Main.btnAccount_2))
+        Ui.Run(Sub() TheProgram.Press(Main.btnAccount_2))
         Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
         Assert.Equal(price, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & table)))
         Return table
@@ -179,7 +174,7 @@ Public Class FrmMainJobTests
 
     ' Presses an open table on the floor, which shows its table options.
     Private Sub OpenTableOptions(ByVal table As Integer)
-        Ui.Run(Sub() Press(TheProgram.Table(table)))
+        Ui.Run(Sub() TheProgram.Press(TheProgram.Table(table)))
         Assert.True(Ui.Run(Function() Main.xPanel_TableOptions.Location.X < 5000), "the table options are not on screen")
     End Sub
 
@@ -191,7 +186,7 @@ Public Class FrmMainJobTests
 
         Ui.Answer(Of frmInformation)(Sub(f) f.btnOK.PerformClick())
         Ui.Answer(Of floorPlanTables)(Sub(f) DirectCast(f.pnlTables.Controls("tbl" & target), Button).PerformClick())
-        Ui.Run(Sub() Press(Main.btnMerge))
+        Ui.Run(Sub() TheProgram.Press(Main.btnMerge))
 
         Assert.Equal(0, CInt(TestSupport.Sql("select count(*) from orders where t_orderNotes = @p0", "TABLE: " & table)))
         Assert.Equal(12.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & target)))
@@ -210,7 +205,7 @@ Public Class FrmMainJobTests
                                   f.btn_5.PerformClick()
                                   f.btnOK.PerformClick()
                               End Sub)
-        Ui.Run(Sub() Press(Main.btnAddTips))
+        Ui.Run(Sub() TheProgram.Press(Main.btnAddTips))
 
         Dim orderID = CInt(TestSupport.Sql("select t_orderID from orders where t_orderNotes = @p0", "TABLE: " & table))
         Assert.Equal(2.5, CDbl(TestSupport.Sql("select t_amount from orderTips where t_orderID = @p0", orderID)))
@@ -226,7 +221,7 @@ Public Class FrmMainJobTests
                                            f.btn_5.PerformClick()
                                            f.btnOK.PerformClick()
                                        End Sub)
-        Ui.Run(Sub() Press(Main.btnDiscountOrder))
+        Ui.Run(Sub() TheProgram.Press(Main.btnDiscountOrder))
 
         Assert.Equal(25.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & table)))
         Assert.Equal(-5.0, CDbl(TestSupport.Sql("select t_discount from orders where t_orderNotes = @p0", "TABLE: " & table)))
@@ -242,17 +237,17 @@ Public Class FrmMainJobTests
         Dim tabName = "Tab " & TestSupport.Unique("products", "t_stock")
 
         Ui.Run(Sub()
-                   Press(Main.btn5)
-                   Press(TheProgram.Table(table))
+                   TheProgram.Press(Main.btn5)
+                   TheProgram.Press(TheProgram.Table(table))
                End Sub)
         Assert.True(Ui.Run(Function() Main.xPanel_Tap.Location.X < 5000), "the tap panel is not on screen")
         Ui.Run(Sub()
                    Main.t_name.Text = tabName
-                   Press(Main.btnGo)
+                   TheProgram.Press(Main.btnGo)
                End Sub)
         Assert.Equal("TABLE: " & table, Ui.Run(Function() Main.btnSelectTable.Text))
         PressProduct(1)
-        Ui.Run(Sub() Press(Main.btnAccount_2))
+        Ui.Run(Sub() TheProgram.Press(Main.btnAccount_2))
 
         Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
         Assert.Equal(tabName, CStr(TestSupport.Sql("select top 1 t_tapName from tapDetails where t_tableNumber = @p0 order by ID desc", table)))

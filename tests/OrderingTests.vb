@@ -34,8 +34,7 @@ Public Class OrderingTests
                    cache.doQuickProduct()
                    cache.doPizza()
                    TheProgram.Main.btn_left_cat_1.PerformClick()
-                   TheProgram.Main.btn_pro_1.Focus()
-                   TheProgram.Main.btn_pro_1.PerformClick()
+                   TheProgram.Press(TheProgram.Main.btn_pro_1)
                End Sub)
     End Sub
 

@@ -64,11 +64,6 @@ Public Class PrintingTests
         Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor did not come up")
     End Sub
 
-    Private Shared Sub Press(ByVal button As Button)
-        button.Focus()
-        button.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub APaidTakeawayPrintsTheReceiptAndADocketPerStation()
         Dim n As Integer = TestSupport.Unique("products", "t_productID")
@@ -82,8 +77,8 @@ Public Class PrintingTests
             Ui.Run(Sub()
                        TheProgram.Main.btnGetTakeaway.PerformClick()
                        TheProgram.Main.btn_left_cat_1.PerformClick()
-                       Press(TheProgram.Main.btn_pro_1)
-                       Press(TheProgram.Main.btn_pro_2)
+                       TheProgram.Press(TheProgram.Main.btn_pro_1)
+                       TheProgram.Press(TheProgram.Main.btn_pro_2)
                        TheProgram.Main.btn_show_pay.PerformClick()
                        TheProgram.Main.btnCash.PerformClick()
                    End Sub)
@@ -119,17 +114,17 @@ Public Class PrintingTests
                                                                       Ui.Run(Function() TheProgram.Table(t).BackColor = Color.FromArgb(51, 51, 51)))
             Dim table As Button = Ui.Run(Function() TheProgram.Table(number))
             Ui.Run(Sub()
-                       Press(table)
+                       TheProgram.Press(table)
                        TheProgram.Main.btn_2_covers.PerformClick()
                        TheProgram.Main.btn_left_cat_1.PerformClick()
-                       Press(TheProgram.Main.btn_pro_1)
+                       TheProgram.Press(TheProgram.Main.btn_pro_1)
                        TheProgram.Main.btnAccount_2.PerformClick()
                    End Sub)
             Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the order was not sent: " & String.Join(", ", Ui.Unanswered))
             Dim before = SpoolFiles()
             Ui.Answer(Of frmAwayLogs)(Sub(f) f.btnSend.PerformClick())
             Ui.Run(Sub()
-                       Press(table)
+                       TheProgram.Press(table)
                        TheProgram.Main.btnAwayMains.PerformClick()
                    End Sub)
 

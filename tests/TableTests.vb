@@ -49,11 +49,7 @@ Public Class TableTests
 
     ' Presses a floor button as the user does (tbl1_Click finds it by focus).
     Private Shared Sub PressTable(ByVal n As Integer)
-        Ui.Run(Sub()
-                   Dim table = TheProgram.Table(n)
-                   table.Focus()
-                   table.PerformClick()
-               End Sub)
+        Ui.Run(Sub() TheProgram.Press(TheProgram.Table(n)))
     End Sub
 
     ' Opens a free table with covers, adds the product count times and sends the order; returns
@@ -76,8 +72,7 @@ Public Class TableTests
         TheProgram.Main.btn_cat_1.PerformClick()
         Dim button As Button = Enumerable.Range(1, 35).Select(Function(i) DirectCast(TheProgram.Main.Controls.Find("btn_pro_" & i, True)(0), Button)).First(Function(b) b.Text = product)
         For i As Integer = 1 To count
-            button.Focus()
-            button.PerformClick()
+            TheProgram.Press(button)
         Next
     End Sub
 

@@ -193,6 +193,13 @@ Public Module TheProgram
         Return DirectCast(GetType(frmMain).GetProperty("tbl" & number, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(Main), Button)
     End Function
 
+    ' Presses a button as a user does: it takes the focus first, which the handlers that find the
+    ' pressed button through .Focused need. On the UI thread.
+    Public Sub Press(ByVal button As Button)
+        button.Focus()
+        button.PerformClick()
+    End Sub
+
     ' A staff member with a PIN no other holds; returns the PIN.
     Public Function AddStaff(Optional ByVal admin As Integer = 1) As Integer
         Dim pin As Integer = TestSupport.Unique("staff", "t_pass")
