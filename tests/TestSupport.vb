@@ -112,6 +112,14 @@ Public Module Ui
     End Sub
 
     Private ReadOnly seen As New Dictionary(Of Form, DateTime)
+    Private ReadOnly answered As New HashSet(Of Form)
+
+    Private Sub forgetHidden(ByVal sender As Object, ByVal e As EventArgs)
+        Dim dialog = DirectCast(sender, Form)
+        If dialog.Visible Then Exit Sub
+        answered.Remove(dialog)
+        RemoveHandler dialog.VisibleChanged, AddressOf forgetHidden
+    End Sub
 
     ' Looks at the innermost modal dialog: answers it when a test asked to, else closes it after 2 s.
     Private Sub answerDialogs(ByVal sender As Object, ByVal e As EventArgs)
@@ -119,12 +127,20 @@ Public Module Ui
             seen.Remove(gone)
         Next
         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
-        If dialog Is Nothing Then Exit Sub
+        ' A dialog answered once is not answered again until it has been hidden (it may still be
+        ' closing, and a default instance is shown again as the next dialog).
+        If dialog Is Nothing OrElse answered.Contains(dialog) Then Exit Sub
+        answered.Add(dialog)
+        AddHandler dialog.VisibleChanged, AddressOf forgetHidden
         Dim answer As Func(Of Form, Boolean) = Nothing
         SyncLock answers
             answer = answers.FirstOrDefault(Function(a) a(dialog))
             If answer IsNot Nothing Then answers.Remove(answer)
         End SyncLock
+        If answer Is Nothing Then
+            answered.Remove(dialog)
+            RemoveHandler dialog.VisibleChanged, AddressOf forgetHidden
+        End If
         If answer IsNot Nothing Then
             seen.Remove(dialog)
         ElseIf Not seen.ContainsKey(dialog) Then
