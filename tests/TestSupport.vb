@@ -112,13 +112,12 @@ Public Module Ui
     End Sub
 
     Private ReadOnly seen As New Dictionary(Of Form, DateTime)
-    Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly answered As New Dictionary(Of Form, DateTime)
 
-    Private Sub forgetHidden(ByVal sender As Object, ByVal e As EventArgs)
-        Dim dialog = DirectCast(sender, Form)
-        If dialog.Visible Then Exit Sub
-        answered.Remove(dialog)
-        RemoveHandler dialog.VisibleChanged, AddressOf forgetHidden
+    ' A dialog shown again (a default instance loads at each ShowDialog) may be answered again.
+    Private Sub forgetAnswered(ByVal sender As Object, ByVal e As EventArgs)
+        answered.Remove(DirectCast(sender, Form))
+        RemoveHandler DirectCast(sender, Form).Load, AddressOf forgetAnswered
     End Sub
 
     ' Looks at the innermost modal dialog: answers it when a test asked to, else closes it after 2 s.
@@ -127,11 +126,13 @@ Public Module Ui
             seen.Remove(gone)
         Next
         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
-        ' A dialog answered once is not answered again until it has been hidden (it may still be
-        ' closing, and a default instance is shown again as the next dialog).
-        If dialog Is Nothing OrElse answered.Contains(dialog) Then Exit Sub
-        answered.Add(dialog)
-        AddHandler dialog.VisibleChanged, AddressOf forgetHidden
+        ' A dialog just answered may still be closing: it is not answered again until it is shown
+        ' again, or 5 s have gone by.
+        If dialog Is Nothing Then Exit Sub
+        If answered.ContainsKey(dialog) AndAlso DateTime.Now - answered(dialog) < TimeSpan.FromSeconds(5) Then Exit Sub
+        answered(dialog) = DateTime.Now
+        RemoveHandler dialog.Load, AddressOf forgetAnswered
+        AddHandler dialog.Load, AddressOf forgetAnswered
         Dim answer As Func(Of Form, Boolean) = Nothing
         SyncLock answers
             answer = answers.FirstOrDefault(Function(a) a(dialog))
@@ -139,7 +140,7 @@ Public Module Ui
         End SyncLock
         If answer Is Nothing Then
             answered.Remove(dialog)
-            RemoveHandler dialog.VisibleChanged, AddressOf forgetHidden
+            RemoveHandler dialog.Load, AddressOf forgetAnswered
         End If
         If answer IsNot Nothing Then
             seen.Remove(dialog)
