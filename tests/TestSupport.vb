@@ -138,13 +138,13 @@ Public Module Ui
             answer = answers.FirstOrDefault(Function(a) a(dialog))
             If answer IsNot Nothing Then answers.Remove(answer)
         End SyncLock
-        If answer Is Nothing Then
-            answered.Remove(dialog)
-            RemoveHandler dialog.Load, AddressOf forgetAnswered
-        End If
         If answer IsNot Nothing Then
             seen.Remove(dialog)
-        ElseIf Not seen.ContainsKey(dialog) Then
+            Exit Sub
+        End If
+        answered.Remove(dialog)
+        RemoveHandler dialog.Load, AddressOf forgetAnswered
+        If Not seen.ContainsKey(dialog) Then
             seen(dialog) = DateTime.Now
         ElseIf DateTime.Now - seen(dialog) > TimeSpan.FromSeconds(2) Then
             seen.Remove(dialog)
