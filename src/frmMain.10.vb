@@ -76,6 +76,7 @@ Partial Public Class frmMain
         Else
             If Common.Constants.optionsDTO.isTyroProperty = 1 Then
                 processIndex = 2
+                EFTPOSOrderTotal = purchaseAmount
 
                 ' Tyro takes the amount in cents, e.g. 12.50 becomes 1250.
                 adapter.Purchase(Convert.ToInt32(Double.Parse(purchaseAmount * 100)), 0)
@@ -151,6 +152,7 @@ Partial Public Class frmMain
         Else
             If Common.Constants.optionsDTO.isTyroProperty = 1 Then
                 processIndex = 3
+                EFTPOSOrderTotal = purchaseAmount
 
                 adapter.Purchase(Convert.ToInt32(Double.Parse(purchaseAmount * 100)), 0)
             Else

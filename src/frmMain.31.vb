@@ -100,6 +100,7 @@ Partial Public Class frmMain
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
 
             YYprocessIndex = 0
+            YYEFTPOSOrderTotal = amount
             ' Purchase takes the amount in cents, so 12.50 is sent as 1250. Convert.ToInt32
             ' rounds, so a product such as 1249.9999999 still gives 1250.
             YYadapter.Purchase(Convert.ToInt32(Double.Parse(amount * 100)), 0)
@@ -213,6 +214,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             YYprocessIndex = 1
+            YYEFTPOSOrderTotal = amount
             YYadapter.Purchase(Convert.ToInt32(Double.Parse(amount * 100)), 0)
         Else
             YYEftposAddTo(1)
@@ -281,6 +283,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             YYprocessIndex = 2
+            YYEFTPOSOrderTotal = amount
             YYadapter.Purchase(Convert.ToInt32(Double.Parse(amount * 100)), 0)
         Else
 
@@ -351,6 +354,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             YYprocessIndex = 3
+            YYEFTPOSOrderTotal = amount
             YYadapter.Purchase(Convert.ToInt32(Double.Parse(amount * 100)), 0)
         Else
 

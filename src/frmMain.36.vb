@@ -71,6 +71,7 @@ Partial Public Class frmMain
                 End Try
             ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
                 processIndex = 8
+                EFTPOSOrderTotal = CDbl(lblSplitSelectedBill.Text)
                 ' Tyro gets the amount in cents, so a bill of 12.50 is sent as 1250. There is no
                 ' Try here, so a failure reaches the caller.
                 adapter.Purchase(Convert.ToInt32(Double.Parse((lblSplitSelectedBill.Text * 100))), 0)
@@ -194,6 +195,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             processIndex = 9
+            EFTPOSOrderTotal = CDbl(lblSplitSelectedBill.Text)
             adapter.Purchase(Convert.ToInt32(Double.Parse((lblSplitSelectedBill.Text * 100))), 0)
         Else
             ' With no terminal the card payment is recorded at once and the drawer opens as for
@@ -236,6 +238,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             processIndex = 9
+            EFTPOSOrderTotal = CDbl(lblSplitSelectedBill.Text)
             adapter.Purchase(Convert.ToInt32(Double.Parse((lblSplitSelectedBill.Text * 100))), 0)
         Else
             Common.mainFunctions.opendrawer() 'open me the drawer
@@ -275,6 +278,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             processIndex = 9
+            EFTPOSOrderTotal = CDbl(lblSplitSelectedBill.Text)
             adapter.Purchase(Convert.ToInt32(Double.Parse((lblSplitSelectedBill.Text * 100))), 0)
         Else
             Common.mainFunctions.opendrawer() 'open me the drawer
@@ -314,6 +318,7 @@ Partial Public Class frmMain
             End Try
         ElseIf Common.Constants.optionsDTO.isTyroProperty = 1 Then
             processIndex = 9
+            EFTPOSOrderTotal = CDbl(lblSplitSelectedBill.Text)
             adapter.Purchase(Convert.ToInt32(Double.Parse((lblSplitSelectedBill.Text * 100))), 0)
         Else
             Common.mainFunctions.opendrawer() 'open me the drawer

@@ -571,6 +571,7 @@ Partial Public Class frmMain
         ElseIf Constants.optionsDTO.isTyroProperty = 1 Then
 
             processIndex = 0
+            EFTPOSOrderTotal = eftposAmount
             ' 12.35 * 100 gives 1234.9999…, which rounds to 1235 cents. Amounts above about
             ' 21,474,836.47 overflow Int32.
             Dim amountInCents As Integer = System.Convert.ToInt32(System.Double.Parse((eftposAmount) * 100))
@@ -652,6 +653,7 @@ Partial Public Class frmMain
         ElseIf Constants.optionsDTO.isTyroProperty = 1 Then
 
             processIndex = 1
+            EFTPOSOrderTotal = VisaAmount
             Dim amountInCents As Integer = System.Convert.ToInt32(System.Double.Parse((VisaAmount) * 100))
             adapter.Purchase(amountInCents, 0)
 

@@ -27,6 +27,30 @@ Public Class CardTests
     End Sub
 
     <Fact>
+    Public Sub EachCardPartOfATakeawayIsRecordedWithItsAmount()
+        Dim name As String = CardSale.AddProduct(19.5)
+        CardSale.UseTerminal(tyro:=1, pcEftpos:=0)
+        Dim last As Integer = CInt(TestSupport.Sql("select isnull(max(ID), 0) from tyroTransactions"))
+        Try
+            CardSale.StartTakeaway(name)
+            For Each key In {"btn_show_pay", "btn_1", "btn_0", "btnVisa"}
+                CardSale.Press(key)
+            Next
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.lblAlreadyPaid.Text.Contains("Visa")), "the Visa part was not taken")
+            For Each key In {"btn_9", "btn_Dot", "btn_5", "btnMastercard"}
+                CardSale.Press(key)
+            Next
+
+            CardSale.WaitForOrder(name)
+            Assert.Equal(10.0, CDbl(TestSupport.Sql("select t_amount from tyroTransactions where ID = (select min(ID) from tyroTransactions where ID > @p0)", last)))
+            Assert.Equal(9.5, CDbl(TestSupport.Sql("select t_amount from tyroTransactions where ID = (select max(ID) from tyroTransactions where ID > @p0)", last)))
+        Finally
+            CardSale.UseTerminal(0, 0)
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ATakeawayPaidByEftposThroughPcEftposIsStoredWithTheCardPaymentAndPrinted()
         Dim name As String = CardSale.AddProduct(8.4)
         CardSale.UseTerminal(tyro:=0, pcEftpos:=1)
