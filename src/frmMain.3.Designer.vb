@@ -47,6 +47,8 @@ Partial Class frmMain
     Friend WithEvents txtAmountEntered_2 As System.Windows.Forms.TextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents btnAmex_2 As System.Windows.Forms.Button
+    Friend WithEvents btnPayPal_2 As System.Windows.Forms.Button
+    Friend WithEvents btnCharity_2 As System.Windows.Forms.Button
     Friend WithEvents btnCancelTablePay As System.Windows.Forms.Button
     Friend WithEvents btnCancelPay As System.Windows.Forms.Button
     Friend WithEvents xPanel_TableOptions As System.Windows.Forms.Panel

@@ -365,7 +365,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnPayPal_2_Click(ByVal sender As System.Object, _
-        ByVal e As System.EventArgs)
+        ByVal e As System.EventArgs) Handles btnPayPal_2.Click
 
         If barcodeFlag = 1 Then
             enterKeyPressed()
@@ -383,7 +383,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnCharity_2_Click(ByVal sender As System.Object, _
-        ByVal e As System.EventArgs)
+        ByVal e As System.EventArgs) Handles btnCharity_2.Click
 
         If barcodeFlag = 1 Then
             enterKeyPressed()

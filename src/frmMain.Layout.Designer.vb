@@ -166,6 +166,8 @@ Partial Class frmMain
         Me.btnMastercard_2 = New System.Windows.Forms.Button()
         Me.btnAmex_2 = New System.Windows.Forms.Button()
         Me.btnLoyalty_2 = New System.Windows.Forms.Button()
+        Me.btnPayPal_2 = New System.Windows.Forms.Button()
+        Me.btnCharity_2 = New System.Windows.Forms.Button()
         Me.lblTotal_2_2 = New System.Windows.Forms.Label()
         Me.btnVoucher = New System.Windows.Forms.Button()
         Me.btnTableAddTips = New System.Windows.Forms.Button()
@@ -1066,6 +1068,8 @@ Partial Class frmMain
         Me.xPanel_PayTable.Controls.Add(Me.btnMastercard_2)
         Me.xPanel_PayTable.Controls.Add(Me.btnAmex_2)
         Me.xPanel_PayTable.Controls.Add(Me.btnLoyalty_2)
+        Me.xPanel_PayTable.Controls.Add(Me.btnPayPal_2)
+        Me.xPanel_PayTable.Controls.Add(Me.btnCharity_2)
         Me.xPanel_PayTable.Controls.Add(Me.lblTotal_2_2)
         Me.xPanel_PayTable.Controls.Add(Me.btnVoucher)
         Me.xPanel_PayTable.Controls.Add(Me.btnTableAddTips)
@@ -2396,6 +2400,16 @@ Partial Class frmMain
         Me.btnLoyalty_2.Size = New System.Drawing.Size(150, 70)
         Me.btnLoyalty_2.TabIndex = 27
         Me.btnLoyalty_2.Text = "Account"
+        Me.btnPayPal_2.Location = New System.Drawing.Point(680, 145)
+        Me.btnPayPal_2.Name = "btnPayPal_2"
+        Me.btnPayPal_2.Size = New System.Drawing.Size(120, 60)
+        Me.btnPayPal_2.TabIndex = 35
+        Me.btnPayPal_2.Text = "PayPal"
+        Me.btnCharity_2.Location = New System.Drawing.Point(680, 210)
+        Me.btnCharity_2.Name = "btnCharity_2"
+        Me.btnCharity_2.Size = New System.Drawing.Size(120, 60)
+        Me.btnCharity_2.TabIndex = 36
+        Me.btnCharity_2.Text = "Charity"
         Me.lblTotal_2_2.Location = New System.Drawing.Point(680, 15)
         Me.lblTotal_2_2.Name = "lblTotal_2_2"
         Me.lblTotal_2_2.Size = New System.Drawing.Size(120, 30)

@@ -189,6 +189,29 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub ATableIsPaidPartByPayPalAndTheRestByCharity()
+        Dim pin As Integer = TheProgram.AddStaff()
+        AddProduct("Curry " & pin, 16.5)
+        LogInToFloor(pin)
+        Dim n As Integer = SendTableOrder(1, "Curry " & pin, 1)
+        Dim orderID As Integer = LastOrder(n)
+
+        Ui.Answer(Of frmChangeSimplePayTable)(Sub(f) f.btnYes.PerformClick())
+        PressTable(n)
+        Ui.Run(Sub()
+                   Dim m = TheProgram.Main
+                   For Each b In {m.btnPayTableOrder, m.btn_1_2, m.btn_0_2, m.btnPayPal_2, m.btn_6_2, m.btn_Dot_2, m.btn_5_2, m.btnCharity_2}
+                       b.PerformClick()
+                   Next
+               End Sub)
+        Assert.True(Ui.WaitFor(Function() OnFloor()), "the floor did not come back after paying; unanswered: " & String.Join(" | ", Ui.Unanswered))
+
+        Assert.Equal(10.0, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'PayPal'", orderID)), 2)
+        Assert.Equal(6.5, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Charity'", orderID)), 2)
+        Assert.True(CardSale.Printed("Curry " & pin, "PayPal: $10.00", "Charity: $6.50"), "no receipt of both payments was printed")
+    End Sub
+
+    <Fact>
     Public Sub ASentLinesQuantityIsChangedOnTheTable()
         Dim pin As Integer = TheProgram.AddStaff()
         AddProduct("Wine " & pin, 9)
