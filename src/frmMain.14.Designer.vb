@@ -19,6 +19,7 @@ Partial Class frmMain
     Friend WithEvents t_old_description As System.Windows.Forms.TextBox
     Friend WithEvents lblCost As System.Windows.Forms.Label
     Friend WithEvents lnkSearchBookings As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkUnprintedOrders As System.Windows.Forms.LinkLabel
     Friend WithEvents btnPreview As System.Windows.Forms.Button
     Friend WithEvents Panel1_Login_New As System.Windows.Forms.Panel
     Friend WithEvents PictureBox2_Login_New As System.Windows.Forms.PictureBox

@@ -15,7 +15,7 @@ Imports System.Management
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub lnkUnprintedOrders_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lnkUnprintedOrders_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkUnprintedOrders.LinkClicked
         If barcodeFlag = 1 Then
             enterKeyPressed()
         Else

@@ -615,6 +615,7 @@ Partial Class frmMain
         Me.tbl50 = New System.Windows.Forms.Button()
         Me.lnkAddReservation = New System.Windows.Forms.LinkLabel()
         Me.lnkSearchBookings = New System.Windows.Forms.LinkLabel()
+        Me.lnkUnprintedOrders = New System.Windows.Forms.LinkLabel()
         Me.dgReservations = New System.Windows.Forms.DataGridView()
         Me.lblReservation1 = New System.Windows.Forms.Label()
         Me.lblReservation2 = New System.Windows.Forms.Label()
@@ -1562,6 +1563,7 @@ Partial Class frmMain
         Me.xPanel_Floor.Controls.Add(Me.tbl50)
         Me.xPanel_Floor.Controls.Add(Me.lnkAddReservation)
         Me.xPanel_Floor.Controls.Add(Me.lnkSearchBookings)
+        Me.xPanel_Floor.Controls.Add(Me.lnkUnprintedOrders)
         Me.xPanel_Floor.Controls.Add(Me.dgReservations)
         Me.xPanel_Floor.Controls.Add(Me.lblReservation1)
         Me.xPanel_Floor.Controls.Add(Me.lblReservation2)
@@ -4642,6 +4644,11 @@ Partial Class frmMain
         Me.lnkSearchBookings.Size = New System.Drawing.Size(180, 22)
         Me.lnkSearchBookings.TabIndex = 101
         Me.lnkSearchBookings.Text = "Search Bookings"
+        Me.lnkUnprintedOrders.Location = New System.Drawing.Point(600, 370)
+        Me.lnkUnprintedOrders.Name = "lnkUnprintedOrders"
+        Me.lnkUnprintedOrders.Size = New System.Drawing.Size(180, 22)
+        Me.lnkUnprintedOrders.TabIndex = 114
+        Me.lnkUnprintedOrders.Text = "Unprinted Orders"
         Me.dgReservations.AllowUserToAddRows = False
         Me.dgReservations.AllowUserToDeleteRows = False
         Me.dgReservations.ColumnHeadersVisible = False

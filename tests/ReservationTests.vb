@@ -121,6 +121,20 @@ Public Class ReservationTests
         Assert.Empty(Ui.Unanswered)
     End Sub
 
+    <Fact>
+    Public Sub TheUnprintedOrdersLinkListsTheOnlineOrdersNotYetPrinted()
+        Dim orderID = CInt(TestSupport.Sql("insert into orders (t_date, t_orderNotes, t_orderTotal, t_staffString, t_show, t_isPrinted) values (getdate(), 'ONLINE', 12, 'Web', 1, 0); select scope_identity()"))
+        Dim found As New List(Of String)
+        Ui.Answer(Of frmSearch)(Sub(f)
+                                     found.AddRange(f.dgSearchResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                                     f.btnCancel.PerformClick()
+                                 End Sub)
+        Ui.Run(Sub() ClickLink(TheProgram.Main.lnkUnprintedOrders))
+
+        Assert.Contains(CStr(orderID), found)
+        Assert.Empty(Ui.Unanswered)
+    End Sub
+
     ' The table, with today's bookings on it from earlier runs cancelled.
     Private Function FreeTable(ByVal table As Integer) As Integer
         TestSupport.Sql("update reservations set t_show = 0 where tableID = @p0 and t_year = @p1 and t_month = @p2 and t_day = @p3", table, Now.Year, Now.Month, Now.Day)
