@@ -353,6 +353,24 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Prints the takeaway cart as it stands as a bill; no order is stored and nothing is paid.
+    ''' </summary>
+    Private Sub btn_print_half_way_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_print_half_way.Click
+        If barcodeFlag = 1 Then
+            enterKeyPressed()
+            Exit Sub
+        End If
+
+        If cartDTO.Count = 0 Then
+            frmInformation.lblInformation.Text = "Your cart is empty!"
+            hideThenShow(1)
+            Exit Sub
+        End If
+        Common.doPrint.printReceipt_DTO = mainFunctions.printCartBill(btnSelectTable.Text, cartDTO, orderTotal, orderGST, orderDiscountExtra * -1)
+        Common.doPrint.printReceipt()
+    End Sub
+
+    ''' <summary>
     ''' Takeaway twin of btnClearLast_2_Click: drops the tenders entered so far.
     ''' </summary>
     Private Sub btnClearLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearLast.Click

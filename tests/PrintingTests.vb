@@ -103,6 +103,31 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub TheHalfWayPrintPrintsTheTakeawayCartAsABillAndKeepsIt()
+        Dim n As Integer = TestSupport.Unique("products", "t_productID")
+        AddProduct("Dumpling " & n, 7.5, 1, "t_sentToPrinter")
+        AddProduct("Rice " & n, 3.0, 2, "t_sentToPrinter")
+        LogInToFloor()
+        Dim before = SpoolFiles()
+        Ui.Run(Sub()
+                   TheProgram.Main.btnGetTakeaway.PerformClick()
+                   TheProgram.Main.btn_left_cat_1.PerformClick()
+                   TheProgram.Press(TheProgram.Main.btn_pro_1)
+                   TheProgram.Press(TheProgram.Main.btn_pro_2)
+                   TheProgram.Press(TheProgram.Main.btn_print_half_way)
+               End Sub)
+
+        Dim bill = NewJobs(before).Single()
+        Assert.StartsWith("REPORT: printOrderSmall", bill)
+        Assert.Contains("1 x Dumpling " & n, bill)
+        Assert.Contains("1 x Rice " & n, bill)
+        Assert.Contains(Money(10.5), bill)
+        Assert.Equal(0, CInt(TestSupport.Sql("select count(*) from orderItems where t_dsca = @p0", "Dumpling " & n)))
+        Assert.Equal(2, Ui.Run(Function() frmMain.cartDTO.Count))
+        Ui.Run(Sub() TheProgram.Main.showNumpad())
+    End Sub
+
+    <Fact>
     Public Sub AMainsAwayDocketPrintsAtTheKitchenForTheTable()
         Dim n As Integer = TestSupport.Unique("products", "t_productID")
         AddProduct("Lamb " & n, 21.0, 1, "t_sentToPrinter")

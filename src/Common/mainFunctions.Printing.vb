@@ -63,6 +63,24 @@ Partial Public Class mainFunctions
     End Function
 
     ''' <summary>
+    ''' The bill of a cart not stored yet (the half way print): its lines and totals, no payment.
+    ''' </summary>
+    Public Shared Function printCartBill(ByVal t_orderNotes As String, ByVal cart As List(Of DTO.Product.cartDTO), ByVal total As Double, ByVal gst As Double, ByVal discount As Double) As List(Of DTO.Printing.printOrderSmallDTO)
+        Dim receipt As DTO.Printing.printOrderSmallDTO = newReceipt("BILL", New DTO.Order.orderDTO With {.t_dateProperty = Now, .t_orderNotesProperty = t_orderNotes, .t_staffStringProperty = frmMain.theStaffName})
+        Dim lines As New List(Of String)
+        Dim prices As New List(Of String)
+
+        For i As Integer = 0 To cart.Count - 1
+            addLine(lines, prices, cart(i).t_qtyProperty & " x " & cart(i).t_productProperty, String.Format("{0:C}", cart(i).t_totalProperty))
+        Next
+        addTotals(lines, prices, total, gst, discount, 0)
+
+        receipt.TheLineProperty = String.Join(lineBreak, lines)
+        receipt.TheLinePriceProperty = String.Join(lineBreak, prices)
+        Return New List(Of DTO.Printing.printOrderSmallDTO) From {receipt}
+    End Function
+
+    ''' <summary>
     ''' The docket of one station (printerID = slot 0 to 7) for an order: its lines in
     ''' orderItems_2 after fromOrderItemID_2, course markers kept ahead of the items they head.
     ''' TheLineProperty is "" when none of them go to this station. A docket for items added to
