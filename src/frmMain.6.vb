@@ -504,11 +504,17 @@ Partial Public Class frmMain
         Try
 
             Dim id As Char = e.KeyChar
-            ' "~" starts barcode capture. The characters that follow are buffered and kept out of
-            ' the form until Enter.
-            If id.ToString = "~" Then
+            ' "~" starts barcode capture, a staff card's while the PIN panel shows. The characters
+            ' that follow are buffered and kept out of the form until Enter.
+            If id.ToString = "~" And Panel1_Login_New.Location = New Point(loginNewX, loginNewY) Then
+                barcodeData_Login_New = ""
+                barcodeFlag_Login_New = 1
+            ElseIf id.ToString = "~" Then
                 barcodeData = ""
                 barcodeFlag = 1
+            ElseIf e.KeyChar = ChrW(Keys.Enter) And barcodeFlag_Login_New = 1 Then
+                e.Handled = True
+                enterKeyPressed_Login_New()
             ElseIf e.KeyChar = ChrW(Keys.Enter) And barcodeFlag = 1 Then
                 barcodeFlag = 0
                 e.Handled = True
@@ -529,14 +535,18 @@ Partial Public Class frmMain
             End If
             e.Handled = True
         End If
+        If barcodeFlag_Login_New = 1 Then
+            If Not e.KeyChar.ToString.Equals("~") Then barcodeData_Login_New = barcodeData_Login_New & e.KeyChar.ToString
+            e.Handled = True
+        End If
 
     End Sub
 
     Private Sub frmMaintainClients_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' The login panel at (loginNewX, loginNewY) means PIN entry is showing. Digits from both
-        ' the number row and the numpad feed the PIN there.
-        If Panel1_Login_New.Location = New Point(loginNewX, loginNewY) Then
+        ' the number row and the numpad feed the PIN there, unless they come from a staff card.
+        If Panel1_Login_New.Location = New Point(loginNewX, loginNewY) And barcodeFlag_Login_New = 0 Then
 
             If e.KeyCode = Keys.NumPad0 Or e.KeyCode = Keys.D0 Then
                 btn_0_Login_New_Click(sender, e)

@@ -22,6 +22,28 @@ Public Class StartTests
         Assert.True(Ui.Run(Function() TheProgram.Main.lblWrongPass_Login_New.Visible))
     End Sub
 
+    ' A staff card swiped on the PIN panel: the reader types "~" (Shift+`; Mono's SendKeys reads
+    ' "{~}" as Enter), the card's data (the PIN is its 2nd to 4th characters) and Enter, one key
+    ' at a time (one SendWait queues all its key downs before its characters).
+    <Fact>
+    Public Sub AStaffCardSwipedOnThePinPanelLogsItsStaffMemberIn()
+        Dim pin As Integer = Enumerable.Range(100, 900).First(Function(p) CInt(TestSupport.Sql("select count(*) from staff where t_pass = @p0", p)) = 0)
+        Dim swipe As Action = Sub() Ui.Run(Sub()
+                                                TheProgram.Main.Activate()
+                                                For Each key In {"+`", "X"}.Concat(CStr(pin).Select(Function(c) CStr(c))).Concat({"4", "{ENTER}"})
+                                                    SendKeys.SendWait(key)
+                                                Next
+                                            End Sub)
+        Ui.Run(Sub() TheProgram.Main.btnLogoutFromFloor.PerformClick())
+        swipe()
+        Assert.True(Ui.WaitFor(Function() TheProgram.Main.lblWrongPass_Login_New.Visible), "an unknown card did not show the wrong PIN label")
+
+        TestSupport.Sql("insert into staff (t_name, t_pass, t_admin, t_show) values (@p0, @p1, 1, 1)", "Card " & pin, pin)
+        swipe()
+        Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the card did not log in")
+        Assert.Equal("Card " & pin, frmMain.theStaffName)
+    End Sub
+
     <Fact>
     Public Sub TheStartUpRoutinesConnectThroughServerIPAndLoadTheOptions()
         TestSupport.Sql("update options set t_printerName = @p0", "Kitchen Printer")
