@@ -36,7 +36,8 @@ Public Class CardTests
             For Each key In {"btn_show_pay", "btn_1", "btn_0", "btnVisa"}
                 CardSale.Press(key)
             Next
-            Assert.True(Ui.WaitFor(Function() TheProgram.Main.lblAlreadyPaid.Text.Contains("Visa")), "the Visa part was not taken")
+            ' The Visa part is done once the terminal's answer has locked the order screen for the sale.
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.lblAlreadyPaid.Text.Contains("Visa") AndAlso Not TheProgram.Main.btn_cat_1.Enabled), "the Visa part was not taken")
             For Each key In {"btn_9", "btn_Dot", "btn_5", "btnMastercard"}
                 CardSale.Press(key)
             Next

@@ -22,16 +22,17 @@ Public Class StartTests
         Assert.True(Ui.Run(Function() TheProgram.Main.lblWrongPass_Login_New.Visible))
     End Sub
 
-    ' A staff card swiped on the PIN panel: the reader types "~" (Shift+`; Mono's SendKeys reads
-    ' "{~}" as Enter), the card's data (the PIN is its 2nd to 4th characters) and Enter, one key
-    ' at a time (one SendWait queues all its key downs before its characters).
+    ' A staff card swiped on the PIN panel: the reader types "~", the card's data (the PIN is its
+    ' 2nd to 4th characters) and Enter; frmMain (KeyPreview) gets each key's KeyDown, then KeyPress.
     <Fact>
     Public Sub AStaffCardSwipedOnThePinPanelLogsItsStaffMemberIn()
         Dim pin As Integer = Enumerable.Range(100, 900).First(Function(p) CInt(TestSupport.Sql("select count(*) from staff where t_pass = @p0", p)) = 0)
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         Dim swipe As Action = Sub() Ui.Run(Sub()
-                                                TheProgram.Main.Activate()
-                                                For Each key In {"+`", "X"}.Concat(CStr(pin).Select(Function(c) CStr(c))).Concat({"4", "{ENTER}"})
-                                                    SendKeys.SendWait(key)
+                                                For Each c As Char In "~X" & pin & "4" & vbCr
+                                                    Dim key As Keys = If(c = "~"c, Keys.Oemtilde Or Keys.Shift, If(c = vbCr, Keys.Enter, CType(AscW(c), Keys)))
+                                                    GetType(Control).GetMethod("OnKeyDown", flags).Invoke(TheProgram.Main, {New KeyEventArgs(key)})
+                                                    GetType(Control).GetMethod("OnKeyPress", flags).Invoke(TheProgram.Main, {New KeyPressEventArgs(c)})
                                                 Next
                                             End Sub)
         Ui.Run(Sub() TheProgram.Main.btnLogoutFromFloor.PerformClick())
