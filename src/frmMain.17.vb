@@ -73,7 +73,7 @@ Partial Public Class frmMain
                 Try
 
                     ' Each printer setting has a fixed slot: 0 kitchen, 1 bar, 2 pizza, 3 A, 4 B,
-                    ' 5 C, 6 and 7 D. The same slot number must go to printSmallReceiptNetwork,
+                    ' 5 C, 6 D, 7 E. The same slot number must go to printSmallReceiptNetwork,
                     ' printReceipt_Kitchen, addLog and printToZebra in each block. An empty
                     ' setting skips its slot entirely.
                     If optionsDTO.T_printerNameProperty.Trim.Length > 0 Then
@@ -288,10 +288,8 @@ Partial Public Class frmMain
                             Call printToZebra(6)
                         End If
                     End If
-                    ' Slot 7 is gated and routed by the printer D setting, so it runs whenever
-                    ' slot 6 does.
-                    If optionsDTO.t_printerDProperty.Trim.Length > 0 Then
-                        If UCase(optionsDTO.t_printerDProperty).ToString.Trim().Contains("ZEBRA") = False Then
+                    If optionsDTO.t_printerEProperty.Trim.Length > 0 Then
+                        If UCase(optionsDTO.t_printerEProperty).ToString.Trim().Contains("ZEBRA") = False Then
 
                             printReceipt_DTO = printSmallReceiptNetwork(7, theNewOrderID, "Customer Paid: " & String.Format("{0:C}", CDbl(givenProperty)), "", appendOrderItemsLastID, appendOrderItemsLastID_2)
                             doPrint.printReceipt_DTO = printReceipt_DTO

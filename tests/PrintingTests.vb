@@ -103,6 +103,31 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub AProductForPrinterEPrintsItsDocketAtPrinterE()
+        Dim n As Integer = TestSupport.Unique("products", "t_productID")
+        AddProduct("Wine " & n, 9.0, 1, "t_sentToPrinter_e")
+        TestSupport.Sql("update options set t_printerE = @p0", "Cellar " & n)
+        Ui.Run(Sub() TheProgram.Main.checkAllOK())
+        Try
+            LogInToFloor()
+            Dim before = SpoolFiles()
+            Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
+            Ui.Run(Sub()
+                       TheProgram.Main.btnGetTakeaway.PerformClick()
+                       TheProgram.Main.btn_left_cat_1.PerformClick()
+                       TheProgram.Press(TheProgram.Main.btn_pro_1)
+                       TheProgram.Main.btn_show_pay.PerformClick()
+                       TheProgram.Main.btnCash.PerformClick()
+                   End Sub)
+
+            Assert.True(Ui.WaitFor(Function() NewJobs(before).Any(Function(j) j.Contains("PRINTER: Cellar " & n) AndAlso j.Contains("1X Wine " & n))), "nothing printed at printer E: " & String.Join(", ", Ui.Unanswered))
+        Finally
+            TestSupport.Sql("update options set t_printerE = ''")
+            Ui.Run(Sub() TheProgram.Main.checkAllOK())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AMainsAwayDocketPrintsAtTheKitchenForTheTable()
         Dim n As Integer = TestSupport.Unique("products", "t_productID")
         AddProduct("Lamb " & n, 21.0, 1, "t_sentToPrinter")
