@@ -494,7 +494,7 @@ Partial Public Class frmMain
 
             cartItem.t_categoryProperty = productDTO(0).t_categoryProperty
 
-            If UCase(cartItem.t_productProperty) = "MISC. GST FREE" Then
+            If UCase(productDTO(0).t_productProperty) = "MISC. GST FREE" Then
                 cartItem.t_taxProperty = 0
             Else
                 cartItem.t_taxProperty = productDTO(0).t_Tax_sProperty

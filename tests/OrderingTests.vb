@@ -122,6 +122,20 @@ Public Class OrderingTests
     End Sub
 
     <Fact>
+    Public Sub AMiscGstFreeItemCarriesNoGst()
+        Dim misc = AddProduct("MISC. GST FREE", 0)
+        TestSupport.Sql("update products set t_Tax_s = 10 where t_productID = @p0", misc)
+        Ui.Answer(Of frmMisc)(Sub(f)
+                                  DirectCast(f.pnlKeys.Controls("btn_8"), Button).PerformClick()
+                                  f.btnOK.PerformClick()
+                              End Sub)
+        PressProduct(misc)
+
+        Assert.True(Ui.WaitFor(Function() CartLine(misc) IsNot Nothing), "no MISC. GST FREE line: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(0.0, CDbl(CartLine(misc).t_taxProperty))
+    End Sub
+
+    <Fact>
     Public Sub ASubProductVariantIsAdded()
         Dim name = "Coffee " & TestSupport.Unique("products", "t_productID")
         Dim small = AddProduct(name, 3.5, "Drinks " & name, "Small")
