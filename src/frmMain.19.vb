@@ -286,7 +286,7 @@ Partial Public Class frmMain
             ' Rounds the discount down to five cents. The amount is first rounded to whole cents,
             ' then integer-divided by 5 and divided by 20. Example: 3.47 becomes 347, then 347 \ 5
             ' = 69, then 69 / 20 = 3.45.
-            frmDiscount.theAmount = Math.Round(frmDiscount.theAmount * 100) \ 5 / 20
+            frmDiscount.theAmount = (Math.Round(frmDiscount.theAmount * 100) \ 5) / 20
             ' A discount equal to the order total is refused too, so the total always stays above
             ' zero.
             If frmDiscount.theAmount >= orderTotal Then

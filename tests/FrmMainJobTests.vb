@@ -229,6 +229,30 @@ Public Class FrmMainJobTests
     End Sub
 
     <Fact>
+    Public Sub ATakeawayDiscountIsRoundedDownToFiveCentsAndStored()
+        Dim name = "Roast " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name, 21.53), name)
+        LogInAgain()
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
+        PressProduct(1)
+
+        Ui.Answer(Of frmDiscount)(Sub(f)
+                                      f.btn10.PerformClick()
+                                      f.btnOK.PerformClick()
+                                  End Sub)
+        Ui.Run(Sub() TheProgram.Press(Main.btnAddDiscount))
+        Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
+        Ui.Run(Sub()
+                   TheProgram.Press(Main.btn_show_pay)
+                   TheProgram.Press(Main.btn20Dollars)
+               End Sub)
+
+        Dim orderID = CardSale.WaitForOrder(name)
+        Assert.Equal(2.15, CDbl(TestSupport.Sql("select t_discount from orders where t_orderID = @p0", orderID)), 2)
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    <Fact>
     Public Sub ABarTabTableOpensWithItsName()
         Dim name = "Beer " & TestSupport.Unique("products", "t_stock")
         PutOnButton(1, AddProduct(name, 8), name)
