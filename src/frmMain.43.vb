@@ -17,13 +17,13 @@ Partial Public Class frmMain
         If (cartDTO.Count = 0) Then
         Else
 
-            ' 0 means no override, 1 means dessert, 2 means main. The button that is grey marks
+            ' 0 means no override, 4 means dessert, 2 means main. The button that is grey marks
             ' the active choice.
             If (cartDTO(theIndex).t_itemCategoryOverProperty = 0) Then
                 btn_main_genius.BackColor = Color.FromArgb(51, 51, 51)
                 btn_desserts_genius.BackColor = Color.FromArgb(51, 51, 51)
 
-            ElseIf (cartDTO(theIndex).t_itemCategoryOverProperty = 1) Then
+            ElseIf (cartDTO(theIndex).t_itemCategoryOverProperty = 4) Then
                 btn_desserts_genius.BackColor = Color.Gray
                 btn_main_genius.BackColor = Color.FromArgb(51, 51, 51)
             ElseIf (cartDTO(theIndex).t_itemCategoryOverProperty = 2) Then
@@ -66,10 +66,10 @@ Partial Public Class frmMain
 
         ' Same toggle as the main button: a second press clears the dessert mark to 0, otherwise
         ' the item becomes dessert.
-        If (cartDTO(theIndex).t_itemCategoryOverProperty = 1) Then
+        If (cartDTO(theIndex).t_itemCategoryOverProperty = 4) Then
             cartDTO(theIndex).t_itemCategoryOverProperty = 0
         Else
-            cartDTO(theIndex).t_itemCategoryOverProperty = 1
+            cartDTO(theIndex).t_itemCategoryOverProperty = 4
             btn_desserts_genius.BackColor = Color.Gray
         End If
     End Sub

@@ -143,7 +143,7 @@ Partial Public Class frmMain
 
     Sub refreshMainsDesserts(ByVal theLine As DTO.Product.cartDTO)
         btn_main.BackColor = If(theLine.t_itemCategoryOverProperty = 2, Color.Gray, Color.FromArgb(51, 51, 51))
-        btn_desserts.BackColor = If(theLine.t_itemCategoryOverProperty = 1, Color.Gray, Color.FromArgb(51, 51, 51))
+        btn_desserts.BackColor = If(theLine.t_itemCategoryOverProperty = 4, Color.Gray, Color.FromArgb(51, 51, 51))
     End Sub
 
     ''' <summary>
@@ -177,7 +177,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As btn_main_genius_Click / btn_desserts_genius_Click on the selected line: 2 main, 1
+    ''' As btn_main_genius_Click / btn_desserts_genius_Click on the selected line: 2 main, 4
     ''' dessert, a second press clears it to 0.
     ''' </summary>
     Private Sub btn_main_Click(sender As System.Object, e As System.EventArgs) Handles btn_main.Click, btn_desserts.Click
@@ -187,7 +187,7 @@ Partial Public Class frmMain
         End If
 
         Dim theLine As DTO.Product.cartDTO = cartDTO(dgCart.SelectedRows(0).Cells(8).Value - 1)
-        Dim theCategory As Integer = If(sender Is btn_main, 2, 1)
+        Dim theCategory As Integer = If(sender Is btn_main, 2, 4)
         theLine.t_itemCategoryOverProperty = If(theLine.t_itemCategoryOverProperty = theCategory, 0, theCategory)
         refreshMainsDesserts(theLine)
     End Sub

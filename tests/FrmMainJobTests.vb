@@ -147,6 +147,40 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
+    ' The Dessert button of the line edit panel files the line under DESSERTS on the kitchen docket.
+    <Fact>
+    Public Sub ALineMarkedDessertIsPreviewedUnderDesserts()
+        Dim name = "Flan " & TestSupport.Unique("products", "t_stock")
+        Dim id = AddProduct(name, 7)
+        TestSupport.Sql("update products set t_sentToPrinter = 1 where t_productID = @p0", id)
+        TestSupport.Sql("update options set t_printerName = 'Kitchen'")
+        Ui.Run(Sub() Main.checkAllOK())
+        Try
+            PutOnButton(1, id, name)
+            LogInAgain()
+            Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
+            PressProduct(1)
+            DoubleClickCartRow(0)
+            Ui.Run(Sub()
+                       TheProgram.Press(Main.btn_desserts)
+                       TheProgram.Press(Main.customize_btnOK)
+                   End Sub)
+
+            Dim docket As String = Nothing
+            Ui.Answer(Of frmPrinterLogsPreview)(Sub(f)
+                                                    docket = f.txtPrinter1.Text
+                                                    f.btnClose.PerformClick()
+                                                End Sub)
+            Ui.Run(Sub() TheProgram.Press(Main.btnPreview))
+            Assert.Contains("****** DESSERTS ******" & vbCrLf & "1X " & name, docket)
+            Assert.DoesNotContain("ENTREE", docket)
+        Finally
+            TestSupport.Sql("update options set t_printerName = ''")
+            Ui.Run(Sub() Main.checkAllOK())
+            Ui.Run(Sub() Main.showNumpad())
+        End Try
+    End Sub
+
     ' A table from..till with no order yet.
     Private Function FreeTable(ByVal from As Integer, ByVal till As Integer) As Integer
         For n = from To till
