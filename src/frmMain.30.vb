@@ -397,7 +397,7 @@ Partial Public Class frmMain
         If theIndex = 0 Then ' cash 
             payString_ = "Cash"
         ElseIf theIndex = 1 Then
-            payString_ = "VISA"
+            payString_ = "Visa"
         ElseIf theIndex = 2 Then
             payString_ = "MasterCard"
         ElseIf theIndex = 3 Then

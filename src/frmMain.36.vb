@@ -166,7 +166,7 @@ Partial Public Class frmMain
         Else
             ' Set before any terminal starts, so the card name is in place whenever payThisOnly
             ' runs for this payment.
-            payThisOnlyString = "VISA"
+            payThisOnlyString = "Visa"
         End If
 
         If Common.Constants.optionsDTO.isPCEftposProperty = 1 Then
@@ -366,7 +366,7 @@ Partial Public Class frmMain
         Dim paidByWhat As Integer = 0
         If payThisOnlyString = "Cash" Then
             paidByWhat = 0
-        ElseIf payThisOnlyString = "VISA" Then
+        ElseIf payThisOnlyString = "Visa" Then
             paidByWhat = 1
         ElseIf payThisOnlyString = "MasterCard" Then
             paidByWhat = 2

@@ -82,6 +82,37 @@ Public Class CardTests
         End Try
     End Sub
 
+    ' Without a terminal the part payment by Visa is taken at once; the rest is paid in cash.
+    <Fact>
+    Public Sub AVisaPartPaymentOfATableIsStoredWithTheOrder()
+        Dim first As String = CardSale.AddProduct(10.0)
+        Dim second As String = CardSale.AddProduct(6.0)
+        Dim table As Integer = CardSale.AddTable()
+        CardSale.UseTerminal(0, 0)
+        Try
+            TheProgram.LogIn(TheProgram.AddStaff())
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the floor panel is not on screen")
+            CardSale.Press("tbl" & table)
+            CardSale.Press("btn_2_covers")
+            CardSale.Press(first)
+            CardSale.Press(second)
+            CardSale.Press("btnAccount_2")
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the order was not sent; unanswered: " & String.Join(" | ", Ui.Unanswered))
+            CardSale.Press("tbl" & table)
+            CardSale.Press("btnPayTableOrder")
+            CardSale.Press("btnSplit")
+            CardSale.MoveToBill(first)
+            CardSale.Press("btnPartialPayVisa")
+            Ui.Answer(Of frmChangeSimplePayTable)(Sub(f) f.btnOK.PerformClick())
+            CardSale.Press("btnCash_2_2")
+
+            Dim orderID As Integer = CardSale.WaitForOrder(first)
+            Assert.Equal(10.0, CDbl(TestSupport.Sql("select sum(t_paid) from payments where t_orderID = @p0 and t_paymentMethod = 'Visa'", orderID)))
+        Finally
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
 End Class
 
 ' Sale set-up through the program: a product on a quick button, a takeaway, the terminal option.
@@ -101,12 +132,13 @@ Public Module CardSale
         Return name
     End Function
 
-    ' A table on the first floor's map, placed last; returns its number (its tbl button).
+    ' A table on the first floor's map, placed last, clear of the other tests' tables (tables that
+    ' touch are joint); returns its number (its tbl button).
     Public Function AddTable() As Integer
         ' A table no order and no floor-map row has used yet (other tests take tables too).
         Dim table As Integer = Enumerable.Range(1, 50).First(Function(n) CInt(TestSupport.Sql("select count(*) from orders where t_orderNotes = @p0", "TABLE: " & n)) +
                                                                         CInt(TestSupport.Sql("select count(*) from floorMap where tableNumber = @p0", n)) = 0)
-        TestSupport.Sql("insert into floorMap (tableNumber, theX, theY, t_level, t_style) values (@p0, 100, 100, 1, 1)", table)
+        TestSupport.Sql("insert into floorMap (tableNumber, theX, theY, t_level, t_style) values (@p0, 100 * @p0, 100, 1, 1)", table)
         Return table
     End Function
 
