@@ -534,7 +534,6 @@ Partial Public Class frmMain
         ' The flag is cleared before the data is handled so the next scan starts fresh.
         barcodeFlag = 0
         If Not barcodeData = "" Then
-            frmSearch.t_search_customer.Text = barcodeData
 
             'if is takeaway barcode 
             If (barcodeData.Contains("docket# ")) Then

@@ -1,6 +1,6 @@
 ' The frmMain jobs joined in frmMain.45.vb, driven through frmMain's own buttons: a takeaway paid
-' in cash, the barcode search, the line edit panel, and on a table order merge, tips and the table
-' discount, and the bar tab tables.
+' in cash, the barcode search, a card scan, the line edit panel, and on a table order merge, tips
+' and the table discount, the takeaway discount, and the bar tab tables.
 Public Class FrmMainJobTests
 
     Public Sub New()
@@ -107,6 +107,29 @@ Public Class FrmMainJobTests
 
         Assert.Equal({"Stew " & code & " x1 @7"}, CartLines())
         Assert.Empty(Ui.Unanswered)
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    ' A scan on the main screen is typed into frmMain: "~", the card number, Enter.
+    <Fact>
+    Public Sub ALoyaltyCardScannedOnTheMainScreenAttachesItsCustomer()
+        Dim name = "Pie " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name, 4), name)
+        Dim n = TestSupport.Unique("customers", "t_customerID")
+        TestSupport.Sql("insert into customers (t_name, t_surname, t_loyaltyID, t_show) values ('Card', @p0, @p1, 1)", CStr(n), "LC" & n)
+        LogInAgain()
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
+        PressProduct(1)
+
+        Ui.Run(Sub()
+                   For Each key As Char In "~LC" & n & vbCr
+                       Main.me_KeyPress(Main, New KeyPressEventArgs(key))
+                   Next
+               End Sub)
+
+        Assert.Equal("Card " & n, Ui.Run(Function() Main.btnMyCustomer.Text))
+        Assert.Empty(Ui.Unanswered)
+        Assert.False(Ui.Run(Function() Application.OpenForms.OfType(Of frmSearch)().Any(Function(f) f.Visible)), "frmSearch was left on screen")
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
