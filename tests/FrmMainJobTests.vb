@@ -1,6 +1,6 @@
 ' The frmMain jobs joined in frmMain.45.vb, driven through frmMain's own buttons: a takeaway paid
-' in cash, the barcode search, the line edit panel, and on a table order merge, tips and the table
-' discount, and the bar tab tables.
+' in cash, the barcode search, a card scan, the line edit panel, and on a table order merge, tips
+' and the table discount, the takeaway discount, and the bar tab tables.
 Public Class FrmMainJobTests
 
     Public Sub New()
@@ -110,6 +110,29 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
+    ' A scan on the main screen is typed into frmMain: "~", the card number, Enter.
+    <Fact>
+    Public Sub ALoyaltyCardScannedOnTheMainScreenAttachesItsCustomer()
+        Dim name = "Pie " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name, 4), name)
+        Dim n = TestSupport.Unique("customers", "t_customerID")
+        TestSupport.Sql("insert into customers (t_name, t_surname, t_loyaltyID, t_show) values ('Card', @p0, @p1, 1)", CStr(n), "LC" & n)
+        LogInAgain()
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
+        PressProduct(1)
+
+        Ui.Run(Sub()
+                   For Each key As Char In "~LC" & n & vbCr
+                       Main.me_KeyPress(Main, New KeyPressEventArgs(key))
+                   Next
+               End Sub)
+
+        Assert.Equal("Card " & n, Ui.Run(Function() Main.btnMyCustomer.Text))
+        Assert.Empty(Ui.Unanswered)
+        Assert.False(Ui.Run(Function() Application.OpenForms.OfType(Of frmSearch)().Any(Function(f) f.Visible)), "frmSearch was left on screen")
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
     ' Double-clicks cart row i, as the user does to open the line edit panel.
     Private Sub DoubleClickCartRow(ByVal i As Integer)
         Ui.Run(Sub()
@@ -145,6 +168,40 @@ Public Class FrmMainJobTests
         Assert.Equal({name1 & " x3 @6.5"}, CartLines())
         Assert.Equal("$19.50", Ui.Run(Function() Main.lblTotal.Text))
         Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    ' The Dessert button of the line edit panel files the line under DESSERTS on the kitchen docket.
+    <Fact>
+    Public Sub ALineMarkedDessertIsPreviewedUnderDesserts()
+        Dim name = "Flan " & TestSupport.Unique("products", "t_stock")
+        Dim id = AddProduct(name, 7)
+        TestSupport.Sql("update products set t_sentToPrinter = 1 where t_productID = @p0", id)
+        TestSupport.Sql("update options set t_printerName = 'Kitchen'")
+        Ui.Run(Sub() Main.checkAllOK())
+        Try
+            PutOnButton(1, id, name)
+            LogInAgain()
+            Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
+            PressProduct(1)
+            DoubleClickCartRow(0)
+            Ui.Run(Sub()
+                       TheProgram.Press(Main.btn_desserts)
+                       TheProgram.Press(Main.customize_btnOK)
+                   End Sub)
+
+            Dim docket As String = Nothing
+            Ui.Answer(Of frmPrinterLogsPreview)(Sub(f)
+                                                    docket = f.txtPrinter1.Text
+                                                    f.btnClose.PerformClick()
+                                                End Sub)
+            Ui.Run(Sub() TheProgram.Press(Main.btnPreview))
+            Assert.Contains("****** DESSERTS ******" & vbCrLf & "1X " & name, docket)
+            Assert.DoesNotContain("ENTREE", docket)
+        Finally
+            TestSupport.Sql("update options set t_printerName = ''")
+            Ui.Run(Sub() Main.checkAllOK())
+            Ui.Run(Sub() Main.showNumpad())
+        End Try
     End Sub
 
     ' A table from..till with no order yet.
@@ -225,6 +282,30 @@ Public Class FrmMainJobTests
 
         Assert.Equal(25.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderNotes = @p0", "TABLE: " & table)))
         Assert.Equal(-5.0, CDbl(TestSupport.Sql("select t_discount from orders where t_orderNotes = @p0", "TABLE: " & table)))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
+    <Fact>
+    Public Sub ATakeawayDiscountIsRoundedDownToFiveCentsAndStored()
+        Dim name = "Roast " & TestSupport.Unique("products", "t_stock")
+        PutOnButton(1, AddProduct(name, 21.53), name)
+        LogInAgain()
+        Ui.Run(Sub() TheProgram.Press(Main.btnGetTakeaway))
+        PressProduct(1)
+
+        Ui.Answer(Of frmDiscount)(Sub(f)
+                                      f.btn10.PerformClick()
+                                      f.btnOK.PerformClick()
+                                  End Sub)
+        Ui.Run(Sub() TheProgram.Press(Main.btnAddDiscount))
+        Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
+        Ui.Run(Sub()
+                   TheProgram.Press(Main.btn_show_pay)
+                   TheProgram.Press(Main.btn20Dollars)
+               End Sub)
+
+        Dim orderID = CardSale.WaitForOrder(name)
+        Assert.Equal(2.15, CDbl(TestSupport.Sql("select t_discount from orders where t_orderID = @p0", orderID)), 2)
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
