@@ -2254,6 +2254,7 @@ Partial Class frmMain
         Me.btnExitEftpos.Size = New System.Drawing.Size(120, 70)
         Me.btnExitEftpos.TabIndex = 32
         Me.btnExitEftpos.Text = "Exit Eftpos"
+        Me.btnExitEftpos.Visible = False
         Me.Label5.Location = New System.Drawing.Point(20, 15)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(110, 30)

@@ -44,6 +44,19 @@ Public Class CardTests
         End Try
     End Sub
 
+    ' Exit Eftpos shows only once a card tender has started.
+    <Fact>
+    Public Sub ExitEftposIsHiddenOnThePayPanelOfANewSale()
+        Dim name As String = CardSale.AddProduct(4.0)
+        Try
+            CardSale.StartTakeaway(name)
+            Ui.Run(Sub() TheProgram.Main.btn_show_pay.PerformClick())
+            Assert.False(Ui.Run(Function() TheProgram.Main.btnExitEftpos.Visible))
+        Finally
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub APartOfASplitTableBillIsPaidByCard()
         Dim first As String = CardSale.AddProduct(10.0)
