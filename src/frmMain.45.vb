@@ -365,7 +365,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Takeaway twin of btnCancelTablePay_Click: clears the tenders and closes the pay panel.
+    ''' Takeaway twin of btnCancelTablePay_Click: clears the tenders and closes the pay panel;
+    ''' processed card tenders go through Exit Eftpos's refund prompt first.
     ''' </summary>
     Private Sub btnCancelPay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelPay.Click
         If barcodeFlag = 1 Then
@@ -373,6 +374,10 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
+        If HowManyProcessedEftpos() > 0 Then
+            btnExitEftpos_Click(sender, e)
+            If frmError.returnClick <> 1 Then Exit Sub
+        End If
         clearPay()
         If showPayPanel = 1 Then showPay()
     End Sub

@@ -57,6 +57,34 @@ Public Class CardTests
         End Try
     End Sub
 
+    ' Cancel after an approved part card tender asks about the refund and unlocks the cart.
+    <Fact>
+    Public Sub CancelAfterAnApprovedPartCardTenderAsksForTheRefundAndUnlocksTheCart()
+        Dim name As String = CardSale.AddProduct(20.0)
+        CardSale.UseTerminal(tyro:=1, pcEftpos:=0)
+        Dim message As String = Nothing
+        Try
+            CardSale.StartTakeaway(name)
+            Ui.Run(Sub()
+                       TheProgram.Main.btn_show_pay.PerformClick()
+                       TheProgram.Main.btn_5.PerformClick()
+                       TheProgram.Main.btnEftpos.PerformClick()
+                   End Sub)
+            Assert.True(Ui.WaitFor(Function() Not TheProgram.Main.btnClearSale.Enabled), "the card tender did not lock the cart")
+            Ui.Answer(Of frmError)(Sub(f)
+                                       message = f.lblError.Text
+                                       f.btnOK.PerformClick()
+                                   End Sub)
+            CardSale.Press("btnCancelPay")
+
+            Assert.Contains("refund Eftpos total of: $5.00", message)
+            Assert.True(Ui.Run(Function() TheProgram.Main.btnClearSale.Enabled AndAlso TheProgram.Main.btn_pro_1.Enabled), "the cart stayed locked")
+        Finally
+            CardSale.UseTerminal(0, 0)
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub APartOfASplitTableBillIsPaidByCard()
         Dim first As String = CardSale.AddProduct(10.0)
