@@ -240,6 +240,26 @@ Public Class PrintingTests
         Assert.Contains(rows, Function(r) r.StartsWith("""" & id & """") AndAlso r.Contains("Ann") AndAlso r.Contains(Money(50)))
     End Sub
 
+    ' A printer nickname saved in POS Options is shown when it opens again.
+    <Fact>
+    Public Sub APrinterNicknameSavedInPosOptionsShowsWhenTheyOpenAgain()
+        Dim nickname As String = "Pass " & TestSupport.Unique("products", "t_productID")
+        Dim shown As String = Nothing
+        LogInToFloor()
+        Ui.Answer(Of frmOptions)(Sub(f)
+                                     f.t_printer1.Text = nickname
+                                     f.btnOK.PerformClick()
+                                 End Sub)
+        Ui.Run(Sub() TheProgram.Main.btnPOSOptions.PerformClick())
+        Ui.Answer(Of frmOptions)(Sub(f)
+                                     shown = f.t_printer1.Text
+                                     f.btnCancel.PerformClick()
+                                 End Sub)
+        Ui.Run(Sub() TheProgram.Main.btnPOSOptions.PerformClick())
+
+        Assert.Equal(nickname, shown)
+    End Sub
+
     ' A drawer the till can't reach is logged; the No Sale still returns to the options.
     <Fact>
     Public Sub NoSaleWithAnUnreachableDrawerLogsTheErrorAndGoesOn()

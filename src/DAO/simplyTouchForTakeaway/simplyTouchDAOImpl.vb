@@ -252,6 +252,7 @@ Namespace DAO.simplyTouchForTakeaway
                 For i As Integer = 1 To 8
                     command.Parameters.AddWithValue("@l" & i, If(allPrinters(i - 1), ""))
                 Next
+                Constants.printerNames = allPrinters
                 command.Connection.Open()
                 result = command.ExecuteNonQuery()
             Catch ex As Exception
