@@ -67,8 +67,8 @@ Public Class frmUpdateReservation
 
     Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
         Dim dao As New reservationDAOImpl
-        ' A new time moves the booking's slots, keeping its length, when the table is free then.
-        If startSlot > -1 And cboTime.SelectedIndex <> startSlot Then
+        ' A new time or table moves the booking's slots, keeping its length, when the table is free then.
+        If startSlot > -1 And (cboTime.SelectedIndex <> startSlot Or cboTable.Text <> tableName) Then
             Dim duration As Double = dao.getReservationDuration(bookingID)
             Dim columns As List(Of String) = frmFloorReservation.slotColumns(cboTime.SelectedIndex, duration)
             dao.deleteReservationTime(bookingID)

@@ -102,6 +102,29 @@ Public Class ReservationTests
     End Sub
 
     <Fact>
+    Public Sub ABookingMovedOntoATableBookedThenIsRefused()
+        Dim booked = FreeTable(46)
+        Book(booked, "Guest " & TestSupport.Unique("reservations", "ID"))
+        Dim bookingID = Book(FreeTable(49), "Guest " & TestSupport.Unique("reservations", "ID"))
+        Ui.Run(Sub() TheProgram.Main.btnRefresh.PerformClick())
+        Dim message As String = Nothing
+        Ui.Answer(Of frmInformation)(Sub(i)
+                                         message = i.lblInformation.Text
+                                         i.btnOK.PerformClick()
+                                     End Sub)
+        ' Begun after the answer returns, so the message it shows is answered too.
+        Ui.Answer(Of frmUpdateReservation)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                              f.cboTable.SelectedIndex = booked - 1
+                                                                              f.btnSave.PerformClick()
+                                                                              f.btnClose.PerformClick()
+                                                                          End Sub)))
+        ClickRow(bookingID)
+
+        Assert.Equal("Table " & booked & " is already booked at this time!", message)
+        Assert.Equal(49, CInt(TestSupport.Sql("select tableID from reservations where ID = @p0", bookingID)))
+    End Sub
+
+    <Fact>
     Public Sub ABookingIsFoundBySearch()
         Dim table = FreeTable(49)
         Dim guest = "Guest " & TestSupport.Unique("reservations", "ID")
