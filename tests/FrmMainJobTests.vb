@@ -110,6 +110,37 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
+    ' An order of nothing owed (so not open) by the staff name, under the label; returns its ID.
+    Private Function AddOrder(ByVal staff As String, ByVal label As String) As Integer
+        Return CInt(TestSupport.Sql("insert into orders (t_date, t_orderNotes, t_orderTotal, t_gst, t_discount, t_staffString, t_show) values (getdate(), @p0, 0, 0, 0, @p1, 1); select scope_identity()", label, staff))
+    End Function
+
+    ' The first cells of the row of frmSearch's list holding the ID, as the button opens it.
+    Private Function SearchRow(ByVal button As Func(Of frmMain, Button), ByVal id As Integer) As String()
+        Dim cells As String() = Nothing
+        Ui.Answer(Of frmSearch)(Sub(f)
+                                    cells = f.dgSearchResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = id).Cells.Cast(Of DataGridViewCell)().Take(5).Select(Function(c) CStr(c.Value)).ToArray()
+                                    f.Close()
+                                End Sub)
+        Ui.Run(Sub() TheProgram.Press(button(Main)))
+        Return cells
+    End Function
+
+    ' Under frmSearch's headings: Order ID, Staff, Table # / Takeaway #; ID, Staff, Table, Date, Invoices.
+    <Fact>
+    Public Sub TheOrderAndReprintListsShowTheirColumnsUnderTheirHeadings()
+        Dim staff = "Staff " & TestSupport.Unique("products", "t_stock")
+        Dim orderID = AddOrder(staff, "TAKEAWAY: 63")
+        Dim reprintID = CInt(TestSupport.Sql("insert into rePrintTables (t_table, t_count, t_date) values ('TABLE: 7', 1, getdate()); select scope_identity()"))
+        TestSupport.Sql("insert into rePrintInvoices (t_rePrintID, t_orderID) values (@p0, @p1)", reprintID, orderID)
+        LogInAgain()
+
+        Assert.Equal({CStr(orderID), staff, "TAKEAWAY: 63"}, SearchRow(Function(m) m.btnViewOrder, orderID).Take(3).ToArray())
+        Dim reprint = SearchRow(Function(m) m.btnReprintTable, reprintID)
+        Assert.Equal({"TABLE: 7", "Inv#: " & orderID}, {reprint(2), reprint(4)})
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
     ' Double-clicks cart row i, as the user does to open the line edit panel.
     Private Sub DoubleClickCartRow(ByVal i As Integer)
         Ui.Run(Sub()

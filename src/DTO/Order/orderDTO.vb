@@ -27,7 +27,8 @@ Public Class orderDTO
     Private t_spare2 As String
     Private t_spare3 As String
 
-    ' t_spare columns: the grid addresses columns up to 24.
+    ' t_spare columns: the grid addresses columns up to 24. The first five are the order lists'
+    ' columns under frmSearch's headings: ID, staff, table/takeaway, date, total.
     Public Property t_orderIDProperty() As Integer
         Get
             Return t_orderID
@@ -37,30 +38,30 @@ Public Class orderDTO
         End Set
     End Property
 
-    Public Property t_dateProperty() As Date
-        Get
-            Return t_date
-        End Get
-        Set(ByVal Value As Date)
-            t_date = Value
-        End Set
-    End Property
-
-    Public Property t_customerProperty() As String
-        Get
-            Return t_customer
-        End Get
-        Set(ByVal Value As String)
-            t_customer = Value
-        End Set
-    End Property
-
     Public Property t_staffStringProperty() As String
         Get
             Return t_staffString
         End Get
         Set(ByVal Value As String)
             t_staffString = Value
+        End Set
+    End Property
+
+    Public Property t_orderNotesProperty() As String
+        Get
+            Return t_orderNotes
+        End Get
+        Set(ByVal Value As String)
+            t_orderNotes = Value
+        End Set
+    End Property
+
+    Public Property t_dateProperty() As Date
+        Get
+            Return t_date
+        End Get
+        Set(ByVal Value As Date)
+            t_date = Value
         End Set
     End Property
 
@@ -163,12 +164,12 @@ Public Class orderDTO
         End Set
     End Property
 
-    Public Property t_orderNotesProperty() As String
+    Public Property t_customerProperty() As String
         Get
-            Return t_orderNotes
+            Return t_customer
         End Get
         Set(ByVal Value As String)
-            t_orderNotes = Value
+            t_customer = Value
         End Set
     End Property
 

@@ -7,12 +7,23 @@ Public Class rePrintDTO
     Private t_orders As String
     Private t_total As Double
 
+    ' In the order of frmSearch's reprint headings ID, Staff, Table, Date, Invoices; no staff is kept,
+    ' so the total stands second.
     Public Property IDProperty() As Integer
         Get
             Return ID
         End Get
         Set(ByVal Value As Integer)
             ID = Value
+        End Set
+    End Property
+
+    Public Property t_totalProperty() As Double
+        Get
+            Return t_total
+        End Get
+        Set(ByVal Value As Double)
+            t_total = Value
         End Set
     End Property
 
@@ -40,15 +51,6 @@ Public Class rePrintDTO
         End Get
         Set(ByVal Value As String)
             t_orders = Value
-        End Set
-    End Property
-
-    Public Property t_totalProperty() As Double
-        Get
-            Return t_total
-        End Get
-        Set(ByVal Value As Double)
-            t_total = Value
         End Set
     End Property
 
