@@ -44,7 +44,7 @@ Public Class frmDeletedNote
 
     Private Sub btnPrintReport_Click(sender As System.Object, e As System.EventArgs) Handles btnPrintReport.Click
         ' Line breaks become spaces and single quotes are doubled, as in SQL string literals, so
-        ' "it's" is stored as "it''s".
+        ' "it's" becomes "it''s" (recordDeleteLog stores it as typed).
         frmSearch.deletedNote = t_name.Text.Replace(Chr(13) + Chr(10), " ").Replace("'", "''")
         Me.Close()
     End Sub

@@ -141,6 +141,29 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
+    <Fact>
+    Public Sub ADeletedOrderKeepsItsReasonAsTyped()
+        Dim orderID = AddOrder("Till", "TAKEAWAY: 62")
+        LogInAgain()
+        Ui.Answer(Of frmError)(Sub(f) f.btnOK.PerformClick())
+        Ui.Answer(Of frmDeletedNote)(Sub(f)
+                                         f.t_name.Text = "Customer didn't come back"
+                                         f.btnPrintReport.PerformClick()
+                                     End Sub)
+        ' Begun after the answer returns, so the dialogs it opens are answered too.
+        Ui.Answer(Of frmSearch)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                   Dim row = f.dgSearchResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = orderID)
+                                                                   f.dgSearchResults.CurrentCell = row.Cells(0)
+                                                                   row.Selected = True
+                                                                   f.btnDeleteOrder.PerformClick()
+                                                                   f.Close()
+                                                               End Sub)))
+        Ui.Run(Sub() TheProgram.Press(Main.btnDeleteOrder))
+
+        Assert.Equal("Customer didn't come back", CStr(TestSupport.Sql("select t_reason from deleteLogs where t_orderID = @p0", orderID)))
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
     ' Double-clicks cart row i, as the user does to open the line edit panel.
     Private Sub DoubleClickCartRow(ByVal i As Integer)
         Ui.Run(Sub()

@@ -681,8 +681,9 @@ Public Class orderDAOImpl
         Return execute("O54", "update orders set t_customerID = @customerID where t_orderID = @orderID", "@customerID", customerID, "@orderID", orderID)
     End Function
 
+    ' frmDeletedNote doubles quotes for string-built SQL; the parameter takes the reason as typed.
     Public Function recordDeleteLog(ByVal orderID As Integer, ByVal theReason As String) As Integer Implements orderDAO.recordDeleteLog
-        Return execute("O55", "insert into deleteLogs (t_orderID, t_reason, t_date) values (@orderID, @reason, {fn now()})", "@orderID", orderID, "@reason", theReason)
+        Return execute("O55", "insert into deleteLogs (t_orderID, t_reason, t_date) values (@orderID, @reason, {fn now()})", "@orderID", orderID, "@reason", theReason.Replace("''", "'"))
     End Function
 
     Public Function getPartialPaymentType(ByVal theID As Integer) As Integer Implements orderDAO.getPartialPaymentType
