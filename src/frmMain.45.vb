@@ -385,9 +385,11 @@ Partial Public Class frmMain
 
 #Region "Customers and updates"
     ''' <summary>
-    ''' Offers the customer's usual orders; the one picked is put in the cart at today's prices.
+    ''' Offers the customer's usual orders, when there are any; the one picked is put in the cart
+    ''' at today's prices.
     ''' </summary>
     Sub popupUsuals(ByVal customerID As Integer)
+        If New DAO.Customer.CustomerDAOImpl().getAllUsuals(customerID).Count = 0 Then Exit Sub
         frmSelectUsual.customerID = customerID
         hideThenShow(9)
 

@@ -175,8 +175,8 @@ Public Class OrderingTests
         Dim soup = AddProduct("Soup " & n, 7.5)
 
         StartTakeaway()
-        Ui.Answer(Of frmSelectUsual)(Sub(f) f.btnCancel.PerformClick())
         TakeCustomer(card)
+        Assert.DoesNotContain(Ui.Unanswered, Function(d) d.StartsWith("frmSelectUsual"))
         PressProduct(soup, newTakeaway:=False)
         Ui.Answer(Of frmUsual)(Sub(f)
                                    f.t_name.Text = "Friday"
