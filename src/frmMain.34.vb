@@ -479,7 +479,10 @@ Partial Public Class frmMain
 
         Dim val2 As New List(Of splitTableCartDTO)
         ' An empty list of the same type is bound first, so the grid still gets its columns when
-        ' theMainDG is empty. The column settings below index columns 0 to 4.
+        ' theMainDG is empty. The column settings below index columns 0 to 4. A new binding context
+        ' first: Mono's kept position in theMainDG would point past a row taken out, and rebinding
+        ' moves the current cell there and throws.
+        dgSplitMain.BindingContext = New BindingContext()
         dgSplitMain.DataSource = val2
 
         If theMainDG.Count > 0 Then

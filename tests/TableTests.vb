@@ -172,9 +172,10 @@ Public Class TableTests
                    Dim main = TheProgram.Main
                    main.btnPayTableOrder.PerformClick()
                    main.btnSplit.PerformClick()
-                   main.btnBill_1.PerformClick()
-                   ClickRow(main.dgSplitMain, 0)
+                   ' The last row first: the grid rebinds without it.
                    main.btnBill_2.PerformClick()
+                   ClickRow(main.dgSplitMain, 1)
+                   main.btnBill_1.PerformClick()
                    ClickRow(main.dgSplitMain, 0)
                    main.btnBill_1.PerformClick()
                    main.btnCASH_Split.PerformClick()
