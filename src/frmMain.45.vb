@@ -383,7 +383,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Takeaway twin of btnCancelTablePay_Click: clears the tenders and closes the pay panel.
+    ''' Takeaway twin of btnCancelTablePay_Click: clears the tenders and closes the pay panel;
+    ''' processed card tenders go through Exit Eftpos's refund prompt first.
     ''' </summary>
     Private Sub btnCancelPay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelPay.Click
         If barcodeFlag = 1 Then
@@ -391,6 +392,10 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
+        If HowManyProcessedEftpos() > 0 Then
+            btnExitEftpos_Click(sender, e)
+            If frmError.returnClick <> 1 Then Exit Sub
+        End If
         clearPay()
         If showPayPanel = 1 Then showPay()
     End Sub
@@ -398,9 +403,11 @@ Partial Public Class frmMain
 
 #Region "Customers and updates"
     ''' <summary>
-    ''' Offers the customer's usual orders; the one picked is put in the cart at today's prices.
+    ''' Offers the customer's usual orders, when there are any; the one picked is put in the cart
+    ''' at today's prices.
     ''' </summary>
     Sub popupUsuals(ByVal customerID As Integer)
+        If New DAO.Customer.CustomerDAOImpl().getAllUsuals(customerID).Count = 0 Then Exit Sub
         frmSelectUsual.customerID = customerID
         hideThenShow(9)
 
