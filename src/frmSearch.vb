@@ -81,7 +81,7 @@ Public Class frmSearch
         isCustomerReservation = 0
         reprintTable = 0
 
-        Me.Dispose()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
 
     End Sub
 

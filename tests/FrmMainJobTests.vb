@@ -133,6 +133,26 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
+    <Fact>
+    Public Sub ADocketScannedOnTheMainScreenOpensItsUnpaidOrder()
+        Dim orderID = CInt(TestSupport.Sql("insert into orders (t_date, t_orderNotes, t_orderTotal, t_gst, t_discount, t_given, t_staffString, t_show) values (getdate(), 'TAKEAWAY: 61', 12.5, 0, 0, 0, 'Till', 1); select scope_identity()"))
+        LogInAgain()
+        Dim opened As String = Nothing
+        Ui.Answer(Of frmPayOrder)(Sub(f)
+                                      opened = f.lblOrderID.Text
+                                      f.Close()
+                                  End Sub)
+        Ui.Run(Sub()
+                   For Each key As Char In "~docket# " & orderID & vbCr
+                       Main.me_KeyPress(Main, New KeyPressEventArgs(key))
+                   Next
+               End Sub)
+
+        Assert.True(Ui.WaitFor(Function() opened IsNot Nothing), "frmPayOrder did not open: " & String.Join(", ", Ui.Unanswered))
+        Assert.Equal(CStr(orderID), opened)
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
     ' An order of nothing owed (so not open) by the staff name, under the label; returns its ID.
     Private Function AddOrder(ByVal staff As String, ByVal label As String) As Integer
         Return CInt(TestSupport.Sql("insert into orders (t_date, t_orderNotes, t_orderTotal, t_gst, t_discount, t_staffString, t_show) values (getdate(), @p0, 0, 0, 0, @p1, 1); select scope_identity()", label, staff))

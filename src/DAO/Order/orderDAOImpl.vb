@@ -95,6 +95,7 @@ Public Class orderDAOImpl
                 .t_staffProperty = reader("t_staff"),
                 .t_driverProperty = reader("t_driver"),
                 .t_orderTotalProperty = reader("t_orderTotal"),
+                .t_spare1Property = CStr(reader("t_orderTotal")),
                 .t_givenStringProperty = CStr(Math.Round(CDbl(reader("t_remaining")), 2)),
                 .t_discountProperty = reader("t_discount"),
                 .t_gstProperty = reader("t_gst"),

@@ -110,6 +110,16 @@ Public Class orderDTO
         End Set
     End Property
 
+    ' Column 9: the order's total again, which the unpaid-orders list hands to frmPayOrder.
+    Public Property t_spare1Property() As String
+        Get
+            Return t_spare1
+        End Get
+        Set(ByVal Value As String)
+            t_spare1 = Value
+        End Set
+    End Property
+
     Public Property t_givenProperty() As Double
         Get
             Return t_given
@@ -224,15 +234,6 @@ Public Class orderDTO
         End Get
         Set(ByVal Value As String)
             t_deliveredTo3 = Value
-        End Set
-    End Property
-
-    Public Property t_spare1Property() As String
-        Get
-            Return t_spare1
-        End Get
-        Set(ByVal Value As String)
-            t_spare1 = Value
         End Set
     End Property
 
