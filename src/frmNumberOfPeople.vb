@@ -1,5 +1,6 @@
 ''' <summary>
-''' Covers keypad. OK puts the count in frmMain.numberOfPeople; Cancel leaves it as it was.
+''' Covers keypad. OK puts the count in frmMain.numberOfPeople; Cancel or an empty OK leaves it 0,
+''' which btnCovers_Click does not save.
 ''' </summary>
 Public Class frmNumberOfPeople
 
@@ -15,6 +16,7 @@ Public Class frmNumberOfPeople
     Private Sub frmNumberOfPeople_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         theLabel = ""
         lblAmount.Text = "0"
+        frmMain.numberOfPeople = 0
         btnOK.Select()
     End Sub
 

@@ -139,6 +139,36 @@ Public Class TableTests
         Assert.Contains("8.00", change)
     End Sub
 
+    ' Cancel on the covers keypad of an open table saves nothing, not the count typed before.
+    <Fact>
+    Public Sub CancelOnTheCoversKeypadKeepsTheTablesCovers()
+        Dim pin As Integer = TheProgram.AddStaff()
+        AddProduct("Tart " & pin, 6)
+        LogInToFloor(pin)
+        Dim first As Integer = SendTableOrder(2, "Tart " & pin, 1)
+        Dim second As Integer = SendTableOrder(2, "Tart " & pin, 1)
+        Try
+            Ui.Answer(Of frmNumberOfPeople)(Sub(f)
+                                                f.btn_5.PerformClick()
+                                                f.btnOK.PerformClick()
+                                            End Sub)
+            PressTable(first)
+            Ui.Run(Sub()
+                       TheProgram.Main.btnCovers.PerformClick()
+                       TheProgram.Main.btnCancelTableOptions.PerformClick()
+                   End Sub)
+            Ui.Answer(Of frmNumberOfPeople)(Sub(f) f.btnCancel.PerformClick())
+            PressTable(second)
+            Ui.Run(Sub() TheProgram.Main.btnCovers.PerformClick())
+
+            Assert.Equal(5, CInt(TestSupport.Sql("select t_numberOfPeople from orders where t_orderID = @p0", LastOrder(first))))
+            Assert.Equal(2, CInt(TestSupport.Sql("select t_numberOfPeople from orders where t_orderID = @p0", LastOrder(second))))
+        Finally
+            CloseTable(first)
+            CloseTable(second)
+        End Try
+    End Sub
+
     ' createOrderSplit_2 hides the pay-table panel after a payment; it must come back for the next.
     <Fact>
     Public Sub ASecondTableIsPaidAfterTheFirst()
