@@ -12,6 +12,8 @@ Partial Public Class mainFunctions
             theWeight.Product = kilos.ToString("0.000") & " kg @ " & String.Format("{0:C}", pricePerUnit) & "/kg"
             theWeight.Total = Math.Round(kilos * pricePerUnit, 2) - pricePerUnit
         End If
+        ' frmMain.doEnd hides the till while a popup item is weighed; it is shown again here.
+        frmMain.Show()
         Return theWeight
     End Function
 
