@@ -163,6 +163,29 @@ Public Class OrderingTests
         Assert.Equal(12.5, Ui.Run(Function() Double.Parse(change, Globalization.NumberStyles.Currency)), 2)
     End Sub
 
+    ' createOrder_2 stores a discounted takeaway's total before the discount: once the discounted
+    ' price is paid the order is not left open, and the receipt's TOTAL is that price.
+    <Fact>
+    Public Sub ATakeawayWithTheLoyaltyDiscountIsClosedByItsDiscountedPrice()
+        Dim n = TestSupport.Unique("customers", "t_customerID")
+        ' Above 1001, as the discount is for named customers.
+        TestSupport.Sql("insert into customers (t_customerID, t_name, t_loyaltyID, t_loyaltyDiscount, t_show) values (@p0, 'Loyal', @p1, 10, 1)", n, "LD" & n)
+        Dim fish = AddProduct("Fish " & n, 15.0)
+        PressProduct(fish)
+        TakeCustomer("LD" & n)
+        Dim answered As Boolean = False
+        Ui.Answer(Of frmChangeSimple)(Sub(f)
+                                          f.btnYes.PerformClick()
+                                          answered = True
+                                      End Sub)
+        PayTwentyCash()
+
+        Assert.True(Ui.WaitFor(Function() answered AndAlso CardSale.Printed("1 x Fish " & n, "'$1.50' + chr(10) + '$13.50'")), "no receipt with the TOTAL $13.50: " & String.Join(", ", Ui.Unanswered))
+        Dim orderID = CInt(TestSupport.Sql("select t_orderID from orderItems where t_productID = @p0", fish))
+        Dim notes = CStr(TestSupport.Sql("select t_orderNotes from orders where t_orderID = @p0", orderID))
+        Assert.Equal(0, New DAO.Order.orderDAOImpl().getRestaurantTotalOrderAnyDay(notes, 0).Count)
+    End Sub
+
     <Fact>
     Public Sub AUsualIsSavedAfterASaleAndOrderedAgain()
         ' The usuals are offered to customers above 1001 once any usual exists.

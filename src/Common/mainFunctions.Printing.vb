@@ -287,7 +287,9 @@ Partial Public Class mainFunctions
         addLine(lines, prices, "--------------------", "")
         If discount <> 0 Then addLine(lines, prices, "Discount", String.Format("{0:C}", discount * -1))
         If tips <> 0 Then addLine(lines, prices, "Tips", String.Format("{0:C}", tips))
-        addLine(lines, prices, "TOTAL", String.Format("{0:C}", total + tips))
+        ' A takeaway's total is stored before its discount (createOrder_2), which getDiscount gives
+        ' as negative: it comes off the TOTAL. A table's discount is already off its total.
+        addLine(lines, prices, "TOTAL", String.Format("{0:C}", total + Math.Min(discount, 0) + tips))
         addLine(lines, prices, "GST included", String.Format("{0:C}", gst))
     End Sub
 

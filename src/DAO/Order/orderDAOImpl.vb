@@ -7,7 +7,8 @@ Namespace DAO.Order
 ''' <summary>
 ''' Orders, their items, payments and the table, tab, log and reprint records around them. An order
 ''' is open while it is shown and its payments, leaving out "Account" (pay later) rows, do not
-''' cover its total. Its table is the label in t_orderNotes ("TABLE: 5", "TAKEAWAY: 57").
+''' cover what it owes (owedSQL). Its table is the label in t_orderNotes ("TABLE: 5",
+''' "TAKEAWAY: 57").
 ''' </summary>
 Public Class orderDAOImpl
     Implements orderDAO
@@ -16,10 +17,13 @@ Public Class orderDAOImpl
     Public errorDAO As New jalraTix.DAO.simplyTouchForTakeaway.simplyTouchDAOImpl
 
     Const paidSQL As String = "isnull((select sum(P.t_paid) from payments P where P.t_orderID = O.t_orderID and P.t_paymentMethod <> 'Account'), 0)"
-    Const openSQL As String = "O.t_show = 1 and isnull(O.t_orderTotal, 0) - " & paidSQL & " > 0.001"
+    ' What an order owes: createOrder_2 stores a takeaway's total before its discount, with the
+    ' discount positive in t_discount; a negative t_discount is already off t_orderTotal.
+    Const owedSQL As String = "(isnull(O.t_orderTotal, 0) - case when O.t_discount > 0 then O.t_discount else 0 end)"
+    Const openSQL As String = "O.t_show = 1 and " & owedSQL & " - " & paidSQL & " > 0.001"
     ' A table label from its number, through tableRename when the table has a name.
     Const tableLabelSQL As String = "'TABLE: ' + isnull((select top 1 tableName from tableRename where tableNumber = @tableNumber), @tableName)"
-    Const orderColumnsSQL As String = "O.t_orderID, O.t_date, isnull(O.t_customer, '') as t_customer, isnull(O.t_customerID, 0) as t_customerID, isnull(O.t_staffString, '') as t_staffString, isnull(O.t_staff, 0) as t_staff, isnull(O.t_driver, 0) as t_driver, isnull(O.t_orderTotal, 0) as t_orderTotal, isnull(O.t_discount, 0) as t_discount, isnull(O.t_gst, 0) as t_gst, isnull(O.t_given, 0) as t_given, isnull(O.t_change, 0) as t_change, isnull(O.t_show, 0) as t_show, isnull(O.t_numberOfPeople, 0) as t_numberOfPeople, isnull(O.t_orderNotes, '') as t_orderNotes, isnull(O.t_soldTo1, '') as t_soldTo1, isnull(O.t_soldTo2, '') as t_soldTo2, isnull(O.t_soldTo3, '') as t_soldTo3, isnull(O.t_deliveredTo1, '') as t_deliveredTo1, isnull(O.t_deliveredTo2, '') as t_deliveredTo2, isnull(O.t_deliveredTo3, '') as t_deliveredTo3, isnull(O.t_orderTotal, 0) - " & paidSQL & " as t_remaining"
+    Const orderColumnsSQL As String = "O.t_orderID, O.t_date, isnull(O.t_customer, '') as t_customer, isnull(O.t_customerID, 0) as t_customerID, isnull(O.t_staffString, '') as t_staffString, isnull(O.t_staff, 0) as t_staff, isnull(O.t_driver, 0) as t_driver, isnull(O.t_orderTotal, 0) as t_orderTotal, isnull(O.t_discount, 0) as t_discount, isnull(O.t_gst, 0) as t_gst, isnull(O.t_given, 0) as t_given, isnull(O.t_change, 0) as t_change, isnull(O.t_show, 0) as t_show, isnull(O.t_numberOfPeople, 0) as t_numberOfPeople, isnull(O.t_orderNotes, '') as t_orderNotes, isnull(O.t_soldTo1, '') as t_soldTo1, isnull(O.t_soldTo2, '') as t_soldTo2, isnull(O.t_soldTo3, '') as t_soldTo3, isnull(O.t_deliveredTo1, '') as t_deliveredTo1, isnull(O.t_deliveredTo2, '') as t_deliveredTo2, isnull(O.t_deliveredTo3, '') as t_deliveredTo3, " & owedSQL & " - " & paidSQL & " as t_remaining"
     Const itemColumnsSQL As String = "I.ID, I.t_orderID, isnull(I.t_productID, 0) as t_productID, isnull(I.t_dsca, '') as t_dsca, isnull(I.t_qana, 0) as t_qana, isnull(I.t_amta, 0) as t_amta, isnull(I.t_tax, 0) as t_tax, isnull(I.t_amtaIncGst, 0) as t_amtaIncGst, isnull(I.t_copr, 0) as t_copr, isnull(I.t_itemCategory, 0) as t_itemCategory"
 
 #Region "helpers"
