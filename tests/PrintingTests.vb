@@ -217,6 +217,37 @@ Public Class PrintingTests
         Assert.Contains("CASH IN DRAWER: " & Money(-12.4), jobs(0))
     End Sub
 
+    ' A sent table keeps its "Account" row beside the cash it is paid with; the report leaves it out.
+    <Fact>
+    Public Sub TheTillReportLeavesOutTheAccountRowOfAPaidTable()
+        CloseTillBySql()
+        Dim name As String = CardSale.AddProduct(7.5)
+        LogInToFloor()
+        Dim dao As New DAO.Order.orderDAOImpl()
+        Dim table As Integer = Enumerable.Range(1, 50).First(Function(t) dao.getRestaurantTotalOrder("TABLE: " & t, 0).Count = 0 AndAlso
+                                                                  Ui.Run(Function() TheProgram.Table(t).BackColor = Color.FromArgb(51, 51, 51)))
+        Try
+            CardSale.Press("tbl" & table)
+            CardSale.Press("btn_2_covers")
+            CardSale.Press(name)
+            CardSale.Press("btnAccount_2")
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the order was not sent")
+            Ui.Answer(Of frmChangeSimplePayTable)(Sub(f) f.btnNo.PerformClick())
+            CardSale.Press("tbl" & table)
+            CardSale.Press("btnPayTableOrder")
+            CardSale.Press("btn20Dollars_2")
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the table was not paid")
+
+            Dim jobs = RunTillReport(Sub(f) f.btnClose.PerformClick())
+
+            Assert.DoesNotContain("Account", jobs(0))
+            Assert.Contains("TOTAL: " & Money(7.5), jobs(0))
+            Assert.Contains("Tables: " & Money(7.5), jobs(0))
+        Finally
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
     ' The export button of frmSearch is hidden at every load and nothing shows it (as in the first
     ' commit); the test shows it to run the export.
     <Fact>

@@ -6,7 +6,8 @@ Namespace DAO.Printing
 
     ''' <summary>
     ''' Till reports over payments and orders. "Since the last close" means payments with an ID
-    ''' above the paymentID stored by insertTill, and orders with an ID above its orderID.
+    ''' above the paymentID stored by insertTill, and orders with an ID above its orderID. The
+    ''' "Account" rows a sent table keeps until it is paid are no takings and are left out.
     ''' </summary>
     Public Class printDAOImpl
         Implements printDAO
@@ -54,15 +55,17 @@ Namespace DAO.Printing
         End Function
 
         Public Function printTillReport(ByVal lastID As Integer, ByVal startingDate As String, ByVal fromID As Integer, ByVal paymentID As Integer) As List(Of DTO.Printing.printTillBalanceDTO) Implements printDAO.printTillReport
-            Dim command As New SqlCommand("select isnull(t_paymentMethod, '') as t_paymentMethod, count(*) as transactions, isnull(sum(t_paid), 0) as total from payments where ID > @paymentID group by t_paymentMethod order by t_paymentMethod asc", DBConnection)
+            Dim command As New SqlCommand("select isnull(t_paymentMethod, '') as t_paymentMethod, count(*) as transactions, isnull(sum(t_paid), 0) as total from payments where ID > @paymentID and t_paymentMethod <> @account group by t_paymentMethod order by t_paymentMethod asc", DBConnection)
             command.Parameters.AddWithValue("@paymentID", paymentID)
+            command.Parameters.AddWithValue("@account", "Account")
             Return readTillRows(command, startingDate, "PR1")
         End Function
 
         ' As printTillReport, one row per payment type and staff member.
         Public Function printTillReportAdvanced(ByVal lastID As Integer, ByVal startingDate As String, ByVal fromID As Integer, ByVal paymentID As Integer) As List(Of DTO.Printing.printTillBalanceDTO) Implements printDAO.printTillReportAdvanced
-            Dim command As New SqlCommand("select isnull(P.t_paymentMethod, '') + ' - ' + isnull(O.t_staffString, '') as t_paymentMethod, count(*) as transactions, isnull(sum(P.t_paid), 0) as total from payments P, orders O where P.t_orderID = O.t_orderID and P.ID > @paymentID group by P.t_paymentMethod, O.t_staffString order by P.t_paymentMethod asc, O.t_staffString asc", DBConnection)
+            Dim command As New SqlCommand("select isnull(P.t_paymentMethod, '') + ' - ' + isnull(O.t_staffString, '') as t_paymentMethod, count(*) as transactions, isnull(sum(P.t_paid), 0) as total from payments P, orders O where P.t_orderID = O.t_orderID and P.ID > @paymentID and P.t_paymentMethod <> @account group by P.t_paymentMethod, O.t_staffString order by P.t_paymentMethod asc, O.t_staffString asc", DBConnection)
             command.Parameters.AddWithValue("@paymentID", paymentID)
+            command.Parameters.AddWithValue("@account", "Account")
             Return readTillRows(command, startingDate, "PR2")
         End Function
 
@@ -95,9 +98,10 @@ Namespace DAO.Printing
 
         ' Every payment between the two dates (text in the server's date order), oldest first.
         Public Function printAllTransactions(ByVal fromDate As String, ByVal toDate As String) As List(Of DTO.Order.allTransactionsExcelDTO) Implements printDAO.printAllTransactions
-            Dim command As New SqlCommand("select P.t_orderID, P.t_date, isnull(P.t_paymentMethod, '') as t_paymentMethod, isnull(P.t_paid, 0) as t_paid, isnull(O.t_orderNotes, '') as t_orderNotes, isnull(O.t_staffString, '') as t_staffString from payments P left join orders O on P.t_orderID = O.t_orderID where P.t_date between @fromDate and @toDate order by P.ID asc", DBConnection)
+            Dim command As New SqlCommand("select P.t_orderID, P.t_date, isnull(P.t_paymentMethod, '') as t_paymentMethod, isnull(P.t_paid, 0) as t_paid, isnull(O.t_orderNotes, '') as t_orderNotes, isnull(O.t_staffString, '') as t_staffString from payments P left join orders O on P.t_orderID = O.t_orderID where P.t_date between @fromDate and @toDate and P.t_paymentMethod <> @account order by P.ID asc", DBConnection)
             command.Parameters.AddWithValue("@fromDate", If(fromDate, ""))
             command.Parameters.AddWithValue("@toDate", If(toDate, ""))
+            command.Parameters.AddWithValue("@account", "Account")
             Dim theList As New List(Of DTO.Order.allTransactionsExcelDTO)
             Try
                 command.Connection.Open()
@@ -146,9 +150,10 @@ Namespace DAO.Printing
         End Function
 
         Public Function getTillReportTotal(ByVal takeawayOrTable As Integer, ByVal paymentID As Integer) As Double Implements printDAO.getTillReportTotal
-            Dim command As New SqlCommand("select isnull(sum(t_paid), 0) as total from payments where ID > @paymentID and t_orderID in (select t_orderID from orders where t_show = 1 and t_orderNotes like @kind)", DBConnection)
+            Dim command As New SqlCommand("select isnull(sum(t_paid), 0) as total from payments where ID > @paymentID and t_paymentMethod <> @account and t_orderID in (select t_orderID from orders where t_show = 1 and t_orderNotes like @kind)", DBConnection)
             command.Parameters.AddWithValue("@kind", orderKind(takeawayOrTable))
             command.Parameters.AddWithValue("@paymentID", paymentID)
+            command.Parameters.AddWithValue("@account", "Account")
             Dim total As Double = 0
             Try
                 command.Connection.Open()
