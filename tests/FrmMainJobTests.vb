@@ -110,6 +110,23 @@ Public Class FrmMainJobTests
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
+    ' A scan ("~", the barcode, Enter) finds the product in frmSearch and puts the one match in the cart.
+    <Fact>
+    Public Sub AScannedBarcodePutsItsProductInTheCart()
+        Dim code = CStr(TestSupport.Unique("products", "t_stock"))
+        AddProduct("Scone " & code, 3.5, code)
+        LogInAgain()
+        Ui.Run(Sub()
+                   TheProgram.Press(Main.btnGetTakeaway)
+                   For Each key As Char In "~" & code & vbCr
+                       Main.me_KeyPress(Main, New KeyPressEventArgs(key))
+                   Next
+               End Sub)
+
+        Assert.Equal({"Scone " & code & " x1 @3.5"}, CartLines())
+        Ui.Run(Sub() Main.showNumpad())
+    End Sub
+
     ' A scan on the main screen is typed into frmMain: "~", the card number, Enter.
     <Fact>
     Public Sub ALoyaltyCardScannedOnTheMainScreenAttachesItsCustomer()

@@ -249,6 +249,15 @@ Public Class productsDTO
             barcodeByte = Value
         End Set
     End Property
+    ''' <summary>
+    ''' Mono's grid makes no column for the Byte() property above; this one stands in for it, so
+    ''' frmSearch's product grid has the 40 columns it addresses (0 to 39).
+    ''' </summary>
+    Public ReadOnly Property barcodeByteColumnProperty() As String
+        Get
+            Return ""
+        End Get
+    End Property
     Public Property t_indexProperty() As Integer
         Get
             Return t_index
