@@ -84,6 +84,15 @@ Public Module Ui
         End SyncLock
     End Sub
 
+    ' Waits (at most 10 s) until the answers the last test queued are used, so a dialog of its
+    ' that shows late takes its own answer and not the next test's; then drops any left.
+    Public Sub Settle()
+        WaitFor(Function() answers.Count = 0, 10)
+        SyncLock answers
+            answers.Clear()
+        End SyncLock
+    End Sub
+
     ' Waits (pumping the UI thread) until the condition holds, at most the given seconds.
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
         Dim deadline = DateTime.Now.AddSeconds(seconds)
@@ -193,6 +202,7 @@ Public Module TheProgram
     ' Starts the program once and waits for the PIN panel; every test calls it first, so the
     ' unanswered dialogs it sees are its own.
     Public Sub Start()
+        Ui.Settle()
         Ui.Unanswered.Clear()
         If started Then Return
         If Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH") Is Nothing Then
