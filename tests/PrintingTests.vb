@@ -210,7 +210,8 @@ Public Class PrintingTests
                                                                   End Sub)))
         Ui.Run(Sub() TheProgram.Main.btnTillReport.PerformClick())
         Assert.True(done, "the till report did not open: " & String.Join(", ", Ui.Unanswered))
-        Return NewJobs(before)
+        ' Only the report's copies: a receipt of the test before may still reach the spool.
+        Return NewJobs(before).Where(Function(j) j.Contains("Till Report")).ToList()
     End Function
 
     <Fact>
