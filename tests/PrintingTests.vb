@@ -274,9 +274,7 @@ Public Class PrintingTests
         CloseTillBySql()
         Dim name As String = CardSale.AddProduct(7.5)
         LogInToFloor()
-        Dim dao As New DAO.Order.orderDAOImpl()
-        Dim table As Integer = Enumerable.Range(1, 50).First(Function(t) dao.getRestaurantTotalOrder("TABLE: " & t, 0).Count = 0 AndAlso
-                                                                  Ui.Run(Function() TheProgram.Table(t).BackColor = Color.FromArgb(51, 51, 51)))
+        Dim table As Integer = TableTests.FreeTable()
         Try
             CardSale.Press("tbl" & table)
             CardSale.Press("btn_2_covers")

@@ -37,7 +37,7 @@ Public Class TableTests
     End Function
 
     ' A table with no open order.
-    Private Shared Function FreeTable() As Integer
+    Friend Shared Function FreeTable() As Integer
         Dim dao As New orderDAOImpl()
         For n As Integer = 1 To 50
             Dim t As Integer = n
