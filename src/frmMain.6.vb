@@ -509,6 +509,8 @@ Partial Public Class frmMain
             If id.ToString = "~" And Panel1_Login_New.Location = New Point(loginNewX, loginNewY) Then
                 barcodeData_Login_New = ""
                 barcodeFlag_Login_New = 1
+                ' The reader's Enter then clicks Login, which submits the swipe.
+                btnLogin_Login_New.Focus()
             ElseIf id.ToString = "~" Then
                 barcodeData = ""
                 barcodeFlag = 1

@@ -22,20 +22,21 @@ Public Class StartTests
         Assert.True(Ui.Run(Function() TheProgram.Main.lblWrongPass_Login_New.Visible))
     End Sub
 
-    ' A staff card swiped on the PIN panel: the reader types "~", the card's data (the PIN is its
-    ' 2nd to 4th characters) and Enter; frmMain (KeyPreview) gets each key's KeyDown, then KeyPress.
+    ' A staff card swiped on the PIN panel after an order screen: the reader types "~", the card's
+    ' data (the PIN is its 2nd to 4th characters) and Enter as key strokes on the screen (xdotool),
+    ' so the Enter reaches the focused button (btn_cat_1, which startNewOrder picks) first.
     <Fact>
     Public Sub AStaffCardSwipedOnThePinPanelLogsItsStaffMemberIn()
         Dim pin As Integer = Enumerable.Range(100, 900).First(Function(p) CInt(TestSupport.Sql("select count(*) from staff where t_pass = @p0", p)) = 0)
-        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim swipe As Action = Sub() Ui.Run(Sub()
-                                                For Each c As Char In "~X" & pin & "4" & vbCr
-                                                    Dim key As Keys = If(c = "~"c, Keys.Oemtilde Or Keys.Shift, If(c = vbCr, Keys.Enter, CType(AscW(c), Keys)))
-                                                    GetType(Control).GetMethod("OnKeyDown", flags).Invoke(TheProgram.Main, {New KeyEventArgs(key)})
-                                                    GetType(Control).GetMethod("OnKeyPress", flags).Invoke(TheProgram.Main, {New KeyPressEventArgs(c)})
-                                                Next
-                                            End Sub)
-        Ui.Run(Sub() TheProgram.Main.btnLogoutFromFloor.PerformClick())
+        Dim swipe As Action = Sub()
+                                  Ui.Run(Sub() TheProgram.Main.Activate())
+
+                                  Process.Start("xdotool", "type --delay 30 ~X" & pin & "4").WaitForExit()
+                                  Process.Start("xdotool", "key Return").WaitForExit()
+                              End Sub
+        TheProgram.LogIn(TheProgram.AddStaff())
+        CardSale.Press("btnGetTakeaway")
+        CardSale.BackToPin()
         swipe()
         Assert.True(Ui.WaitFor(Function() TheProgram.Main.lblWrongPass_Login_New.Visible), "an unknown card did not show the wrong PIN label")
 
