@@ -33,13 +33,14 @@ Public Class ScaleTests
                                 End Sub)
     End Sub
 
-    ' doEnd hides the till while a product with a popup is weighed; the till comes back.
+    ' doEnd hides the till while a product with a popup is weighed; the till comes back maximized.
     <Fact>
     Public Sub AWeighedProductWithAPopupLeavesTheTillOnScreen()
         Dim popupID As Integer = TestSupport.Unique("popupsCategory", "t_popupID")
         TestSupport.Sql("insert into popupsCategory (t_popupID, t_name, t_loop) values (@p0, 'Cut', 0)", popupID)
         weigh(1, "0.500", 12.0, Sub()
                                     Assert.True(TheProgram.Main.Visible, "the till window stayed hidden")
+                                    Assert.True(TheProgram.Main.Bounds.Contains(Screen.PrimaryScreen.WorkingArea), "the till came back smaller than the screen: " & TheProgram.Main.Bounds.ToString())
                                     Assert.Equal("$6.00", TheProgram.Main.lblTotal.Text)
                                 End Sub, popupID)
     End Sub

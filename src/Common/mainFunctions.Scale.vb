@@ -12,8 +12,10 @@ Partial Public Class mainFunctions
             theWeight.Product = kilos.ToString("0.000") & " kg @ " & String.Format("{0:C}", pricePerUnit) & "/kg"
             theWeight.Total = Math.Round(kilos * pricePerUnit, 2) - pricePerUnit
         End If
-        ' frmMain.doEnd hides the till while a popup item is weighed; it is shown again here.
+        ' frmMain.doEnd hides the till while a popup item is weighed; it is shown again here,
+        ' maximized as the layout starts it.
         frmMain.Show()
+        frmMain.WindowState = FormWindowState.Maximized
         Return theWeight
     End Function
 
