@@ -268,9 +268,10 @@ Public Class PrintingTests
         Assert.Contains("CASH IN DRAWER: " & Money(-12.4), jobs(0))
     End Sub
 
-    ' A sent table keeps its "Account" row beside the cash it is paid with; the report leaves it out.
+    ' A sent table keeps its "Account" row beside the cash it is paid with, and an unpaid one has only
+    ' that row; the report leaves them out of its takings and covers.
     <Fact>
-    Public Sub TheTillReportLeavesOutTheAccountRowOfAPaidTable()
+    Public Sub TheTillReportLeavesOutTheAccountRowsOfSentTables()
         CloseTillBySql()
         Dim name As String = CardSale.AddProduct(7.5)
         LogInToFloor()
@@ -286,12 +287,18 @@ Public Class PrintingTests
             CardSale.Press("btnPayTableOrder")
             CardSale.Press("btn20Dollars_2")
             Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the table was not paid")
+            ' Another table, of 4 covers, is sent and not paid yet.
+            CardSale.Press("tbl" & TableTests.FreeTable())
+            CardSale.Press("btn_4_covers")
+            CardSale.Press(name)
+            CardSale.Press("btnAccount_2")
+            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the second order was not sent")
 
             Dim jobs = RunTillReport(Sub(f) f.btnClose.PerformClick())
 
             Assert.DoesNotContain("Account", jobs(0))
             Assert.Contains("TOTAL: " & Money(7.5), jobs(0))
-            Assert.Contains("Tables: " & Money(7.5), jobs(0))
+            Assert.Contains("Tables: " & Money(7.5) & ", Covers: 2", jobs(0))
         Finally
             CardSale.BackToPin()
         End Try

@@ -131,9 +131,10 @@ Namespace DAO.Printing
         End Function
 
         Public Function getTillReportCovers(ByVal takeawayOrTable As Integer, ByVal paymentID As Integer) As Integer Implements printDAO.getTillReportCovers
-            Dim command As New SqlCommand("select isnull(sum(t_numberOfPeople), 0) as covers from orders where t_show = 1 and t_orderNotes like @kind and t_orderID in (select t_orderID from payments where ID > @paymentID)", DBConnection)
+            Dim command As New SqlCommand("select isnull(sum(t_numberOfPeople), 0) as covers from orders where t_show = 1 and t_orderNotes like @kind and t_orderID in (select t_orderID from payments where ID > @paymentID and t_paymentMethod <> @account)", DBConnection)
             command.Parameters.AddWithValue("@kind", orderKind(takeawayOrTable))
             command.Parameters.AddWithValue("@paymentID", paymentID)
+            command.Parameters.AddWithValue("@account", "Account")
             Dim covers As Integer = 0
             Try
                 command.Connection.Open()
