@@ -178,7 +178,8 @@ Public Class OrderingTests
     End Sub
 
     ' createOrder_2 stores a discounted takeaway's total before the discount: once the discounted
-    ' price is paid the order is not left open, and the receipt's TOTAL is that price.
+    ' price is paid the order is not left open, and the receipt takes the discount off (minus) to a
+    ' TOTAL of that price.
     <Fact>
     Public Sub ATakeawayWithTheLoyaltyDiscountIsClosedByItsDiscountedPrice()
         Dim n = TestSupport.Unique("customers", "t_customerID")
@@ -194,7 +195,7 @@ Public Class OrderingTests
                                       End Sub)
         PayTwentyCash()
 
-        Assert.True(Ui.WaitFor(Function() answered AndAlso CardSale.Printed("1 x Fish " & n, "'$1.50' + chr(10) + '$13.50'")), "no receipt with the TOTAL $13.50: " & String.Join(", ", Ui.Unanswered))
+        Assert.True(Ui.WaitFor(Function() answered AndAlso CardSale.Printed("1 x Fish " & n, "'-$1.50' + chr(10) + '$13.50'")), "no receipt with the Discount -$1.50 and the TOTAL $13.50: " & String.Join(", ", Ui.Unanswered))
         Dim orderID = CInt(TestSupport.Sql("select t_orderID from orderItems where t_productID = @p0", fish))
         Dim notes = CStr(TestSupport.Sql("select t_orderNotes from orders where t_orderID = @p0", orderID))
         Assert.Equal(0, New DAO.Order.orderDAOImpl().getRestaurantTotalOrderAnyDay(notes, 0).Count)

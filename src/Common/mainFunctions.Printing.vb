@@ -303,7 +303,8 @@ Partial Public Class mainFunctions
 
     Private Shared Sub addTotals(ByVal lines As List(Of String), ByVal prices As List(Of String), ByVal total As Double, ByVal gst As Double, ByVal discount As Double, ByVal tips As Double)
         addLine(lines, prices, "--------------------", "")
-        If discount <> 0 Then addLine(lines, prices, "Discount", String.Format("{0:C}", discount * -1))
+        ' The discount prints as money taken off, whichever sign getDiscount gives it.
+        If discount <> 0 Then addLine(lines, prices, "Discount", String.Format("{0:C}", -Math.Abs(discount)))
         If tips <> 0 Then addLine(lines, prices, "Tips", String.Format("{0:C}", tips))
         ' A takeaway's total is stored before its discount (createOrder_2), which getDiscount gives
         ' as negative: it comes off the TOTAL. A table's discount is already off its total.
