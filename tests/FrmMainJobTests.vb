@@ -175,29 +175,41 @@ Public Class FrmMainJobTests
         Return CInt(TestSupport.Sql("insert into orders (t_date, t_orderNotes, t_orderTotal, t_gst, t_discount, t_staffString, t_show) values (getdate(), @p0, 0, 0, 0, @p1, 1); select scope_identity()", label, staff))
     End Function
 
-    ' The first cells of the row of frmSearch's list holding the ID, as the button opens it.
-    Private Function SearchRow(ByVal button As Func(Of frmMain, Button), ByVal id As Integer) As String()
+    ' The visible cells of the row of frmSearch's list holding the ID, as open shows the list.
+    Private Function SearchRow(ByVal open As Action, ByVal id As Integer) As String()
         Dim cells As String() = Nothing
         Ui.Answer(Of frmSearch)(Sub(f)
-                                    cells = f.dgSearchResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = id).Cells.Cast(Of DataGridViewCell)().Take(5).Select(Function(c) CStr(c.Value)).ToArray()
+                                    cells = f.dgSearchResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = id).Cells.Cast(Of DataGridViewCell)().Where(Function(c) c.Visible).Select(Function(c) CStr(c.Value)).ToArray()
                                     f.Close()
                                 End Sub)
-        Ui.Run(Sub() TheProgram.Press(button(Main)))
+        Ui.Run(open)
         Return cells
     End Function
 
-    ' Under frmSearch's headings: Order ID, Staff, Table # / Takeaway #; ID, Staff, Table, Date, Invoices.
+    ' Under frmSearch's headings: Order ID, Staff, Table # / Takeaway #; Order ID, Customer (the
+    ' unpaid orders a docket finds); ID, Staff, Table, Date, Invoices.
     <Fact>
     Public Sub TheOrderAndReprintListsShowTheirColumnsUnderTheirHeadings()
         Dim staff = "Staff " & TestSupport.Unique("products", "t_stock")
         Dim orderID = AddOrder(staff, "TAKEAWAY: 63")
         Dim reprintID = CInt(TestSupport.Sql("insert into rePrintTables (t_table, t_count, t_date) values ('TABLE: 7', 1, getdate()); select scope_identity()"))
         TestSupport.Sql("insert into rePrintInvoices (t_rePrintID, t_orderID) values (@p0, @p1)", reprintID, orderID)
+        ' A docket's number finds its order and the orders whose customer holds the number.
+        Dim unpaid As String = "insert into orders (t_date, t_orderNotes, t_orderTotal, t_gst, t_discount, t_given, t_customer, t_staffString, t_show) values (getdate(), 'TAKEAWAY: 64', 9, 0, 0, 0, @p0, 'Till', 1); select scope_identity()"
+        Dim docket = CInt(TestSupport.Sql(unpaid, DBNull.Value))
+        Dim guestOrder = CInt(TestSupport.Sql(unpaid, "Guest " & docket))
         LogInAgain()
 
-        Assert.Equal({CStr(orderID), staff, "TAKEAWAY: 63"}, SearchRow(Function(m) m.btnViewOrder, orderID).Take(3).ToArray())
-        Dim reprint = SearchRow(Function(m) m.btnReprintTable, reprintID)
-        Assert.Equal({"TABLE: 7", "Inv#: " & orderID}, {reprint(2), reprint(4)})
+        Assert.Equal({CStr(orderID), staff, "TAKEAWAY: 63"}, SearchRow(Sub() TheProgram.Press(Main.btnViewOrder), orderID).Take(3).ToArray())
+        Dim scan As Action = Sub()
+                                 For Each key As Char In "~docket# " & docket & vbCr
+                                     Main.me_KeyPress(Main, New KeyPressEventArgs(key))
+                                 Next
+                             End Sub
+        Assert.Equal({CStr(guestOrder), "Guest " & docket}, SearchRow(scan, guestOrder).Take(2).ToArray())
+        Dim reprint = SearchRow(Sub() TheProgram.Press(Main.btnReprintTable), reprintID)
+        Assert.Equal({CStr(reprintID), staff, "TABLE: 7", "Inv#: " & orderID}, {reprint(0), reprint(1), reprint(2), reprint.Last()})
+        Assert.Equal(5, reprint.Length)
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 

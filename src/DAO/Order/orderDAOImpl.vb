@@ -236,7 +236,12 @@ Public Class orderDAOImpl
         ' A scanned docket arrives as its number under "Customer Name", so the number also finds
         ' its order.
         If searchOption = "Customer Name" And Integer.TryParse(searchQuery, orderNumber) Then theWhere = "(" & theWhere & " or O.t_orderID = @orderNumber)"
-        Return readOrders("O6", "select top 200 " & orderColumnsSQL & " from orders O where " & openSQL & " and " & theWhere & " order by O.t_orderID desc", "@searchQuery", searchQuery, "@orderNumber", orderNumber)
+        Dim orders As List(Of orderDTO) = readOrders("O6", "select top 200 " & orderColumnsSQL & " from orders O where " & openSQL & " and " & theWhere & " order by O.t_orderID desc", "@searchQuery", searchQuery, "@orderNumber", orderNumber)
+        ' frmSearch heads this list's column 1, the other order lists' staff, "Customer".
+        For Each unpaid In orders
+            unpaid.t_staffStringProperty = unpaid.t_customerProperty
+        Next
+        Return orders
     End Function
 
     Public Function searchCustomerOrders(ByVal searchQuery As String, ByVal searchOption As String, ByVal customerID As Integer, ByVal unpaidOnly As Integer) As List(Of orderDTO) Implements orderDAO.searchCustomerOrders
@@ -622,12 +627,12 @@ Public Class orderDAOImpl
 
     Public Function searchReprint() As List(Of rePrintDTO) Implements orderDAO.searchReprint
         Dim reprints As New List(Of rePrintDTO)
-        read("O47", "select top 100 R.ID, isnull(R.t_table, '') as t_table, R.t_date, isnull((select sum(O.t_orderTotal) from orders O where O.t_orderID in (select t_orderID from rePrintInvoices where t_rePrintID = R.ID)), 0) as t_total from rePrintTables R order by R.ID desc",
+        read("O47", "select top 100 R.ID, isnull(R.t_table, '') as t_table, R.t_date, isnull((select top 1 O.t_staffString from orders O where O.t_orderID in (select t_orderID from rePrintInvoices where t_rePrintID = R.ID) order by O.t_orderID), '') as t_staff from rePrintTables R order by R.ID desc",
              Sub(reader) reprints.Add(New rePrintDTO With {
                 .IDProperty = reader("ID"),
                 .t_tableProperty = reader("t_table"),
                 .t_dateProperty = reader("t_date"),
-                .t_totalProperty = reader("t_total")
+                .t_staffProperty = reader("t_staff")
             }))
         ' The invoice list of each, as the reprint prints it: "Inv#: 7 , Inv#: 9".
         For Each reprint In reprints

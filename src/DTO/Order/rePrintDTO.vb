@@ -5,10 +5,10 @@ Public Class rePrintDTO
     Private t_table As String
     Private t_date As Date
     Private t_orders As String
-    Private t_total As Double
+    Private t_staff As String
 
-    ' In the order of frmSearch's reprint headings ID, Staff, Table, Date, Invoices; no staff is kept,
-    ' so the total stands second.
+    ' In the order of frmSearch's reprint headings ID, Staff, Table, Date, Invoices; the staff is
+    ' that of the first reprinted invoice's order.
     Public Property IDProperty() As Integer
         Get
             Return ID
@@ -18,12 +18,12 @@ Public Class rePrintDTO
         End Set
     End Property
 
-    Public Property t_totalProperty() As Double
+    Public Property t_staffProperty() As String
         Get
-            Return t_total
+            Return t_staff
         End Get
-        Set(ByVal Value As Double)
-            t_total = Value
+        Set(ByVal Value As String)
+            t_staff = Value
         End Set
     End Property
 
