@@ -135,10 +135,13 @@ Public Module Ui
             seen.Remove(gone)
         Next
         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
-        ' A dialog just answered may still be closing: it is not answered again until it is shown
-        ' again, or 5 s have gone by.
+        ' A dialog just answered may still be closing, and under Mono one its answer closed at times
+        ' stays up: it is not answered again until it is shown again (Load), and is closed after 5 s.
         If dialog Is Nothing Then Exit Sub
-        If answered.ContainsKey(dialog) AndAlso DateTime.Now - answered(dialog) < TimeSpan.FromSeconds(5) Then Exit Sub
+        If answered.ContainsKey(dialog) Then
+            If DateTime.Now - answered(dialog) > TimeSpan.FromSeconds(5) Then dialog.Close()
+            Exit Sub
+        End If
         answered(dialog) = DateTime.Now
         RemoveHandler dialog.Load, AddressOf forgetAnswered
         AddHandler dialog.Load, AddressOf forgetAnswered
