@@ -21,10 +21,7 @@ Public Class printController
         End If
     End Sub
 
-    ' Each showing: the callers show the default instance again (the till report's two copies), and
-    ' under Mono a form shown again need not load again.
-    Private Sub printController_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.VisibleChanged
-        If Not Visible Then Exit Sub
+    Private Sub printController_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         txtPreview.Text = ""
         If formNumber = 8 Then
             ' The till report lines become one receipt, as the printer's text.
