@@ -275,24 +275,15 @@ Public Class PrintingTests
         CloseTillBySql()
         Dim name As String = CardSale.AddProduct(7.5)
         LogInToFloor()
-        Dim table As Integer = TableTests.FreeTable()
         Try
-            CardSale.Press("tbl" & table)
-            CardSale.Press("btn_2_covers")
-            CardSale.Press(name)
-            CardSale.Press("btnAccount_2")
-            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the order was not sent")
+            Dim table As Integer = TableTests.SendTableOrder(2, name, 1)
             Ui.Answer(Of frmChangeSimplePayTable)(Sub(f) f.btnNo.PerformClick())
             CardSale.Press("tbl" & table)
             CardSale.Press("btnPayTableOrder")
             CardSale.Press("btn20Dollars_2")
             Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the table was not paid")
             ' Another table, of 4 covers, is sent and not paid yet.
-            CardSale.Press("tbl" & TableTests.FreeTable())
-            CardSale.Press("btn_4_covers")
-            CardSale.Press(name)
-            CardSale.Press("btnAccount_2")
-            Assert.True(Ui.WaitFor(Function() TheProgram.Main.xPanel_Floor.Location.X < 5000), "the second order was not sent")
+            TableTests.SendTableOrder(4, name, 1)
 
             Dim jobs = RunTillReport(Sub(f) f.btnClose.PerformClick())
 

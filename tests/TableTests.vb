@@ -37,7 +37,7 @@ Public Class TableTests
     End Function
 
     ' A table with no open order.
-    Friend Shared Function FreeTable() As Integer
+    Private Shared Function FreeTable() As Integer
         Dim dao As New orderDAOImpl()
         For n As Integer = 1 To 50
             Dim t As Integer = n
@@ -54,7 +54,7 @@ Public Class TableTests
 
     ' Opens a free table with covers, adds the product count times and sends the order; returns
     ' the table.
-    Private Shared Function SendTableOrder(ByVal covers As Integer, ByVal product As String, ByVal count As Integer, Optional ByVal product2 As String = Nothing) As Integer
+    Friend Shared Function SendTableOrder(ByVal covers As Integer, ByVal product As String, ByVal count As Integer, Optional ByVal product2 As String = Nothing) As Integer
         Dim n As Integer = FreeTable()
         PressTable(n)
         Ui.Run(Sub()
