@@ -146,6 +146,14 @@ Public Class OrderingTests
         Assert.True(Ui.WaitFor(Function() CartLine(large) IsNot Nothing), "the large variant is not in the cart: " & String.Join(", ", Ui.Unanswered))
         Assert.Equal(4.8, CartLine(large).t_sellingPriceProperty, 2)
         Assert.Null(CartLine(small))
+
+        ' A name with an apostrophe is matched as stored, so its variants are offered too.
+        name = "Chef's " & name
+        small = AddProduct(name, 3.5, "Drinks " & name, "Small")
+        large = AddProduct(name, 4.8, "Drinks " & name, "Large")
+        Ui.Answer(Of frmSelectSubProduct)(Sub(f) DirectCast(f.pnlList.Controls("btnSub_" & large), Button).PerformClick())
+        PressProduct(small)
+        Assert.True(Ui.WaitFor(Function() CartLine(large) IsNot Nothing), "the large variant of " & name & " is not in the cart: " & String.Join(", ", Ui.Unanswered))
     End Sub
 
     <Fact>

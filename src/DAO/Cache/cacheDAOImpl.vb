@@ -101,7 +101,7 @@ TheEnd:
             Constants.cachedDTO_SubCategoryPopup = New List(Of DTO.Cache.popupSubCategoryDTO)
             Dim theSQLCmd As String
             Dim dbCMD As SqlCommand
-            theSQLCmd = "Select t_productID, t_popupCatID, isnull(t_color, '') as t_color, isnull(t_name, '') as t_name, isnull(t_extra, '0') as t_extra from popupsSubCategory order by ID asc"
+            theSQLCmd = "Select ID, t_productID, t_popupCatID, isnull(t_color, '') as t_color, isnull(t_name, '') as t_name, isnull(t_extra, '0') as t_extra from popupsSubCategory order by ID asc"
             dbCMD = New SqlCommand(theSQLCmd, DBConnection)
             Try
                 dbCMD.Connection.Open()
@@ -109,6 +109,7 @@ TheEnd:
                 Dim aLinkedServer As DTO.Cache.popupSubCategoryDTO
                 While dbReader.Read
                     aLinkedServer = New DTO.Cache.popupSubCategoryDTO
+                    aLinkedServer.ID = dbReader("ID")
                     aLinkedServer.t_popupCatID = dbReader("t_popupCatID")
                     aLinkedServer.t_productID = dbReader("t_productID")
                     aLinkedServer.t_name = dbReader("t_name")
@@ -876,8 +877,8 @@ TheEnd:
 
         ''' <summary>
         ''' Counts the cached products whose name and category both match. 0 means no match, and a
-        ''' result above 1 means the pair appears more than once. t_product and t_category must not
-        ''' be Nothing, because Replace is called on them. Hidden products are not counted.
+        ''' result above 1 means the pair appears more than once. t_product and t_category are
+        ''' compared exactly as given. Hidden products are not counted.
         ''' </summary>
         Public Function isProductDistinctCache(ByVal t_product As String, ByVal t_category As String) As Integer Implements cacheDAO.isProductDistinctCache
             If Constants.cachedDTO_Products.Count = 0 Then
@@ -886,7 +887,7 @@ TheEnd:
             End If
             Dim isDistinct As Integer = 0
             For i As Integer = 0 To Constants.cachedDTO_Products.Count - 1
-                If Constants.cachedDTO_Products(i).t_product = t_product.Replace("'", "''") And Constants.cachedDTO_Products(i).t_category = t_category.Replace("'", "''") Then
+                If Constants.cachedDTO_Products(i).t_product = t_product And Constants.cachedDTO_Products(i).t_category = t_category Then
                     isDistinct = isDistinct + 1
                 End If
             Next
@@ -1635,9 +1636,9 @@ TheEnd:
         ''' Returns the options of one popup category in ID order. ID is set to 0 on every entry.
         ''' </summary>
         Public Function getpopupSubCategoriesCache(ByVal popupCatID As Integer) As List(Of DTO.Popups.popupDTO) Implements cacheDAO.getpopupSubCategoriesCache
-            If Constants.cachedDTO_CategoryPopup.Count = 0 Then
+            If Constants.cachedDTO_SubCategoryPopup.Count = 0 Then
                 Dim aDAO As New cache.cacheDAOImpl
-                aDAO.doPopupCategory()
+                aDAO.doPopupSubCategory()
             End If
             Dim returnPopupCategory As New List(Of DTO.Popups.popupDTO)
             For i As Integer = 0 To Constants.cachedDTO_SubCategoryPopup.Count - 1
@@ -1767,11 +1768,11 @@ TheEnd:
                         isTableFound = 1
                     End If
                 ElseIf theStyle = 3 Then
-                    If Constants.cachedDTO_FloorMap(i).t_level = t_level And Constants.cachedDTO_FloorMap(i).theX >= theX - 60 And Constants.cachedDTO_FloorMap(i).theX <= theX + 60 And Constants.cachedDTO_FloorMap(i).theY + 49 >= theY - 49 And Constants.cachedDTO_FloorMap(i).theY + 49 >= theY - 49 <= theY + 49 And Constants.cachedDTO_FloorMap(i).t_style = 3 Then
+                    If Constants.cachedDTO_FloorMap(i).t_level = t_level And Constants.cachedDTO_FloorMap(i).theX >= theX - 60 And Constants.cachedDTO_FloorMap(i).theX <= theX + 60 And Constants.cachedDTO_FloorMap(i).theY + 49 >= theY - 49 And Constants.cachedDTO_FloorMap(i).theY + 49 <= theY + 49 And Constants.cachedDTO_FloorMap(i).t_style = 3 Then
                         isTableFound = 1
                     End If
                 ElseIf theStyle = 4 Then
-                    If Constants.cachedDTO_FloorMap(i).t_level = t_level And Constants.cachedDTO_FloorMap(i).theX + 60 >= theX - 60 And Constants.cachedDTO_FloorMap(i).theX + 60 <= theX + 60 And Constants.cachedDTO_FloorMap(i).theY + 49 >= theY - 49 And Constants.cachedDTO_FloorMap(i).theY + 49 >= theY - 49 <= theY + 49 And Constants.cachedDTO_FloorMap(i).t_style = 4 Then
+                    If Constants.cachedDTO_FloorMap(i).t_level = t_level And Constants.cachedDTO_FloorMap(i).theX + 60 >= theX - 60 And Constants.cachedDTO_FloorMap(i).theX + 60 <= theX + 60 And Constants.cachedDTO_FloorMap(i).theY + 49 >= theY - 49 And Constants.cachedDTO_FloorMap(i).theY + 49 <= theY + 49 And Constants.cachedDTO_FloorMap(i).t_style = 4 Then
                         isTableFound = 1
                     End If
                 End If
@@ -1967,7 +1968,7 @@ TheEnd:
             Dim allCaTemp As New List(Of DTO.Customer.customerDTO)
             For i As Integer = 0 To Constants.cachedDTO_Customers.Count - 1
                 Dim uCustomer As New DTO.Customer.customerDTO
-                uCustomer.t_company = Constants.cachedDTO_Customers(i).t_customer_name
+                uCustomer.t_company = Constants.cachedDTO_Customers(i).t_company
                 uCustomer.t_customer_name = Constants.cachedDTO_Customers(i).t_name & " " & Constants.cachedDTO_Customers(i).t_surname
                 uCustomer.t_add1_1 = Constants.cachedDTO_Customers(i).t_add1_1
                 uCustomer.t_add2_1 = Constants.cachedDTO_Customers(i).t_add2_1
@@ -2013,7 +2014,7 @@ TheEnd:
                     ' column into an empty string.
                     If Constants.cachedDTO_Customers(i).t_name.ToUpper.Contains(UCase(name)) Or Constants.cachedDTO_Customers(i).t_surname.ToUpper.Contains(UCase(name)) Or Constants.cachedDTO_Customers(i).t_company.ToUpper.Contains(UCase(name)) Or Constants.cachedDTO_Customers(i).t_mobile.ToUpper.Contains(UCase(name)) Or Constants.cachedDTO_Customers(i).t_phone.ToUpper.Contains(UCase(name)) Then
                         Dim uCustomer As New DTO.Customer.customerDTO
-                        uCustomer.t_company = Constants.cachedDTO_Customers(i).t_customer_name
+                        uCustomer.t_company = Constants.cachedDTO_Customers(i).t_company
                         uCustomer.t_customer_name = Constants.cachedDTO_Customers(i).t_name & " " & Constants.cachedDTO_Customers(i).t_surname
                         uCustomer.t_add1_1 = Constants.cachedDTO_Customers(i).t_add1_1
                         uCustomer.t_add2_1 = Constants.cachedDTO_Customers(i).t_add2_1
