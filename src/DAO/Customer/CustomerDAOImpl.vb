@@ -152,7 +152,8 @@ Public Class CustomerDAOImpl
         Dim transaction As New SqlCommand
         ' Each row has t_charge 0 and t_total = total, so it lowers getTotalCreditRemaining by
         ' total. {fn now()} is the ODBC escape for the server's current date and time.
-        transaction.CommandText = "insert into [customerLoyalty] (t_customerID, t_charge, t_charge_how, t_invoice, t_total, t_date) values (" & CustomerID & ", 0, '', " & t_invoice & ", " & total & ", {fn now()})"
+        transaction.CommandText = "insert into [customerLoyalty] (t_customerID, t_charge, t_charge_how, t_invoice, t_total, t_date) values (" & CustomerID & ", 0, '', " & t_invoice & ", @total, {fn now()})"
+        transaction.Parameters.AddWithValue("@total", total)
         transaction.Connection = DBConnection
         Try
             DBConnection.Open()
@@ -186,7 +187,7 @@ Public Class CustomerDAOImpl
                 row = New usualDTO() With {
                    .IDProperty = reader("ID"),
                    .t_orderIDProperty = reader("t_orderID"),
-                   .t_nameProperty = reader("t_name").ToString.Replace("'", "''")
+                   .t_nameProperty = reader("t_name").ToString
                 }
                 List.Add(row)
             End While
