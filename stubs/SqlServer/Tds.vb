@@ -50,6 +50,16 @@ Module Tds
                             Catch ex As Exception
                                 Run(w, ses, "", Nothing, Nothing, True, ex)
                             End Try
+                        Case &HE ' transaction manager request: begin (5), commit (7) or rollback (8) on the session's SQLite file
+                            Dim req = BitConverter.ToUInt16(msg, BitConverter.ToInt32(msg, 0))
+                            If req = 5 Or req = 7 Or req = 8 Then
+                                Try
+                                    ses.Query(If(req = 5, "BEGIN", If(req = 7, "COMMIT", "ROLLBACK")))
+                                Catch ex As Exception
+                                    Console.Error.WriteLine("transaction: " & ex.Message)
+                                End Try
+                            End If
+                            Done(w, &HFD, 0, 0, 0)
                         Case Else ' attention and anything else
                             Done(w, &HFD, If(typ = 6, &H20, 0), 0, 0)
                     End Select

@@ -80,13 +80,24 @@ Namespace DAO.Ingredients
             If insertSQL.Trim.Length > 0 Then
                 SQLCommand.CommandText = insertSQL
                 SQLCommand.Connection = DBConnection
+                Dim transaction As SqlTransaction = Nothing
                 Try
                     ' Open the connection
                     DBConnection.Open()
+                    transaction = DBConnection.BeginTransaction()
+                    SQLCommand.Transaction = transaction
                     ' This is the row total across the whole batch, e.g. two logs give two inserts
                     ' plus two updates, which is 4 when each ingredient ID matches one row.
                     rowID = SQLCommand.ExecuteNonQuery()
+                    transaction.Commit()
                 Catch SQLexp As SqlException
+                    rowID = 0
+                    If transaction IsNot Nothing Then
+                        Try
+                            transaction.Rollback()
+                        Catch ex As InvalidOperationException
+                        End Try
+                    End If
                     ' Only SQL errors are caught; the method then returns 0.
                     errorDAO.insertError("G18 " & SQLexp.Message)
                 Finally
