@@ -73,7 +73,7 @@ Public Class ProductDAOImpl
                                 & "[t_product],[t_barcode],[t_line1],[t_line2],[t_category],[t_location],[t_stock],[t_notify]," _
                                 & "[t_Tax_c],[t_ExTax_c],[t_IncTax_c],[t_Tax_s],[t_ExTax_s],[t_IncTax_s],[t_picture],[t_ignoreStock]," _
                                 & "[t_date], t_show, t_sentToPrinter,[t_sentToPrinterBar],[t_sentToPrinterPizza], t_popupID, doNotDiscount, " _
-                                & "t_sentToPrinter_a, t_sentToPrinter_b, t_sentToPrinter_c, t_sentToPrinter_d, t_sentToPrinter_e) select isnull(t_supplier, '') as t_supplier, t_IncTax_hh, '" & newDescription.Replace("'", "''") & "', t_Tax_h, t_ExTax_h, t_IncTax_h, t_itemCategory, " & isPizza & " as isPizza, t_scale, lastUpdate, '" & newDescription.Replace("'", "''") & "' as t_product," _
+                                & "t_sentToPrinter_a, t_sentToPrinter_b, t_sentToPrinter_c, t_sentToPrinter_d, t_sentToPrinter_e) select isnull(t_supplier, '') as t_supplier, t_IncTax_hh, N'" & newDescription.Replace("'", "''") & "', t_Tax_h, t_ExTax_h, t_IncTax_h, t_itemCategory, " & isPizza & " as isPizza, t_scale, lastUpdate, N'" & newDescription.Replace("'", "''") & "' as t_product," _
                                 & "[t_barcode],[t_line1],[t_line2],[t_category],[t_location],[t_stock],[t_notify]," _
                                 & "[t_Tax_c],[t_ExTax_c],[t_IncTax_c],[t_Tax_s],[t_ExTax_s],[t_IncTax_s],[t_picture],[t_ignoreStock]," _
                                 & "[t_date], t_show, t_sentToPrinter,[t_sentToPrinterBar],[t_sentToPrinterPizza], t_popupID, doNotDiscount, " _
@@ -1182,9 +1182,9 @@ Public Class ProductDAOImpl
     ''' </summary>
     Public Function increaseHolidayPrices(ByVal byValue As Double) As Integer Implements DAO.Product.productDAO.increaseHolidayPrices
         Dim theCommand As SqlCommand = New SqlCommand
-        ' byValue is written in the current culture's number format. The statement parses only
-        ' where that format uses a point as decimal separator, as in 1.1 rather than 1,1.
-        theCommand.CommandText = "update products set t_IncTax_h = t_IncTax_s * " & byValue & ""
+        ' byValue is written in the invariant number format, so it always uses a point as decimal
+        ' separator, as in 1.1 rather than 1,1, whatever the current culture.
+        theCommand.CommandText = "update products set t_IncTax_h = t_IncTax_s * " & byValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & ""
         theCommand.Connection = DBConnection
         Dim rows As Integer
         Try
@@ -1296,9 +1296,9 @@ Public Class ProductDAOImpl
     End Function
     Public Function updateWeight(ByVal productID As Integer, ByVal newWeight As Double) As Integer Implements DAO.Product.productDAO.updateWeight
         Dim theCommand As SqlCommand = New SqlCommand
-        ' newWeight is written in the current culture's number format, so it parses only where the
-        ' decimal separator is a point.
-        theCommand.CommandText = "update products set t_initial_weight = " & newWeight & " where t_productID = " & productID
+        ' newWeight is written in the invariant number format, so the decimal separator is always a
+        ' point.
+        theCommand.CommandText = "update products set t_initial_weight = " & newWeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where t_productID = " & productID
         theCommand.Connection = DBConnection
         Dim rows As Integer
         Try
@@ -1419,7 +1419,7 @@ Public Class ProductDAOImpl
     ''' </summary>
     Public Function swapHomepage(ByVal oneDTO As DTO.Product.quickProductsDTO, ByVal ID As Integer, ByVal category As Integer) As Integer Implements DAO.Product.productDAO.swapHomepage
         Dim theCommand As SqlCommand
-        Dim theSS As String = "update quickProducts set productID_" & category & " = " & oneDTO.productIDProperty & ", description_" & category & " = '" & oneDTO.descriptionProperty.Replace("'", "''") & "', picture_" & category & " = @picture, color_" & category & " = @color, t_show_" & category & " = " & oneDTO.t_showProperty & " where ID = " & ID
+        Dim theSS As String = "update quickProducts set productID_" & category & " = " & oneDTO.productIDProperty & ", description_" & category & " = N'" & oneDTO.descriptionProperty.Replace("'", "''") & "', picture_" & category & " = @picture, color_" & category & " = @color, t_show_" & category & " = " & oneDTO.t_showProperty & " where ID = " & ID
         theCommand = New SqlCommand
         theCommand.CommandText = theSS
         theCommand.Parameters.AddWithValue("@picture", If(oneDTO.pictureProperty, ""))
