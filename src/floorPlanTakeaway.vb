@@ -652,8 +652,8 @@ Public Class floorPlanTakeaway
             If Common.Constants.restType = 0 Then
 
 
-                ' If the lookup fails or returns no rows, the exception is swallowed. btnPay then
-                ' keeps its previous caption but stays visible.
+                ' If the lookup fails or returns no rows, the exception is swallowed. btnPay is
+                ' then hidden so no earlier caption is shown.
                 Try
 
 
@@ -665,6 +665,7 @@ Public Class floorPlanTakeaway
                     btnPay.Text = "Pay: " & String.Format("{0:C}", listOfOrdersForTable(0).OrderRemainingProperty)
                     btnPay.Visible = True
                 Catch ex As Exception
+                    btnPay.Visible = False
                 End Try
             End If
         Else
