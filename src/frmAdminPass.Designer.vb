@@ -68,7 +68,7 @@ Partial Class frmAdminPass
         Me.btnOK.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(173, Byte), Integer), CType(CType(238, Byte), Integer))
         Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnOK.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnOK.ForeColor = System.Drawing.Color.Transparent
+        Me.btnOK.ForeColor = System.Drawing.Color.White
         Me.btnOK.Location = New System.Drawing.Point(127, 340)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(156, 48)
