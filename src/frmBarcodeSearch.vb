@@ -48,7 +48,10 @@ Public Class frmBarcodeSearch
             End If
 
         Catch ex As Exception
-
+            frmInformation.lblInformation.Text = ex.Message
+            Me.Hide()
+            frmInformation.ShowDialog()
+            Me.Show()
         End Try
 
         If barcodeFlag = 1 Then
