@@ -54,10 +54,10 @@ Public Class frmChangeSimplePayTable
         'print
 
         Try
-            ' A print failure is ignored so the dialog still closes.
+            ' On a print failure the user is told, and the dialog still closes.
             Common.doPrint.printReceipt()
         Catch ex As Exception
-
+            MessageBox.Show("The receipt could not be printed." & Environment.NewLine & ex.Message, "Print", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
         Me.Close()
