@@ -30,11 +30,12 @@ Public Class frmGiftVouchers
         ElseIf e.KeyChar = Chr(Keys.Enter) Then
             If t_search.Focused = True Then
                 btnSearch_Click(sender, e)
+                e.Handled = True
             End If
         End If
 
         If e.KeyChar = Chr(Keys.Enter) Then
-            If t_search.Focus = True Then
+            If t_search.Focused = True And Not e.Handled Then
                 btnSearch_Click(sender, e)
             End If
         End If
