@@ -80,6 +80,7 @@ Partial Public Class frmMain
 
                     Dim myStream As New MemoryStream
                     bitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Bmp)
+                    bitmap.Dispose()
 
                     Dim myImage As Byte() = myStream.ToArray()
 
@@ -134,6 +135,7 @@ Partial Public Class frmMain
                 bitmap = My.Resources.noPicture
                 Dim myStream As New MemoryStream
                 bitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Bmp)
+                bitmap.Dispose()
 
                 Dim myImage As Byte() = myStream.ToArray()
 
@@ -145,6 +147,7 @@ Partial Public Class frmMain
                 cartItem.t_indexProperty = i + 1
                 cartItem.t_barcodeProperty = cartDTO(i).t_barcodeProperty
                 cartItem.t_line1Property = cartDTO(i).t_line1Property
+                cartItem.t_categoryProperty = cartDTO(i).t_categoryProperty
                 cartItem.t_line2Property = cartDTO(i).t_line2Property
                 cartItem.t_productIDProperty = cartDTO(i).t_productIDProperty
                 cartItem.t_productProperty = cartDTO(i).t_productProperty
