@@ -75,7 +75,6 @@ Partial Public Class frmMain
         End If
 
 
-        theOrderLog.t_soldTo1Property = customerName
         theOrderLog.t_soldTo2Property = postalAdd2
         theOrderLog.t_soldTo3Property = postalAdd3
 
@@ -271,7 +270,9 @@ Partial Public Class frmMain
             ' is the total before the discount. Example: orderTotal 37.50 and discount -5 give a
             ' cap of 42.50, so payments of 30 and 20 store the second one as 12.50.
             If totalPSoFar > (orderTotal - theOrderLog.t_discountProperty) Then
-                eftposDTO(eftPaid).paymentTotalProperty = eftposDTO(eftPaid).paymentTotalProperty - (totalPSoFar - (orderTotal - theOrderLog.t_discountProperty))
+                Dim overPaid As Double = totalPSoFar - (orderTotal - theOrderLog.t_discountProperty)
+                eftposDTO(eftPaid).paymentTotalProperty = eftposDTO(eftPaid).paymentTotalProperty - overPaid
+                totalPSoFar -= overPaid
             End If
 
             ' One payments object is reused for every payment, and each field is overwritten
@@ -295,12 +296,16 @@ Partial Public Class frmMain
                 Next
 
                 createItems = insertOrder.addPayment(payments, voucherUsedR)
-                voucherToUse = New List(Of jalraTix.DTO.Customer.voucherToUseDTO)
 
             Else
                 createItems = insertOrder.addPayment(payments, "")
             End If
             ''''VOUCHERS===========
+
+            If createItems = Nothing Then
+                frmError.lblError.Text = "CRITICAL ERROR. Order was partially entered (3)"
+                Call hideThenShow(0)
+            End If
 
             If eftposDTO(eftPaid).paymentTypeProperty = "Loyalty" Then
                 Dim updateLoyaltyAmount As jalraTix.DAO.Customer.CustomerDAOImpl = New jalraTix.DAO.Customer.CustomerDAOImpl
@@ -315,19 +320,23 @@ Partial Public Class frmMain
 
                     If gotCustomer.Count > 0 Then
                         If gotCustomer(0).t_emailProperty.Trim <> "" Then
-                            ' DownloadString blocks until the reply arrives. A WebException from
-                            ' it leaves this method after the order and earlier payments are
-                            ' stored.
-                            Dim client As New WebClient()
-                            client.DownloadString("http://loyalty-partner.example/feed/confirm.php?passp=YOUR_PASSP&passi=YOUR_PASSI&passz=YOUR_PASSZ&email=" & Uri.EscapeDataString(gotCustomer(0).t_emailProperty.Trim) & "&total_remaining=" & Uri.EscapeDataString(CStr(updateLoyaltyAmount.getTotalCreditRemaining(customerID))) & "")
-                            frmInformation.lblInformation.Text = "Order Up! has also been updated!"
-                            Call hideThenShow(1)
+                            ' DownloadString blocks until the reply arrives. An exception from
+                            ' it is caught so the rest of the sale still completes.
+                            Try
+                                Dim client As New WebClient()
+                                client.DownloadString("http://loyalty-partner.example/feed/confirm.php?passp=YOUR_PASSP&passi=YOUR_PASSI&passz=YOUR_PASSZ&email=" & Uri.EscapeDataString(gotCustomer(0).t_emailProperty.Trim) & "&total_remaining=" & Uri.EscapeDataString(CStr(updateLoyaltyAmount.getTotalCreditRemaining(customerID))) & "")
+                                frmInformation.lblInformation.Text = "Order Up! has also been updated!"
+                                Call hideThenShow(1)
+                            Catch ex As Exception
+
+                            End Try
                         End If
                     End If
                 End If
             End If
         Next
 
+        voucherToUse = New List(Of jalraTix.DTO.Customer.voucherToUseDTO)
 
         'Now we need to look up the cartDTO climate, obliterate the ingredients/products from the stock table.
 
