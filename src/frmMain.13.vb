@@ -599,7 +599,8 @@ Partial Public Class frmMain
 
 
         Catch ex As Exception
-
+            frmInformation.lblInformation.Text = ex.Message
+            hideThenShow(1)
         End Try
 
     End Sub
