@@ -49,7 +49,7 @@ Partial Public Class frmMain
                 For i = 0 To orinigalCart.Count - 1
                     ' Each comparison is against the whole product text, so a marker row must
                     ' match one of these strings exactly to stop formatting. The header texts
-                    ' written below for ENTREE, MAIN, SIDES and DESSERTS are the same strings as
+                    ' written below for ENTREE, MAIN, SIDES, LUNCH and DESSERTS are the same strings as
                     ' entries here; changing one without the other lets an already formatted cart
                     ' be formatted again.
                     If orinigalCart(i).t_productProperty = "************************" Or _
@@ -60,6 +60,7 @@ Partial Public Class frmMain
                        orinigalCart(i).t_productProperty = "********* TA ********" Or _
                        orinigalCart(i).t_productProperty = "******* CONTINUE ******" Or _
                        orinigalCart(i).t_productProperty = "******* SIDES *******" Or _
+                       orinigalCart(i).t_productProperty = "******* LUNCH *******" Or _
                        orinigalCart(i).t_productProperty = "******* MTF *******" Or _
                        orinigalCart(i).t_productProperty = "******* HOLD *******" Or _
                        orinigalCart(i).t_productProperty = "******* TBC *******" Or _
