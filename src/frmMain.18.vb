@@ -100,8 +100,10 @@ Partial Public Class frmMain
         Try
             Dim isMobile As Integer = 0
             ' If the key is missing, OpenSubKey returns Nothing, the call throws, and the catch
-            ' falls back to rest type 0. The writable flag needs write access to HKLM.
-            Dim val As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True).GetValue("isMobile")
+            ' falls back to rest type 0. The key is opened read-only and closed after the read.
+            Dim readKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.")
+            Dim val As Object = readKey.GetValue("isMobile")
+            readKey.Close()
             If val Is Nothing Then
                 ' The missing value is written as "0" so later starts find it. A failed write is
                 ' ignored and this run still uses 0.
