@@ -17,7 +17,7 @@ Partial Public Class frmMain
             enterKeyPressed()
             Exit Sub
         End If
-        ' Any exception ends the handler silently, and cart changes made before it remain.
+        ' Any exception ends the handler with a message, and cart changes made before it remain.
         Try
             hideAllDeleteButtons()
 
@@ -179,7 +179,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("The cart line could not be updated: " & ex.Message, "Cart", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
