@@ -472,8 +472,14 @@ Partial Public Class frmMain
             Dim myListPrint As New List(Of printOrderSmallDTO)
 
             myListPrint = mainFunctions.printMultiSmallReceipt(0, myOrderListInt, orderID_Paid, payOrView, myInvoiceNumbers, printTip)
-            Common.doPrint.printReceipt_DTO = myListPrint
-            Common.doPrint.printReceipt()
+            Try
+                Common.doPrint.printReceipt_DTO = myListPrint
+                Common.doPrint.printReceipt()
+            Catch ex As Exception
+                frmError.btnCancel.Visible = False
+                frmError.lblError.Text = "An error has occurred while trying to print your receipt!"
+                hideThenShow(0)
+            End Try
         End If
 
     End Sub
