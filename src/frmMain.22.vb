@@ -25,12 +25,17 @@ Partial Public Class frmMain
 
             Dim response As Byte()
 
-            ' New Byte(360000) gives 360001 elements. One Read fills at most 360000 of them, and
-            ' the whole array is decoded below, so unfilled bytes come through as NUL characters.
+            ' New Byte(360000) gives 360001 elements. Reads fill at most 360000 of them until the
+            ' reply ends in CRLF, and only the bytes read are decoded below.
             response = New Byte(360000) {}
-            ftpStream.Read(response, 0, 360000)
+            Dim count As Integer = ftpStream.Read(response, 0, 360000)
+            Dim total As Integer = count
+            While count > 0 AndAlso total < 360000 AndAlso Not (total >= 2 AndAlso response(total - 2) = 13 AndAlso response(total - 1) = 10)
+                count = ftpStream.Read(response, total, 360000 - total)
+                total += count
+            End While
 
-            strMessage = System.Text.Encoding.ASCII.GetString(response)
+            strMessage = System.Text.Encoding.ASCII.GetString(response, 0, total)
 
         Catch ex As Exception
 
