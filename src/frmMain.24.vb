@@ -289,6 +289,9 @@ Partial Public Class frmMain
     ''' </summary>
     Sub showOptions()
         showPayPanel = 0
+        btn_show_pay.Text = "&Pay"
+        btn_show_pay.BackColor = Color.Gray
+        btn_show_pay.ForeColor = Color.White
         xPanel_Pay.Location = New Point(5000, 5000)
         xPanel_Change.Location = New Point(5000, 5000)
         If showOptionPanel = 0 Then
