@@ -395,7 +395,7 @@ Partial Public Class frmMain
                 If invoiceDTO.t_businessNameProperty.ToUpper.Contains("PIZZA PELVOTEC") Then
                     ' For this business the floor map is reloaded only at these minutes, not every
                     ' minute.
-                    If Now.Minute = 5 Or Now.Minute = 10 Or Now.Minute = 15 Or Now.Minute = 20 Or Now.Minute = 25 Or Now.Minute = 30 Or Now.Minute = 35 Or Now.Minute = 40 Or Now.Minute = 45 Or Now.Minute = 50 Or Now.Minute = 55 Or Now.Minute = 60 Then
+                    If Now.Minute = 5 Or Now.Minute = 10 Or Now.Minute = 15 Or Now.Minute = 20 Or Now.Minute = 25 Or Now.Minute = 30 Or Now.Minute = 35 Or Now.Minute = 40 Or Now.Minute = 45 Or Now.Minute = 50 Or Now.Minute = 55 Or Now.Minute = 0 Then
                         showFloorMap()
                     End If
                 Else
@@ -441,7 +441,7 @@ Partial Public Class frmMain
                             tabletext = tabletext + "."
 
                         End If
-                        If tabletext <> "" Then
+                        If tabletext <> "" AndAlso Not frmInformation.Visible Then
                             frmInformation.lblInformation.Text = "Are these tables paid?" & vbNewLine & tabletext
                             ' ShowDialog blocks this form until staff close the reminder.
                             frmInformation.ShowDialog()
