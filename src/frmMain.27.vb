@@ -294,6 +294,8 @@ Partial Public Class frmMain
 
         Next
 
+        tableShapePath.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -480,8 +482,12 @@ Partial Public Class frmMain
 
             Dim aButton As New Button
             Dim aCount As Integer
-            ' The count is fixed at 50 and does not use the cache. On this path tbl1..tbl50 keep
-            ' whatever visibility they already had.
+            ' The floor tables that the cached floor map places are hidden here; levels up to 4 show
+            ' them again by their level.
+            For Each floorButton As Button In New Button() {tbl1, tbl2, tbl3, tbl4, tbl5, tbl6, tbl7, tbl8, tbl9, tbl10, tbl11, tbl12, tbl13, tbl14, tbl15, tbl16, tbl17, tbl18, tbl19, tbl20, tbl21, tbl22, tbl23, tbl24, tbl25, tbl26, tbl27, tbl28, tbl29, tbl30, tbl31, tbl32, tbl33, tbl34, tbl35, tbl36, tbl37, tbl38, tbl39, tbl40, tbl41, tbl42, tbl43, tbl44, tbl45, tbl46, tbl47, tbl48, tbl49, tbl50}.Take(New cacheDAOImpl().getFloorMapCache.Count)
+                floorButton.Visible = False
+            Next
+            ' The count is fixed at 50 and does not use the cache.
             For aCount = 1 To 50
 
                 If aCount = 1 Then

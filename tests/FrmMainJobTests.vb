@@ -419,11 +419,14 @@ Public Class FrmMainJobTests
         LogInAgain()
         Dim table = FreeTable(101, 150)
         Dim tabName = "Tab " & TestSupport.Unique("products", "t_stock")
+        ' The floor map places table 1 on level 1.
+        If CInt(TestSupport.Sql("select count(*) from floorMap")) = 0 Then TestSupport.Sql("insert into floorMap (tableNumber, theX, theY, t_level, t_style) values (1, 10, 10, 1, 0)")
 
         Ui.Run(Sub()
                    TheProgram.Press(Main.btn5)
                    TheProgram.Press(TheProgram.Table(table))
                End Sub)
+        Assert.False(Ui.Run(Function() Main.tbl1.Visible), "a floor table shows on the bar level")
         Assert.True(Ui.Run(Function() Main.xPanel_Tap.Location.X < 5000), "the tap panel is not on screen")
         Ui.Run(Sub()
                    Main.t_name.Text = tabName
@@ -436,7 +439,11 @@ Public Class FrmMainJobTests
         Assert.True(Ui.WaitFor(Function() Main.xPanel_Floor.Location.X < 5000), "the floor panel is not back")
         Assert.Equal(tabName, CStr(TestSupport.Sql("select top 1 t_tapName from tapDetails where t_tableNumber = @p0 order by ID desc", table)))
         Assert.Contains(tabName, Ui.Run(Function() TheProgram.Table(table).Text))
-        Ui.Run(Sub() Main.showNumpad())
+        ' Back on level 1, whose floor tables level 5 hides.
+        Ui.Run(Sub()
+                   TheProgram.Press(Main.btn1)
+                   Main.showNumpad()
+               End Sub)
     End Sub
 
 End Class
