@@ -131,8 +131,9 @@ Partial Public Class frmMain
     ''' tables with open orders blue, then mark tables booked soon orange.
     ''' </summary>
     Sub populateTables()
-        ' Timer1 is switched back on only at the end of the reservation step below.
+        ' Timer1 is switched back on when this refresh finishes, whether or not it succeeds.
         Timer1.Enabled = False
+        Try
         Dim tbl_ As Windows.Forms.Button
         Dim orDao As New DAO.Order.orderDAOImpl
         Dim ordList As New List(Of DTO.Order.openOrders)
@@ -529,8 +530,10 @@ Partial Public Class frmMain
 
 
             Next
-            Timer1.Enabled = True
         End If
+        Finally
+            Timer1.Enabled = True
+        End Try
 
     End Sub
 
