@@ -185,7 +185,7 @@ Partial Public Class frmMain
                                         Common.doPrint.printReceipt_Kitchen(7)
                                     End If
                                 Catch ex As Exception
-
+                                    Throw
                                 End Try
                             End If
                         Catch ex As Exception
@@ -203,6 +203,8 @@ Partial Public Class frmMain
                     End If
                 End If
             Catch ex As Exception
+                frmError.lblError.Text = "An error occurred while updating the item."
+                hideThenShow(0)
             End Try
         End If
     End Sub
