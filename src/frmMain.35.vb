@@ -114,7 +114,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
         ' A click outside any row does nothing.
-        If Not dgSplitMain.Rows.IndexOf(dgSplitMain.CurrentRow) > -1 Then
+        If e.RowIndex < 0 OrElse Not dgSplitMain.Rows.IndexOf(dgSplitMain.CurrentRow) > -1 Then
             Exit Sub
         End If
 
