@@ -50,9 +50,11 @@ Partial Public Class frmMain
         End If
 
         ' amountEntered_Login is a Double built from the typed digits. CInt throws
-        ' OverflowException above 2147483647, so a PIN of ten or more digits fails here. An empty
+        ' OverflowException above 2147483647, so a PIN above that is not passed to doLogin. An empty
         ' PIN is 0, because resetlogin stores Val("").
-        Call doLogin(CInt(amountEntered_Login))
+        If amountEntered_Login <= Integer.MaxValue Then
+            Call doLogin(CInt(amountEntered_Login))
+        End If
 
         ' The PIN buffer is cleared whatever doLogin decided, so the next attempt starts from an
         ' empty keypad.
