@@ -260,6 +260,7 @@ Partial Public Class frmMain
                     deliveryAdd1.Length - (deliveryAdd1.IndexOf("- ") + 2))
             Else
                 t_address1_delivery.Text = deliveryAdd1
+                t_address4_delivery.Text = ""
             End If
         Catch ex As Exception
 
@@ -383,9 +384,9 @@ Partial Public Class frmMain
                 cboStaff_delivery.Visible = True
                 lblDriver_delivery.Visible = True
 
-                ' Removes the "PICK UP" marker rd2 left, so it is not saved as a delivery address
-                ' line.
-                If t_address3_delivery.Text = "PICK UP" Then
+                ' Removes the "PICK UP" or "TAKEAWAY" marker rd2 or rd4 left, so it is not saved as
+                ' a delivery address line.
+                If t_address3_delivery.Text = "PICK UP" Or t_address3_delivery.Text = "TAKEAWAY" Then
                     t_address3_delivery.Text = ""
                 End If
 
