@@ -187,7 +187,7 @@ Partial Public Class frmMain
 
         allOpenOrders = customerCache.getCustomerCache
 
-        ' With an empty cache the grid keeps whatever it was bound to before, and save stays
+        ' With an empty cache the grid is bound to an empty customer list, and save stays
         ' hidden.
         If allOpenOrders.Count > 0 Then
             btnSave_customer.Visible = True
@@ -199,6 +199,10 @@ Partial Public Class frmMain
             If allOpenOrders.Count > 10 Then
                 anyRecords = 1
             End If
+
+        Else
+            Dim blank As New List(Of DTO.Customer.customerDTO)
+            dgSearchResults.DataSource = blank
 
         End If
 
@@ -428,8 +432,8 @@ Partial Public Class frmMain
             t_search_customer.Text &= " "
 
         ElseIf btnKey.Text = "&Backspace" Then
-            ' Text that is only spaces is treated as empty, so Backspace does not shorten it.
-            If t_search_customer.Text.Trim <> "" Then
+            ' Without this check an empty box would call Substring with length -1 and throw.
+            If t_search_customer.Text <> "" Then
                 t_search_customer.Text = t_search_customer.Text.Substring(0, t_search_customer.Text.Length - 1)
             End If
 
