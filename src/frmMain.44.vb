@@ -43,16 +43,15 @@ Partial Public Class frmMain
 
                 'Get server response
                 intLen = ftpTcpClient.ReceiveBufferSize
-                ' ReDim sets the upper bound, so the buffer has intLen + 1 bytes. Read fills
-                ' only what has arrived, and GetString also decodes the unfilled zero bytes,
-                ' so the reply text can end in NUL characters.
+                ' ReDim sets the upper bound, so the buffer has intLen + 1 bytes. Only the
+                ' bytes that each Read fills are decoded.
                 ReDim bytDataIn(intLen)
-                ' A single Read returns whatever bytes are available at that moment, so a
-                ' reply split across packets is only partly captured here.
-                ResponseStream.Read(bytDataIn, 0, intLen)
+                ' ReadReply keeps reading until the reply ends with a line feed or the server
+                ' closes, so a reply split across packets is captured whole.
+                Dim strReply As String = ReadReply(bytDataIn, intLen)
                 ' The "/ " is appended after the reply text. ReturnNameMessage then holds the
                 ' command that was sent followed by the server's reply.
-                Dim bytDataTmp As String = System.Text.Encoding.ASCII.GetString(bytDataIn) & "/ "
+                Dim bytDataTmp As String = strReply & "/ "
                 ReturnNameMessage = strMessage & bytDataTmp
 
 
@@ -67,17 +66,29 @@ Partial Public Class frmMain
                 'Get server response
                 intLen = ftpTcpClient.ReceiveBufferSize
                 ReDim bytDataIn(intLen)
-                ResponseStream.Read(bytDataIn, 0, intLen)
+                strReply = ReadReply(bytDataIn, intLen)
 
-                bytDataTmp = System.Text.Encoding.ASCII.GetString(bytDataIn) & "/ "
+                bytDataTmp = strReply & "/ "
                 ' This holds the PASS line exactly as sent, so the password text is part of
                 ' ReturnPwdMessage along with the reply.
                 ReturnPwdMessage = strMessage & bytDataTmp & vbCrLf
 
             Catch err As SocketException
                 ReturnPwdMessage = err.Message()
+            Catch err As System.IO.IOException
+                ReturnPwdMessage = err.Message()
             End Try
         End Sub
+
+        Private Function ReadReply(ByVal bytDataIn() As Byte, ByVal intLen As Int32) As String
+            Dim strReply As String = ""
+            Dim intRead As Int32
+            Do
+                intRead = ResponseStream.Read(bytDataIn, 0, intLen)
+                strReply &= System.Text.Encoding.ASCII.GetString(bytDataIn, 0, intRead)
+            Loop While intRead > 0 AndAlso Not strReply.EndsWith(vbLf)
+            Return strReply
+        End Function
 
 
     End Class
