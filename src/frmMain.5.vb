@@ -30,8 +30,8 @@ Partial Public Class frmMain
             Dim staffDTO As New DTO.Cache.staffDTO
             staffDTO = theStaff.staffLogin(theID)
 
-            Constants.isLoggedIn = 1
             If staffDTO.t_staffIDProperty > 0 Then
+                Constants.isLoggedIn = 1
                 theStaffName = staffDTO.t_nameProperty
                 theStaffID = staffDTO.t_staffIDProperty
                 MyBase.Text = "Elrodex POS"
@@ -311,8 +311,8 @@ Partial Public Class frmMain
     Sub createHolidayRegistry()
         Try
             Dim theKey As Microsoft.Win32.RegistryKey
-            Dim theStatus = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True).GetValue("isHoliday")
             theKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True)
+            Dim theStatus = theKey.GetValue("isHoliday")
             theKey.SetValue("isHoliday", "0")
 
             theKey.Close()
@@ -322,13 +322,15 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Only a failed open of the POS Inc. key for writing sets the flag. A key that exists but has
+    ''' Only a failed open of the POS Inc. key sets the flag. A key that exists but has
     ''' no isSQL value reads as Nothing without throwing, so it takes the Else branch.
     ''' </summary>
     Sub checkClientOrServer()
         Dim isServerKeyFlag As Integer = 0
         Try
-            Dim isServer = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\POS Inc.", True).GetValue("isSQL")
+            Using serverKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\POS Inc.", False)
+                Dim isServer = serverKey.GetValue("isSQL")
+            End Using
         Catch ex As Exception
             isServerKeyFlag = 1
         End Try
@@ -340,7 +342,8 @@ Partial Public Class frmMain
             ' This first-run write has no Try, so any registry exception here propagates to the
             ' caller and the connection string is not set.
             theKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
-            theKey.CreateSubKey("POS Inc.")
+            theKey.CreateSubKey("POS Inc.").Close()
+            theKey.Close()
             theKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\POS Inc.", True)
 
             theKey.SetValue("cashDrawer", "Main Till")
