@@ -18,7 +18,8 @@ Partial Public Class frmMain
         Try
             ' If alwaysThread is Nothing or cannot be aborted, the exception is swallowed and
             ' closing continues.
-            alwaysThread.Abort()
+            ' The thread is stopped only when the close will go ahead from the login screen.
+            If btn_cat_1.Enabled = True AndAlso Panel1_Login_New.Location = New Point(loginNewX, loginNewY) Then alwaysThread.Abort()
         Catch ex As Exception
 
         End Try
