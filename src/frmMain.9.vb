@@ -122,9 +122,11 @@ Partial Public Class frmMain
                 If Constants.isHoliday = 1 Then
                     If Constants.invoiceDTO.t_businessNameProperty.ToUpper.Contains("CALLAVIA") Then
                         Dim doWeSetIt As Integer = 0
-                        ' If the key is missing, OpenSubKey returns Nothing and this line throws.
+                        ' If the key is missing, OpenSubKey returns Nothing and the GetValue line throws.
                         ' The outer Catch swallows it and the flag stays 1 until a later pass.
-                        Dim obj = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True).GetValue("isHolidayBy")
+                        Dim holidayKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True)
+                        Dim obj = holidayKey.GetValue("isHolidayBy")
+                        holidayKey.Close()
                         If obj Is Nothing Then
                             doWeSetIt = 1
                         ElseIf obj = "0" Then
@@ -457,16 +459,20 @@ Partial Public Class frmMain
         If voucherToUse.Count > beforeClick Then
             btnGiftVoucher2.Text = "Gift Voucher" + vbNewLine
             Dim totalVoucher As Double = 0
+            Dim newVoucher As Double = 0
 
-            ' The payment line and the button show the sum of every voucher in voucherToUse, not
+            ' The button shows the sum of every voucher in voucherToUse; the payment line holds
             ' only the ones just added.
             For q As Integer = 0 To voucherToUse.Count - 1
                 totalVoucher += voucherToUse(q).t_voucherAmountProperty
+                If q >= beforeClick Then
+                    newVoucher += voucherToUse(q).t_voucherAmountProperty
+                End If
             Next
             btnGiftVoucher2.Text += String.Format("{0:C}", totalVoucher)
 
             Dim paymentDTO As New eftposDTO
-            paymentDTO.paymentTotalProperty = totalVoucher
+            paymentDTO.paymentTotalProperty = newVoucher
 
             paymentDTO.paymentTypeProperty = "Voucher"
             paymentDTO.isProcessedProperty = 1
@@ -478,13 +484,15 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Shared ReadOnly txnRandom As New Random()
+
     ''' <summary>
     ''' Arguments given in the wrong order are swapped. The upper bound is exclusive:
     ''' RandomNumber(100000000, 1000) gives 1000 to 99999999.
     ''' </summary>
     Public Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
-        'initialize random number generator
-        Dim r As New Random(System.DateTime.Now.Millisecond)
+        'use the shared random number generator
+        Dim r As Random = txnRandom
         Dim s As Integer
         If MinNumber > MaxNumber Then
             s = MinNumber
