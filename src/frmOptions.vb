@@ -440,9 +440,11 @@ Public Class frmOptions
             Dim returnValue As Object
             Dim RestType As Integer = 0
 
-            ' OpenSubKey returns Nothing when the key does not exist. The chained GetValue then
+            ' OpenSubKey returns Nothing when the key does not exist. GetValue then
             ' throws, and the outer catch shows "Pay & Order" without creating anything.
-            returnValue = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True).GetValue("isMobile")
+            Using readKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.")
+                returnValue = readKey.GetValue("isMobile")
+            End Using
 
             ' A missing value is written as "0", so later reads and updatePOSMobile agree on the
             ' same default. A failed write is ignored and the form still shows index 1.
