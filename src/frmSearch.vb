@@ -323,7 +323,7 @@ Public Class frmSearch
             End If
 
         Catch ex As Exception
-
+            MsgBox("An error occurred while loading the search: " & ex.Message)
         End Try
 
         t_search_customer.Select()
@@ -1207,7 +1207,7 @@ Public Class frmSearch
                             End If
 
                         Catch ex As Exception
-
+                            MsgBox("An error occurred while printing the receipt: " & ex.Message)
                         End Try
 
                     ElseIf isPayOrder > 0 Then
@@ -1451,7 +1451,7 @@ Public Class frmSearch
                             End If
 
                         Catch ex As Exception
-
+                            MsgBox("The quantity was not updated: " & ex.Message)
                         End Try
 
 
@@ -1598,7 +1598,7 @@ Public Class frmSearch
             dgSales.DataSource = theData
             report.openExcelReport(dgSales, False, True)
         Catch ex As Exception
-
+            MsgBox("The Excel export could not be completed: " & ex.Message)
         End Try
 
     End Sub
