@@ -102,6 +102,9 @@ Public Class frmTillFloat
             ' Only one decimal point is allowed, so the pad never builds text like "1.2.3" that
             ' CDbl cannot parse.
             If Not t_search_customer.Text.Contains(".") Then
+                If t_search_customer.Text = "" Then
+                    t_search_customer.Text = "0"
+                End If
                 t_search_customer.Text += "."
             End If
         End If
