@@ -269,10 +269,18 @@ Public Class frmTillReport
         Me.Show()
         If frmTillFloat.tillFloat >= 0 Then
             'update the registry
-            Dim registrykey As RegistryKey
-            registrykey = Registry.LocalMachine.OpenSubKey("Software\POS Inc.", True)
-            registrykey.SetValue("tillFloat", frmTillFloat.tillFloat)
-            registrykey.Close()
+            Dim registrykey As RegistryKey = Nothing
+            Try
+                registrykey = Registry.LocalMachine.OpenSubKey("Software\POS Inc.", True)
+                registrykey.SetValue("tillFloat", frmTillFloat.tillFloat)
+            Catch ex As Exception
+                Me.Hide()
+                frmInformation.lblInformation.Text = "The till float could not be saved."
+                frmInformation.ShowDialog()
+                Me.Show()
+            Finally
+                If registrykey IsNot Nothing Then registrykey.Close()
+            End Try
 
         End If
 
