@@ -209,7 +209,7 @@ Partial Public Class frmMain
             Try
                 ' A missing isMobile value is written back as "0". Any value other than "0" to "3"
                 ' also gives type 0, as does a registry error.
-                Dim restValue As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True).GetValue("isMobile")
+                Dim restValue As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.").GetValue("isMobile")
                 Dim restType As Integer = 0
                 If restValue Is Nothing Then
                     restType = 0
@@ -257,7 +257,7 @@ Partial Public Class frmMain
                 ' Reset first, so a missing or unrecognised isHoliday value leaves holiday mode
                 ' off.
                 Constants.isHoliday = 0
-                Dim isHoliday As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True).GetValue("isHoliday")
+                Dim isHoliday As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.").GetValue("isHoliday")
                 If isHoliday Is Nothing Then
                 ElseIf isHoliday = "0" Then
                     Constants.isHoliday = 0
