@@ -491,8 +491,6 @@ Partial Public Class frmMain
     ''' RandomNumber(100000000, 1000) gives 1000 to 99999999.
     ''' </summary>
     Public Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
-        'use the shared random number generator
-        Dim r As Random = txnRandom
         Dim s As Integer
         If MinNumber > MaxNumber Then
             s = MinNumber
@@ -500,7 +498,7 @@ Partial Public Class frmMain
             MaxNumber = s
         End If
 
-        Return r.Next(MinNumber, MaxNumber)
+        Return txnRandom.Next(MinNumber, MaxNumber)
 
 
     End Function
