@@ -181,22 +181,22 @@ Partial Public Class frmMain
 
         Dim anyRecords As Integer = 0
 
-        Dim allOpenOrders As New List(Of DTO.Customer.customerDTO)
+        Dim allCustomers As New List(Of DTO.Customer.customerDTO)
 
         Dim customerCache As New DAO.Cache.cacheDAOImpl
 
-        allOpenOrders = customerCache.getCustomerCache
+        allCustomers = customerCache.getCustomerCache
 
         ' With an empty cache the grid is bound to an empty customer list, and save stays
         ' hidden.
-        If allOpenOrders.Count > 0 Then
+        If allCustomers.Count > 0 Then
             btnSave_customer.Visible = True
 
 
-            dgSearchResults.DataSource = allOpenOrders
+            dgSearchResults.DataSource = allCustomers
 
             ' More than 10 rows narrows column 15 from 99 to 82, a difference of 17.
-            If allOpenOrders.Count > 10 Then
+            If allCustomers.Count > 10 Then
                 anyRecords = 1
             End If
 
@@ -299,7 +299,7 @@ Partial Public Class frmMain
         End If
 
 
-        Dim allOpenOrders As New List(Of DTO.Customer.customerDTO)
+        Dim allCustomers As New List(Of DTO.Customer.customerDTO)
         Dim anyRecords As Integer = 0
 
         ' "Show All" and "Name / Phone Number" read from the cache. Any other option text is
@@ -307,25 +307,25 @@ Partial Public Class frmMain
         If cboSearchOption_customer.Text = "Show All" Then
 
             Dim customerCache As New DAO.Cache.cacheDAOImpl
-            allOpenOrders = customerCache.getCustomerCache
+            allCustomers = customerCache.getCustomerCache
 
         ElseIf cboSearchOption_customer.Text = "Name / Phone Number" Then
 
             Dim customerCache As New DAO.Cache.cacheDAOImpl
-            allOpenOrders = customerCache.getCustomerSearchCache(t_search_customer.Text)
+            allCustomers = customerCache.getCustomerSearchCache(t_search_customer.Text)
 
 
         Else
             Dim daoCustomer As New DAO.Customer.CustomerDAOImpl
-            allOpenOrders = daoCustomer.getCustomer(t_search_customer.Text, cboSearchOption_customer.Text, 0, 0)
+            allCustomers = daoCustomer.getCustomer(t_search_customer.Text, cboSearchOption_customer.Text, 0, 0)
 
         End If
 
-        If allOpenOrders.Count > 0 Then
+        If allCustomers.Count > 0 Then
 
-            dgSearchResults.DataSource = allOpenOrders
+            dgSearchResults.DataSource = allCustomers
 
-            If allOpenOrders.Count > 10 Then
+            If allCustomers.Count > 10 Then
                 anyRecords = 1
             End If
 
