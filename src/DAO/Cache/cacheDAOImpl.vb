@@ -40,12 +40,12 @@ Namespace DAO.Cache
                 ' empty.
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.popupDTO
+                Dim aRow As DTO.Cache.popupDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.popupDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.t_popup = dbReader("t_popup")
-                    Constants.cachedDTO_Popups.Add(aLinkedServer)
+                    aRow = New DTO.Cache.popupDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.t_popup = dbReader("t_popup")
+                    Constants.cachedDTO_Popups.Add(aRow)
                 End While
             Catch ex As Exception
                 ' The exception is discarded. Finally still runs before control reaches TheEnd, so
@@ -75,14 +75,14 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.popupCategoryDTO
+                Dim aRow As DTO.Cache.popupCategoryDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.popupCategoryDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.t_popupID = dbReader("t_popupID")
-                    aLinkedServer.t_name = dbReader("t_name")
-                    aLinkedServer.t_loop = dbReader("t_loop")
-                    Constants.cachedDTO_CategoryPopup.Add(aLinkedServer)
+                    aRow = New DTO.Cache.popupCategoryDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.t_popupID = dbReader("t_popupID")
+                    aRow.t_name = dbReader("t_name")
+                    aRow.t_loop = dbReader("t_loop")
+                    Constants.cachedDTO_CategoryPopup.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -106,21 +106,21 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.popupSubCategoryDTO
+                Dim aRow As DTO.Cache.popupSubCategoryDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.popupSubCategoryDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.t_popupCatID = dbReader("t_popupCatID")
-                    aLinkedServer.t_productID = dbReader("t_productID")
-                    aLinkedServer.t_name = dbReader("t_name")
-                    aLinkedServer.t_color = dbReader("t_color")
-                    aLinkedServer.t_extra = dbReader("t_extra")
+                    aRow = New DTO.Cache.popupSubCategoryDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.t_popupCatID = dbReader("t_popupCatID")
+                    aRow.t_productID = dbReader("t_productID")
+                    aRow.t_name = dbReader("t_name")
+                    aRow.t_color = dbReader("t_color")
+                    aRow.t_extra = dbReader("t_extra")
                     ' t_extraString is formatted once, at load time, using the current culture's
                     ' currency format. Changing the culture later does not reformat cached
                     ' entries. CDbl throws on text that is not numeric, which ends the load at
                     ' that row.
-                    aLinkedServer.t_extraString = String.Format("{0:C}", CDbl(dbReader("t_extra")))
-                    Constants.cachedDTO_SubCategoryPopup.Add(aLinkedServer)
+                    aRow.t_extraString = String.Format("{0:C}", CDbl(dbReader("t_extra")))
+                    Constants.cachedDTO_SubCategoryPopup.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -144,13 +144,13 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.quickCategoryDTO
+                Dim aRow As DTO.Cache.quickCategoryDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.quickCategoryDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.category = dbReader("category")
-                    aLinkedServer.t_show = dbReader("t_show")
-                    Constants.cachedDTO_QuickCategory.Add(aLinkedServer)
+                    aRow = New DTO.Cache.quickCategoryDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.category = dbReader("category")
+                    aRow.t_show = dbReader("t_show")
+                    Constants.cachedDTO_QuickCategory.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -207,158 +207,158 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.quickProductDTO
+                Dim aRow As DTO.Cache.quickProductDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.quickProductDTO
+                    aRow = New DTO.Cache.quickProductDTO
                     ' Each block copies the five columns of one category. A name used here that
                     ' the SQL does not select throws and ends the load at that row.
-                    aLinkedServer.ID = dbReader("ID")
+                    aRow.ID = dbReader("ID")
 
-                    aLinkedServer.color_1 = dbReader("color_1")
-                    aLinkedServer.description_1 = dbReader("description_1")
-                    aLinkedServer.picture_1 = dbReader("picture_1")
-                    aLinkedServer.productID_1 = dbReader("productID_1")
-                    aLinkedServer.t_show_1 = dbReader("t_show_1")
+                    aRow.color_1 = dbReader("color_1")
+                    aRow.description_1 = dbReader("description_1")
+                    aRow.picture_1 = dbReader("picture_1")
+                    aRow.productID_1 = dbReader("productID_1")
+                    aRow.t_show_1 = dbReader("t_show_1")
 
-                    aLinkedServer.color_2 = dbReader("color_2")
-                    aLinkedServer.description_2 = dbReader("description_2")
-                    aLinkedServer.picture_2 = dbReader("picture_2")
-                    aLinkedServer.productID_2 = dbReader("productID_2")
-                    aLinkedServer.t_show_2 = dbReader("t_show_2")
+                    aRow.color_2 = dbReader("color_2")
+                    aRow.description_2 = dbReader("description_2")
+                    aRow.picture_2 = dbReader("picture_2")
+                    aRow.productID_2 = dbReader("productID_2")
+                    aRow.t_show_2 = dbReader("t_show_2")
 
-                    aLinkedServer.color_3 = dbReader("color_3")
-                    aLinkedServer.description_3 = dbReader("description_3")
-                    aLinkedServer.picture_3 = dbReader("picture_3")
-                    aLinkedServer.productID_3 = dbReader("productID_3")
-                    aLinkedServer.t_show_3 = dbReader("t_show_3")
+                    aRow.color_3 = dbReader("color_3")
+                    aRow.description_3 = dbReader("description_3")
+                    aRow.picture_3 = dbReader("picture_3")
+                    aRow.productID_3 = dbReader("productID_3")
+                    aRow.t_show_3 = dbReader("t_show_3")
 
-                    aLinkedServer.color_4 = dbReader("color_4")
-                    aLinkedServer.description_4 = dbReader("description_4")
-                    aLinkedServer.picture_4 = dbReader("picture_4")
-                    aLinkedServer.productID_4 = dbReader("productID_4")
-                    aLinkedServer.t_show_4 = dbReader("t_show_4")
+                    aRow.color_4 = dbReader("color_4")
+                    aRow.description_4 = dbReader("description_4")
+                    aRow.picture_4 = dbReader("picture_4")
+                    aRow.productID_4 = dbReader("productID_4")
+                    aRow.t_show_4 = dbReader("t_show_4")
 
-                    aLinkedServer.color_5 = dbReader("color_5")
-                    aLinkedServer.description_5 = dbReader("description_5")
-                    aLinkedServer.picture_5 = dbReader("picture_5")
-                    aLinkedServer.productID_5 = dbReader("productID_5")
-                    aLinkedServer.t_show_5 = dbReader("t_show_5")
+                    aRow.color_5 = dbReader("color_5")
+                    aRow.description_5 = dbReader("description_5")
+                    aRow.picture_5 = dbReader("picture_5")
+                    aRow.productID_5 = dbReader("productID_5")
+                    aRow.t_show_5 = dbReader("t_show_5")
 
-                    aLinkedServer.color_6 = dbReader("color_6")
-                    aLinkedServer.description_6 = dbReader("description_6")
-                    aLinkedServer.picture_6 = dbReader("picture_6")
-                    aLinkedServer.productID_6 = dbReader("productID_6")
-                    aLinkedServer.t_show_6 = dbReader("t_show_6")
+                    aRow.color_6 = dbReader("color_6")
+                    aRow.description_6 = dbReader("description_6")
+                    aRow.picture_6 = dbReader("picture_6")
+                    aRow.productID_6 = dbReader("productID_6")
+                    aRow.t_show_6 = dbReader("t_show_6")
 
-                    aLinkedServer.color_7 = dbReader("color_7")
-                    aLinkedServer.description_7 = dbReader("description_7")
-                    aLinkedServer.picture_7 = dbReader("picture_7")
-                    aLinkedServer.productID_7 = dbReader("productID_7")
-                    aLinkedServer.t_show_7 = dbReader("t_show_7")
+                    aRow.color_7 = dbReader("color_7")
+                    aRow.description_7 = dbReader("description_7")
+                    aRow.picture_7 = dbReader("picture_7")
+                    aRow.productID_7 = dbReader("productID_7")
+                    aRow.t_show_7 = dbReader("t_show_7")
 
-                    aLinkedServer.color_8 = dbReader("color_8")
-                    aLinkedServer.description_8 = dbReader("description_8")
-                    aLinkedServer.picture_8 = dbReader("picture_8")
-                    aLinkedServer.productID_8 = dbReader("productID_8")
-                    aLinkedServer.t_show_8 = dbReader("t_show_8")
+                    aRow.color_8 = dbReader("color_8")
+                    aRow.description_8 = dbReader("description_8")
+                    aRow.picture_8 = dbReader("picture_8")
+                    aRow.productID_8 = dbReader("productID_8")
+                    aRow.t_show_8 = dbReader("t_show_8")
 
-                    aLinkedServer.color_9 = dbReader("color_9")
-                    aLinkedServer.description_9 = dbReader("description_9")
-                    aLinkedServer.picture_9 = dbReader("picture_9")
-                    aLinkedServer.productID_9 = dbReader("productID_9")
-                    aLinkedServer.t_show_9 = dbReader("t_show_9")
+                    aRow.color_9 = dbReader("color_9")
+                    aRow.description_9 = dbReader("description_9")
+                    aRow.picture_9 = dbReader("picture_9")
+                    aRow.productID_9 = dbReader("productID_9")
+                    aRow.t_show_9 = dbReader("t_show_9")
 
-                    aLinkedServer.color_10 = dbReader("color_10")
-                    aLinkedServer.description_10 = dbReader("description_10")
-                    aLinkedServer.picture_10 = dbReader("picture_10")
-                    aLinkedServer.productID_10 = dbReader("productID_10")
-                    aLinkedServer.t_show_10 = dbReader("t_show_10")
+                    aRow.color_10 = dbReader("color_10")
+                    aRow.description_10 = dbReader("description_10")
+                    aRow.picture_10 = dbReader("picture_10")
+                    aRow.productID_10 = dbReader("productID_10")
+                    aRow.t_show_10 = dbReader("t_show_10")
 
-                    aLinkedServer.color_11 = dbReader("color_11")
-                    aLinkedServer.description_11 = dbReader("description_11")
-                    aLinkedServer.picture_11 = dbReader("picture_11")
-                    aLinkedServer.productID_11 = dbReader("productID_11")
-                    aLinkedServer.t_show_11 = dbReader("t_show_11")
+                    aRow.color_11 = dbReader("color_11")
+                    aRow.description_11 = dbReader("description_11")
+                    aRow.picture_11 = dbReader("picture_11")
+                    aRow.productID_11 = dbReader("productID_11")
+                    aRow.t_show_11 = dbReader("t_show_11")
 
-                    aLinkedServer.color_12 = dbReader("color_12")
-                    aLinkedServer.description_12 = dbReader("description_12")
-                    aLinkedServer.picture_12 = dbReader("picture_12")
-                    aLinkedServer.productID_12 = dbReader("productID_12")
-                    aLinkedServer.t_show_12 = dbReader("t_show_12")
+                    aRow.color_12 = dbReader("color_12")
+                    aRow.description_12 = dbReader("description_12")
+                    aRow.picture_12 = dbReader("picture_12")
+                    aRow.productID_12 = dbReader("productID_12")
+                    aRow.t_show_12 = dbReader("t_show_12")
 
-                    aLinkedServer.color_13 = dbReader("color_13")
-                    aLinkedServer.description_13 = dbReader("description_13")
-                    aLinkedServer.picture_13 = dbReader("picture_13")
-                    aLinkedServer.productID_13 = dbReader("productID_13")
-                    aLinkedServer.t_show_13 = dbReader("t_show_13")
+                    aRow.color_13 = dbReader("color_13")
+                    aRow.description_13 = dbReader("description_13")
+                    aRow.picture_13 = dbReader("picture_13")
+                    aRow.productID_13 = dbReader("productID_13")
+                    aRow.t_show_13 = dbReader("t_show_13")
 
-                    aLinkedServer.color_14 = dbReader("color_14")
-                    aLinkedServer.description_14 = dbReader("description_14")
-                    aLinkedServer.picture_14 = dbReader("picture_14")
-                    aLinkedServer.productID_14 = dbReader("productID_14")
-                    aLinkedServer.t_show_14 = dbReader("t_show_14")
+                    aRow.color_14 = dbReader("color_14")
+                    aRow.description_14 = dbReader("description_14")
+                    aRow.picture_14 = dbReader("picture_14")
+                    aRow.productID_14 = dbReader("productID_14")
+                    aRow.t_show_14 = dbReader("t_show_14")
 
-                    aLinkedServer.color_15 = dbReader("color_15")
-                    aLinkedServer.description_15 = dbReader("description_15")
-                    aLinkedServer.picture_15 = dbReader("picture_15")
-                    aLinkedServer.productID_15 = dbReader("productID_15")
-                    aLinkedServer.t_show_15 = dbReader("t_show_15")
+                    aRow.color_15 = dbReader("color_15")
+                    aRow.description_15 = dbReader("description_15")
+                    aRow.picture_15 = dbReader("picture_15")
+                    aRow.productID_15 = dbReader("productID_15")
+                    aRow.t_show_15 = dbReader("t_show_15")
 
-                    aLinkedServer.color_16 = dbReader("color_16")
-                    aLinkedServer.description_16 = dbReader("description_16")
-                    aLinkedServer.picture_16 = dbReader("picture_16")
-                    aLinkedServer.productID_16 = dbReader("productID_16")
-                    aLinkedServer.t_show_16 = dbReader("t_show_16")
+                    aRow.color_16 = dbReader("color_16")
+                    aRow.description_16 = dbReader("description_16")
+                    aRow.picture_16 = dbReader("picture_16")
+                    aRow.productID_16 = dbReader("productID_16")
+                    aRow.t_show_16 = dbReader("t_show_16")
 
-                    aLinkedServer.color_17 = dbReader("color_17")
-                    aLinkedServer.description_17 = dbReader("description_17")
-                    aLinkedServer.picture_17 = dbReader("picture_17")
-                    aLinkedServer.productID_17 = dbReader("productID_17")
-                    aLinkedServer.t_show_17 = dbReader("t_show_17")
+                    aRow.color_17 = dbReader("color_17")
+                    aRow.description_17 = dbReader("description_17")
+                    aRow.picture_17 = dbReader("picture_17")
+                    aRow.productID_17 = dbReader("productID_17")
+                    aRow.t_show_17 = dbReader("t_show_17")
 
-                    aLinkedServer.color_18 = dbReader("color_18")
-                    aLinkedServer.description_18 = dbReader("description_18")
-                    aLinkedServer.picture_18 = dbReader("picture_18")
-                    aLinkedServer.productID_18 = dbReader("productID_18")
-                    aLinkedServer.t_show_18 = dbReader("t_show_18")
+                    aRow.color_18 = dbReader("color_18")
+                    aRow.description_18 = dbReader("description_18")
+                    aRow.picture_18 = dbReader("picture_18")
+                    aRow.productID_18 = dbReader("productID_18")
+                    aRow.t_show_18 = dbReader("t_show_18")
 
-                    aLinkedServer.color_19 = dbReader("color_19")
-                    aLinkedServer.description_19 = dbReader("description_19")
-                    aLinkedServer.picture_19 = dbReader("picture_19")
-                    aLinkedServer.productID_19 = dbReader("productID_19")
-                    aLinkedServer.t_show_19 = dbReader("t_show_19")
+                    aRow.color_19 = dbReader("color_19")
+                    aRow.description_19 = dbReader("description_19")
+                    aRow.picture_19 = dbReader("picture_19")
+                    aRow.productID_19 = dbReader("productID_19")
+                    aRow.t_show_19 = dbReader("t_show_19")
 
-                    aLinkedServer.color_20 = dbReader("color_20")
-                    aLinkedServer.description_20 = dbReader("description_20")
-                    aLinkedServer.picture_20 = dbReader("picture_20")
-                    aLinkedServer.productID_20 = dbReader("productID_20")
-                    aLinkedServer.t_show_20 = dbReader("t_show_20")
+                    aRow.color_20 = dbReader("color_20")
+                    aRow.description_20 = dbReader("description_20")
+                    aRow.picture_20 = dbReader("picture_20")
+                    aRow.productID_20 = dbReader("productID_20")
+                    aRow.t_show_20 = dbReader("t_show_20")
 
-                    aLinkedServer.color_21 = dbReader("color_21")
-                    aLinkedServer.description_21 = dbReader("description_21")
-                    aLinkedServer.picture_21 = dbReader("picture_21")
-                    aLinkedServer.productID_21 = dbReader("productID_21")
-                    aLinkedServer.t_show_21 = dbReader("t_show_21")
+                    aRow.color_21 = dbReader("color_21")
+                    aRow.description_21 = dbReader("description_21")
+                    aRow.picture_21 = dbReader("picture_21")
+                    aRow.productID_21 = dbReader("productID_21")
+                    aRow.t_show_21 = dbReader("t_show_21")
 
-                    aLinkedServer.color_22 = dbReader("color_22")
-                    aLinkedServer.description_22 = dbReader("description_22")
-                    aLinkedServer.picture_22 = dbReader("picture_22")
-                    aLinkedServer.productID_22 = dbReader("productID_22")
-                    aLinkedServer.t_show_22 = dbReader("t_show_22")
+                    aRow.color_22 = dbReader("color_22")
+                    aRow.description_22 = dbReader("description_22")
+                    aRow.picture_22 = dbReader("picture_22")
+                    aRow.productID_22 = dbReader("productID_22")
+                    aRow.t_show_22 = dbReader("t_show_22")
 
-                    aLinkedServer.color_23 = dbReader("color_23")
-                    aLinkedServer.description_23 = dbReader("description_23")
-                    aLinkedServer.picture_23 = dbReader("picture_23")
-                    aLinkedServer.productID_23 = dbReader("productID_23")
-                    aLinkedServer.t_show_23 = dbReader("t_show_23")
+                    aRow.color_23 = dbReader("color_23")
+                    aRow.description_23 = dbReader("description_23")
+                    aRow.picture_23 = dbReader("picture_23")
+                    aRow.productID_23 = dbReader("productID_23")
+                    aRow.t_show_23 = dbReader("t_show_23")
 
-                    aLinkedServer.color_24 = dbReader("color_24")
-                    aLinkedServer.description_24 = dbReader("description_24")
-                    aLinkedServer.picture_24 = dbReader("picture_24")
-                    aLinkedServer.productID_24 = dbReader("productID_24")
-                    aLinkedServer.t_show_24 = dbReader("t_show_24")
+                    aRow.color_24 = dbReader("color_24")
+                    aRow.description_24 = dbReader("description_24")
+                    aRow.picture_24 = dbReader("picture_24")
+                    aRow.productID_24 = dbReader("productID_24")
+                    aRow.t_show_24 = dbReader("t_show_24")
 
-                    Constants.cachedDTO_QuickProduct.Add(aLinkedServer)
+                    Constants.cachedDTO_QuickProduct.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -386,53 +386,53 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.productsDTO
+                Dim aRow As DTO.Cache.productsDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.productsDTO
+                    aRow = New DTO.Cache.productsDTO
 
                     ' Reading by name falls back to a case-insensitive match, so "t_ProductID"
                     ' finds the t_productID alias.
-                    aLinkedServer.t_productID = dbReader("t_ProductID")
-                    aLinkedServer.t_product = dbReader("t_product")
-                    aLinkedServer.t_barcode = dbReader("t_barcode")
-                    aLinkedServer.t_line1 = dbReader("t_line1")
-                    aLinkedServer.t_line2 = dbReader("t_line2")
-                    aLinkedServer.t_category = dbReader("t_category")
-                    aLinkedServer.t_location = dbReader("t_location")
-                    aLinkedServer.t_stock = dbReader("t_stock")
-                    aLinkedServer.t_notify = dbReader("t_notify")
-                    aLinkedServer.t_Tax_c = dbReader("t_Tax_c")
-                    aLinkedServer.t_ExTax_c = dbReader("t_ExTax_c")
-                    aLinkedServer.t_IncTax_c = dbReader("t_IncTax_c")
-                    aLinkedServer.t_Tax_s = dbReader("t_Tax_s")
-                    aLinkedServer.t_ExTax_s = dbReader("t_ExTax_s")
-                    aLinkedServer.t_IncTax_s = dbReader("t_IncTax_s")
-                    aLinkedServer.t_picture = dbReader("t_picture")
-                    aLinkedServer.t_ignoreStock = dbReader("t_ignoreStock")
-                    aLinkedServer.t_sentToPrinter = dbReader("t_sentToPrinter")
-                    aLinkedServer.T_sentToPrinterBar = dbReader("t_sentToPrinterBar")
-                    aLinkedServer.T_sentToPrinterPizza = dbReader("t_sentToPrinterPizza")
-                    aLinkedServer.t_popupID = dbReader("t_popupID")
-                    aLinkedServer.doNotDiscount = dbReader("doNotDiscount")
+                    aRow.t_productID = dbReader("t_ProductID")
+                    aRow.t_product = dbReader("t_product")
+                    aRow.t_barcode = dbReader("t_barcode")
+                    aRow.t_line1 = dbReader("t_line1")
+                    aRow.t_line2 = dbReader("t_line2")
+                    aRow.t_category = dbReader("t_category")
+                    aRow.t_location = dbReader("t_location")
+                    aRow.t_stock = dbReader("t_stock")
+                    aRow.t_notify = dbReader("t_notify")
+                    aRow.t_Tax_c = dbReader("t_Tax_c")
+                    aRow.t_ExTax_c = dbReader("t_ExTax_c")
+                    aRow.t_IncTax_c = dbReader("t_IncTax_c")
+                    aRow.t_Tax_s = dbReader("t_Tax_s")
+                    aRow.t_ExTax_s = dbReader("t_ExTax_s")
+                    aRow.t_IncTax_s = dbReader("t_IncTax_s")
+                    aRow.t_picture = dbReader("t_picture")
+                    aRow.t_ignoreStock = dbReader("t_ignoreStock")
+                    aRow.t_sentToPrinter = dbReader("t_sentToPrinter")
+                    aRow.T_sentToPrinterBar = dbReader("t_sentToPrinterBar")
+                    aRow.T_sentToPrinterPizza = dbReader("t_sentToPrinterPizza")
+                    aRow.t_popupID = dbReader("t_popupID")
+                    aRow.doNotDiscount = dbReader("doNotDiscount")
                     ' chkA to chkE hold t_sentToPrinter_a to _e. getProductPrinterCache reports
                     ' them after t_sentToPrinter, T_sentToPrinterBar and T_sentToPrinterPizza.
-                    aLinkedServer.chkA = dbReader("t_sentToPrinter_a")
-                    aLinkedServer.chkB = dbReader("t_sentToPrinter_b")
-                    aLinkedServer.chkC = dbReader("t_sentToPrinter_c")
-                    aLinkedServer.chkD = dbReader("t_sentToPrinter_d")
-                    aLinkedServer.chkE = dbReader("t_sentToPrinter_e")
-                    aLinkedServer.isPizza = dbReader("isPizza")
-                    aLinkedServer.t_half = dbReader("t_half")
-                    aLinkedServer.t_scale = dbReader("t_scale")
-                    aLinkedServer.t_itemCategory = dbReader("t_itemCategory")
-                    aLinkedServer.t_product_long = dbReader("t_product_long")
-                    aLinkedServer.t_Tax_h = dbReader("t_Tax_h")
-                    aLinkedServer.t_ExTax_h = dbReader("t_ExTax_h")
-                    aLinkedServer.t_IncTax_h = dbReader("t_IncTax_h")
-                    aLinkedServer.t_IncTax_hh = dbReader("t_IncTax_hh")
-                    aLinkedServer.t_show = dbReader("t_show")
+                    aRow.chkA = dbReader("t_sentToPrinter_a")
+                    aRow.chkB = dbReader("t_sentToPrinter_b")
+                    aRow.chkC = dbReader("t_sentToPrinter_c")
+                    aRow.chkD = dbReader("t_sentToPrinter_d")
+                    aRow.chkE = dbReader("t_sentToPrinter_e")
+                    aRow.isPizza = dbReader("isPizza")
+                    aRow.t_half = dbReader("t_half")
+                    aRow.t_scale = dbReader("t_scale")
+                    aRow.t_itemCategory = dbReader("t_itemCategory")
+                    aRow.t_product_long = dbReader("t_product_long")
+                    aRow.t_Tax_h = dbReader("t_Tax_h")
+                    aRow.t_ExTax_h = dbReader("t_ExTax_h")
+                    aRow.t_IncTax_h = dbReader("t_IncTax_h")
+                    aRow.t_IncTax_hh = dbReader("t_IncTax_hh")
+                    aRow.t_show = dbReader("t_show")
 
-                    Constants.cachedDTO_Products.Add(aLinkedServer)
+                    Constants.cachedDTO_Products.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -456,15 +456,15 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.appendsDTO
+                Dim aRow As DTO.Cache.appendsDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.appendsDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.t_item = dbReader("t_item")
-                    aLinkedServer.t_cost = dbReader("t_cost")
-                    aLinkedServer.t_show = dbReader("t_show")
-                    aLinkedServer.t_color = dbReader("t_color")
-                    Constants.cachedDTO_Appends.Add(aLinkedServer)
+                    aRow = New DTO.Cache.appendsDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.t_item = dbReader("t_item")
+                    aRow.t_cost = dbReader("t_cost")
+                    aRow.t_show = dbReader("t_show")
+                    aRow.t_color = dbReader("t_color")
+                    Constants.cachedDTO_Appends.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -489,16 +489,16 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.floorMapDTO
+                Dim aRow As DTO.Cache.floorMapDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.floorMapDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.t_level = dbReader("t_level")
-                    aLinkedServer.t_style = dbReader("t_style")
-                    aLinkedServer.tableNumber = dbReader("tableNumber")
-                    aLinkedServer.theX = dbReader("theX")
-                    aLinkedServer.theY = dbReader("theY")
-                    Constants.cachedDTO_FloorMap.Add(aLinkedServer)
+                    aRow = New DTO.Cache.floorMapDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.t_level = dbReader("t_level")
+                    aRow.t_style = dbReader("t_style")
+                    aRow.tableNumber = dbReader("tableNumber")
+                    aRow.theX = dbReader("theX")
+                    aRow.theY = dbReader("theY")
+                    Constants.cachedDTO_FloorMap.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -532,15 +532,15 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.ingredientUsageDTO
+                Dim aRow As DTO.Cache.ingredientUsageDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.ingredientUsageDTO
-                    aLinkedServer.ID = dbReader("ID")
-                    aLinkedServer.t_price = dbReader("t_price")
-                    aLinkedServer.t_stock = dbReader("t_stock")
-                    aLinkedServer.t_usage = dbReader("t_usage")
-                    aLinkedServer.t_itemID = dbReader("t_itemID")
-                    Constants.cachedDTO_IngredientUsuage.Add(aLinkedServer)
+                    aRow = New DTO.Cache.ingredientUsageDTO
+                    aRow.ID = dbReader("ID")
+                    aRow.t_price = dbReader("t_price")
+                    aRow.t_stock = dbReader("t_stock")
+                    aRow.t_usage = dbReader("t_usage")
+                    aRow.t_itemID = dbReader("t_itemID")
+                    Constants.cachedDTO_IngredientUsuage.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -606,31 +606,31 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.staffDTO
+                Dim aRow As DTO.Cache.staffDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.staffDTO
-                    aLinkedServer.t_staffID = dbReader("t_staffID")
-                    aLinkedServer.t_name = dbReader("t_name")
-                    aLinkedServer.t_position = dbReader("t_position")
-                    aLinkedServer.t_admin = dbReader("t_admin")
-                    aLinkedServer.t_default = dbReader("t_default")
-                    aLinkedServer.T_pass = dbReader("t_pass")
-                    aLinkedServer.t_priority = dbReader("t_priority")
-                    aLinkedServer.t_phone = dbReader("t_phone")
-                    aLinkedServer.t_day = dbReader("t_day")
-                    aLinkedServer.t_month = dbReader("t_month")
-                    aLinkedServer.t_year = dbReader("t_year")
-                    aLinkedServer.t_cat = dbReader("t_cat")
-                    aLinkedServer.t_sub_cat = dbReader("t_sub_cat")
-                    aLinkedServer.t_genius = dbReader("t_genius")
-                    aLinkedServer.t_cat_2 = dbReader("t_cat_2")
-                    aLinkedServer.t_sub_cat_2 = dbReader("t_sub_cat_2")
-                    aLinkedServer.t_from = dbReader("t_from")
-                    aLinkedServer.t_from_2 = dbReader("t_from_2")
-                    aLinkedServer.t_until = dbReader("t_until")
-                    aLinkedServer.t_until_2 = dbReader("t_until_2")
-                    aLinkedServer.t_wages = dbReader("t_wages")
-                    Constants.cachedDTO_Staff.Add(aLinkedServer)
+                    aRow = New DTO.Cache.staffDTO
+                    aRow.t_staffID = dbReader("t_staffID")
+                    aRow.t_name = dbReader("t_name")
+                    aRow.t_position = dbReader("t_position")
+                    aRow.t_admin = dbReader("t_admin")
+                    aRow.t_default = dbReader("t_default")
+                    aRow.T_pass = dbReader("t_pass")
+                    aRow.t_priority = dbReader("t_priority")
+                    aRow.t_phone = dbReader("t_phone")
+                    aRow.t_day = dbReader("t_day")
+                    aRow.t_month = dbReader("t_month")
+                    aRow.t_year = dbReader("t_year")
+                    aRow.t_cat = dbReader("t_cat")
+                    aRow.t_sub_cat = dbReader("t_sub_cat")
+                    aRow.t_genius = dbReader("t_genius")
+                    aRow.t_cat_2 = dbReader("t_cat_2")
+                    aRow.t_sub_cat_2 = dbReader("t_sub_cat_2")
+                    aRow.t_from = dbReader("t_from")
+                    aRow.t_from_2 = dbReader("t_from_2")
+                    aRow.t_until = dbReader("t_until")
+                    aRow.t_until_2 = dbReader("t_until_2")
+                    aRow.t_wages = dbReader("t_wages")
+                    Constants.cachedDTO_Staff.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -667,37 +667,37 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.customerDTO
+                Dim aRow As DTO.Cache.customerDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.customerDTO
-                    aLinkedServer.t_company = dbReader("t_company")
+                    aRow = New DTO.Cache.customerDTO
+                    aRow.t_company = dbReader("t_company")
                     ' Name and surname are joined with one space. A row with both empty gives a
                     ' single space, not an empty string.
-                    aLinkedServer.t_customer_name = CStr(dbReader("t_name")) & " " & CStr(dbReader("t_surname"))
-                    aLinkedServer.t_add1_1 = dbReader("t_add1_1")
-                    aLinkedServer.t_add2_1 = dbReader("t_add2_1")
-                    aLinkedServer.t_add3_1 = dbReader("t_add3_1")
-                    aLinkedServer.t_city_1 = dbReader("t_city_1")
-                    aLinkedServer.t_country_1 = dbReader("t_country_1")
-                    aLinkedServer.t_postcode_1 = dbReader("t_postcode_1")
-                    aLinkedServer.t_region_1 = dbReader("t_region_1")
-                    aLinkedServer.t_salut = dbReader("t_salut")
-                    aLinkedServer.t_name = dbReader("t_name")
-                    aLinkedServer.t_surname = dbReader("t_surname")
-                    aLinkedServer.t_email = dbReader("t_email")
-                    aLinkedServer.t_phone = dbReader("t_phone")
-                    aLinkedServer.t_mobile = dbReader("t_mobile")
-                    aLinkedServer.t_account = CStr(dbReader("t_account"))
-                    aLinkedServer.t_customerID = CStr(dbReader("t_customerID"))
-                    aLinkedServer.t_show = CStr(dbReader("t_show"))
-                    aLinkedServer.t_loyaltyID = dbReader("t_loyaltyID")
+                    aRow.t_customer_name = CStr(dbReader("t_name")) & " " & CStr(dbReader("t_surname"))
+                    aRow.t_add1_1 = dbReader("t_add1_1")
+                    aRow.t_add2_1 = dbReader("t_add2_1")
+                    aRow.t_add3_1 = dbReader("t_add3_1")
+                    aRow.t_city_1 = dbReader("t_city_1")
+                    aRow.t_country_1 = dbReader("t_country_1")
+                    aRow.t_postcode_1 = dbReader("t_postcode_1")
+                    aRow.t_region_1 = dbReader("t_region_1")
+                    aRow.t_salut = dbReader("t_salut")
+                    aRow.t_name = dbReader("t_name")
+                    aRow.t_surname = dbReader("t_surname")
+                    aRow.t_email = dbReader("t_email")
+                    aRow.t_phone = dbReader("t_phone")
+                    aRow.t_mobile = dbReader("t_mobile")
+                    aRow.t_account = CStr(dbReader("t_account"))
+                    aRow.t_customerID = CStr(dbReader("t_customerID"))
+                    aRow.t_show = CStr(dbReader("t_show"))
+                    aRow.t_loyaltyID = dbReader("t_loyaltyID")
                     ' t_loyaltyDiscount is always cached as 0. The selected column value is not
                     ' used.
-                    aLinkedServer.t_loyaltyDiscount = 0
-                    aLinkedServer.t_day = dbReader("t_day")
-                    aLinkedServer.t_month = dbReader("t_month")
-                    aLinkedServer.t_year = dbReader("t_year")
-                    Constants.cachedDTO_Customers.Add(aLinkedServer)
+                    aRow.t_loyaltyDiscount = 0
+                    aRow.t_day = dbReader("t_day")
+                    aRow.t_month = dbReader("t_month")
+                    aRow.t_year = dbReader("t_year")
+                    Constants.cachedDTO_Customers.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -722,13 +722,13 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.pizzaDTO
+                Dim aRow As DTO.Cache.pizzaDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.pizzaDTO
-                    aLinkedServer.t_itemCost = dbReader("t_itemCost")
-                    aLinkedServer.t_item = dbReader("t_item")
-                    aLinkedServer.productID = dbReader("productID")
-                    Constants.cachedDTO_PizzaSize.Add(aLinkedServer)
+                    aRow = New DTO.Cache.pizzaDTO
+                    aRow.t_itemCost = dbReader("t_itemCost")
+                    aRow.t_item = dbReader("t_item")
+                    aRow.productID = dbReader("productID")
+                    Constants.cachedDTO_PizzaSize.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -750,13 +750,13 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.pizzaDTO
+                Dim aRow As DTO.Cache.pizzaDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.pizzaDTO
-                    aLinkedServer.t_itemCost = dbReader("t_itemCost")
-                    aLinkedServer.t_item = dbReader("t_item")
-                    aLinkedServer.productID = dbReader("productID")
-                    Constants.cachedDTO_PizzaBase.Add(aLinkedServer)
+                    aRow = New DTO.Cache.pizzaDTO
+                    aRow.t_itemCost = dbReader("t_itemCost")
+                    aRow.t_item = dbReader("t_item")
+                    aRow.productID = dbReader("productID")
+                    Constants.cachedDTO_PizzaBase.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -778,13 +778,13 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.pizzaDTO
+                Dim aRow As DTO.Cache.pizzaDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.pizzaDTO
-                    aLinkedServer.t_itemCost = dbReader("t_itemCost")
-                    aLinkedServer.t_item = dbReader("t_item")
-                    aLinkedServer.productID = dbReader("productID")
-                    Constants.cachedDTO_PizzaTopping.Add(aLinkedServer)
+                    aRow = New DTO.Cache.pizzaDTO
+                    aRow.t_itemCost = dbReader("t_itemCost")
+                    aRow.t_item = dbReader("t_item")
+                    aRow.productID = dbReader("productID")
+                    Constants.cachedDTO_PizzaTopping.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -806,13 +806,13 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.pizzaDTO
+                Dim aRow As DTO.Cache.pizzaDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.pizzaDTO
-                    aLinkedServer.t_itemCost = dbReader("t_itemCost")
-                    aLinkedServer.t_item = dbReader("t_item")
-                    aLinkedServer.productID = dbReader("productID")
-                    Constants.cachedDTO_PizzaAdditional.Add(aLinkedServer)
+                    aRow = New DTO.Cache.pizzaDTO
+                    aRow.t_itemCost = dbReader("t_itemCost")
+                    aRow.t_item = dbReader("t_item")
+                    aRow.productID = dbReader("productID")
+                    Constants.cachedDTO_PizzaAdditional.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
@@ -834,13 +834,13 @@ TheEnd:
             Try
                 dbCMD.Connection.Open()
                 Dim dbReader As SqlDataReader = dbCMD.ExecuteReader()
-                Dim aLinkedServer As DTO.Cache.pizzaDTO
+                Dim aRow As DTO.Cache.pizzaDTO
                 While dbReader.Read
-                    aLinkedServer = New DTO.Cache.pizzaDTO
-                    aLinkedServer.t_itemCost = dbReader("t_itemCost")
-                    aLinkedServer.t_item = dbReader("t_item")
-                    aLinkedServer.productID = dbReader("productID")
-                    Constants.cachedDTO_PizzaCondiments.Add(aLinkedServer)
+                    aRow = New DTO.Cache.pizzaDTO
+                    aRow.t_itemCost = dbReader("t_itemCost")
+                    aRow.t_item = dbReader("t_item")
+                    aRow.productID = dbReader("productID")
+                    Constants.cachedDTO_PizzaCondiments.Add(aRow)
                 End While
             Catch ex As Exception
                 GoTo TheEnd
