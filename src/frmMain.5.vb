@@ -312,7 +312,6 @@ Partial Public Class frmMain
         Try
             Dim theKey As Microsoft.Win32.RegistryKey
             theKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\POS Inc.", True)
-            Dim theStatus = theKey.GetValue("isHoliday")
             theKey.SetValue("isHoliday", "0")
 
             theKey.Close()
