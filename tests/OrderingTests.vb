@@ -185,6 +185,37 @@ Public Class OrderingTests
         Assert.Equal(12.5, Ui.Run(Function() Double.Parse(change, Globalization.NumberStyles.Currency)), 2)
     End Sub
 
+    ' Two gift vouchers on one takeaway, the rest in cash: each voucher's payment holds its own
+    ' amount and number.
+    <Fact>
+    Public Sub TwoGiftVouchersPayATakeawayEachWithItsOwnAmount()
+        Dim meal = AddProduct("Meal " & TestSupport.Unique("products", "t_productID"), 30.0)
+        Dim vouchers = {"GV" & meal & "A", "GV" & meal & "B"}
+        PressProduct(meal)
+        Assert.True(Ui.WaitFor(Function() CartLine(meal) IsNot Nothing))
+        TestSupport.Sql("insert into giftVouchers (t_voucherID, t_name, t_value, t_expires, t_date, t_staffID, t_show) values (@p0, 'Gift', 5, 30, getdate(), @p2, 1), (@p1, 'Gift', 8, 30, getdate(), @p2, 1)", vouchers(0), vouchers(1), frmMain.theStaffID)
+        Ui.Run(Sub() TheProgram.Main.btn_show_pay.PerformClick())
+        For Each voucher In vouchers
+            Ui.Answer(Of frmGiftVouchers)(Sub(f)
+                                              f.t_search.Text = voucher
+                                              f.btnSearch.PerformClick()
+                                              f.btnSend.PerformClick()
+                                          End Sub)
+            Ui.Run(Sub() TheProgram.Main.btnGiftVoucher2.PerformClick())
+        Next
+        Ui.Answer(Of frmChangeSimple)(Sub(f) f.btnNo.PerformClick())
+        Ui.Run(Sub() TheProgram.Main.btn20Dollars.PerformClick())
+
+        Dim order As Object = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   order = TestSupport.Sql("select max(t_orderID) from orderItems where t_productID = @p0", meal)
+                                   Return order IsNot Nothing AndAlso order IsNot DBNull.Value
+                               End Function), "no order stored: " & String.Join(", ", Ui.Unanswered))
+        For i As Integer = 0 To 1
+            Assert.Equal({5.0, 8.0}(i), CDbl(TestSupport.Sql("select t_paid from payments where t_orderID = @p0 and t_voucherID = @p1", order, vouchers(i))), 2)
+        Next
+    End Sub
+
     ' createOrder_2 stores a discounted takeaway's total before the discount: once the discounted
     ' price is paid the order is not left open, and the receipt takes the discount off (minus) to a
     ' TOTAL of that price.
