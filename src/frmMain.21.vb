@@ -419,25 +419,13 @@ Partial Public Class frmMain
         ' All open orders for the table label are fetched with a second argument of 0.
         distinctOrderList = orderDAOImpl.getRestaurantTotalOrder("TABLE: " & getTableName(TableTakeawaySelected), 0)
         Dim orderID_Paid As String = ""
+        Dim myListPrint As List(Of printOrderSmallDTO) = Nothing
         ' One open order gives a single receipt and several give one merged receipt. No open
         ' orders print nothing.
         If distinctOrderList.Count = 1 Then
 
-            Dim myListPrint As New List(Of printOrderSmallDTO)
             orderID_Paid = orderDAOImpl.returnPartialPayment(CInt(distinctOrderList(0).OrderIDProperty))
             myListPrint = mainFunctions.printSmallReceipt(CInt(distinctOrderList(0).OrderIDProperty), orderID_Paid, "", printTip)
-            Try
-
-                Common.doPrint.printReceipt_DTO = myListPrint
-                Common.doPrint.printReceipt()
-
-
-            Catch ex As Exception
-                ' The error screen offers no cancel button for a failed receipt print.
-                frmError.btnCancel.Visible = False
-                frmError.lblError.Text = "An error has occurred while trying to print your receipt!"
-                hideThenShow(0)
-            End Try
         ElseIf distinctOrderList.Count > 1 Then
             Dim myOrderListInt As New List(Of Integer)
             Dim myInvoiceNumbers As String = ""
@@ -469,13 +457,15 @@ Partial Public Class frmMain
                     myInvoiceNumbers = "Inv#: " & distinctOrderList(0).OrderIDProperty
                 End If
             Next
-            Dim myListPrint As New List(Of printOrderSmallDTO)
-
             myListPrint = mainFunctions.printMultiSmallReceipt(0, myOrderListInt, orderID_Paid, payOrView, myInvoiceNumbers, printTip)
+        End If
+
+        If distinctOrderList.Count > 0 Then
             Try
                 Common.doPrint.printReceipt_DTO = myListPrint
                 Common.doPrint.printReceipt()
             Catch ex As Exception
+                ' The error screen offers no cancel button for a failed receipt print.
                 frmError.btnCancel.Visible = False
                 frmError.lblError.Text = "An error has occurred while trying to print your receipt!"
                 hideThenShow(0)
