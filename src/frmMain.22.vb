@@ -25,17 +25,10 @@ Partial Public Class frmMain
 
             Dim response As Byte()
 
-            ' New Byte(360000) gives 360001 elements. Reads fill at most 360000 of them until the
-            ' reply ends in CRLF, and only the bytes read are decoded below.
+            ' New Byte(360000) gives 360001 elements; each read fills at most 360000 of them, and
+            ' ReadReply reads until the reply's line ends.
             response = New Byte(360000) {}
-            Dim count As Integer = ftpStream.Read(response, 0, 360000)
-            Dim total As Integer = count
-            While count > 0 AndAlso total < 360000 AndAlso Not (total >= 2 AndAlso response(total - 2) = 13 AndAlso response(total - 1) = 10)
-                count = ftpStream.Read(response, total, 360000 - total)
-                total += count
-            End While
-
-            strMessage = System.Text.Encoding.ASCII.GetString(response, 0, total)
+            strMessage = ftpCreate.ReadReply(ftpStream, response, 360000)
 
         Catch ex As Exception
 

@@ -48,7 +48,7 @@ Partial Public Class frmMain
                 ReDim bytDataIn(intLen)
                 ' ReadReply keeps reading until the reply ends with a line feed or the server
                 ' closes, so a reply split across packets is captured whole.
-                Dim strReply As String = ReadReply(bytDataIn, intLen)
+                Dim strReply As String = ReadReply(ResponseStream, bytDataIn, intLen)
                 ' The "/ " is appended after the reply text. ReturnNameMessage then holds the
                 ' command that was sent followed by the server's reply.
                 Dim bytDataTmp As String = strReply & "/ "
@@ -66,7 +66,7 @@ Partial Public Class frmMain
                 'Get server response
                 intLen = ftpTcpClient.ReceiveBufferSize
                 ReDim bytDataIn(intLen)
-                strReply = ReadReply(bytDataIn, intLen)
+                strReply = ReadReply(ResponseStream, bytDataIn, intLen)
 
                 bytDataTmp = strReply & "/ "
                 ' This holds the PASS line exactly as sent, so the password text is part of
@@ -80,11 +80,15 @@ Partial Public Class frmMain
             End Try
         End Sub
 
-        Private Function ReadReply(ByVal bytDataIn() As Byte, ByVal intLen As Int32) As String
+        ''' <summary>
+        ''' Reads a server reply through bytDataIn until it ends with a line feed or the server
+        ''' closes, and decodes only the bytes each read filled.
+        ''' </summary>
+        Friend Shared Function ReadReply(ByVal stream As NetworkStream, ByVal bytDataIn() As Byte, ByVal intLen As Int32) As String
             Dim strReply As String = ""
             Dim intRead As Int32
             Do
-                intRead = ResponseStream.Read(bytDataIn, 0, intLen)
+                intRead = stream.Read(bytDataIn, 0, intLen)
                 strReply &= System.Text.Encoding.ASCII.GetString(bytDataIn, 0, intRead)
             Loop While intRead > 0 AndAlso Not strReply.EndsWith(vbLf)
             Return strReply
