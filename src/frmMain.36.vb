@@ -170,6 +170,10 @@ Partial Public Class frmMain
             payThisOnlyString = "Visa"
         End If
 
+        ' A bill that payThisOnly refuses is refused before a terminal charges the card for it.
+        If (Common.Constants.optionsDTO.isPCEftposProperty = 1 Or Common.Constants.optionsDTO.isTyroProperty = 1) AndAlso isPartialPayRefused() Then
+            Return
+        End If
         If Common.Constants.optionsDTO.isPCEftposProperty = 1 Then
             Try
                 ' The partial-pay buttons use 9; doSplitPay uses 8.
@@ -214,6 +218,10 @@ Partial Public Class frmMain
             payThisOnlyString = "MasterCard"
         End If
 
+        ' A bill that payThisOnly refuses is refused before a terminal charges the card for it.
+        If (Common.Constants.optionsDTO.isPCEftposProperty = 1 Or Common.Constants.optionsDTO.isTyroProperty = 1) AndAlso isPartialPayRefused() Then
+            Return
+        End If
         If Common.Constants.optionsDTO.isPCEftposProperty = 1 Then
             Try
                 processIndex = 9
@@ -254,6 +262,10 @@ Partial Public Class frmMain
             payThisOnlyString = "Amex"
         End If
 
+        ' A bill that payThisOnly refuses is refused before a terminal charges the card for it.
+        If (Common.Constants.optionsDTO.isPCEftposProperty = 1 Or Common.Constants.optionsDTO.isTyroProperty = 1) AndAlso isPartialPayRefused() Then
+            Return
+        End If
         If Common.Constants.optionsDTO.isPCEftposProperty = 1 Then
             Try
                 processIndex = 9
@@ -294,6 +306,10 @@ Partial Public Class frmMain
             payThisOnlyString = "Eftpos"
         End If
 
+        ' A bill that payThisOnly refuses is refused before a terminal charges the card for it.
+        If (Common.Constants.optionsDTO.isPCEftposProperty = 1 Or Common.Constants.optionsDTO.isTyroProperty = 1) AndAlso isPartialPayRefused() Then
+            Return
+        End If
         If Common.Constants.optionsDTO.isPCEftposProperty = 1 Then
             Try
                 processIndex = 9
@@ -330,6 +346,22 @@ Partial Public Class frmMain
     ''' Records a partial payment for every item of the selected bill and takes its amount off the
     ''' remaining total.
     ''' </summary>
+    ''' <summary>
+    ''' Whether payThisOnly would refuse the selected bill: an empty bill, or one that is the whole
+    ''' order or leaves no items. The refusal is shown as payThisOnly shows it.
+    ''' </summary>
+    Private Function isPartialPayRefused() As Boolean
+        If (splitLevelSelected = 1 AndAlso theMainDG1.Count = 0) Or (splitLevelSelected = 2 AndAlso theMainDG2.Count = 0) Or (splitLevelSelected = 3 AndAlso theMainDG3.Count = 0) Or (splitLevelSelected = 4 AndAlso theMainDG4.Count = 0) Then
+            Return True
+        End If
+        If CDbl(lblSplitSelectedBill.Text) = CDbl(lblSplitOrderTotal.Text) Or theMainDG.Count = 0 Then
+            frmInformation.lblInformation.Text = "Only partial payments are allowed."
+            hideThenShow(1)
+            Return True
+        End If
+        Return False
+    End Function
+
     Public Sub payThisOnly()
         If splitLevelSelected = 1 Then
             ' An empty selected bill returns without recording anything.

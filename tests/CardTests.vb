@@ -155,6 +155,32 @@ Public Class CardTests
         End Try
     End Sub
 
+    ' With a terminal, a part payment of the whole bill is refused before the card is charged.
+    <Fact>
+    Public Sub APartCardPaymentOfTheWholeBillIsRefusedBeforeTheTerminalCharges()
+        Dim first As String = CardSale.AddProduct(10.0)
+        Dim second As String = CardSale.AddProduct(6.0)
+        CardSale.UseTerminal(tyro:=1, pcEftpos:=0)
+        Dim charged As Integer = CInt(TestSupport.Sql("select count(*) from tyroTransactions"))
+        Try
+            CardSale.SplitTableOrder(first, second)
+            CardSale.MoveToBill(second)
+            Dim refusal As String = Nothing
+            Ui.Answer(Of frmInformation)(Sub(f)
+                                             refusal = f.lblInformation.Text
+                                             f.btnOK.PerformClick()
+                                         End Sub)
+            CardSale.Press("btnPartialPayMastercard")
+
+            Assert.True(Ui.WaitFor(Function() refusal IsNot Nothing), "the whole bill was not refused")
+            Assert.Equal("Only partial payments are allowed.", refusal)
+            Assert.Equal(charged, CInt(TestSupport.Sql("select count(*) from tyroTransactions")))
+        Finally
+            CardSale.UseTerminal(0, 0)
+            CardSale.BackToPin()
+        End Try
+    End Sub
+
 End Class
 
 ' Sale set-up through the program: a product on a quick button, a takeaway, the terminal option.
