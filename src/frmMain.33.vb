@@ -35,19 +35,15 @@ Partial Public Class frmMain
 
                     Try
                         Dim enteredPass As String
-                        If Not Constants.reportPassword = "54321" Then
-                            enteredPass = ""
-                            ' The form is hidden while the modal password dialog is open and shown
-                            ' again afterwards. A wrong password ends the edit with nothing saved.
-                            Me.Hide()
-                            frmAdminPass.ShowDialog()
-                            Me.Show()
-                            enteredPass = frmAdminPass.thePass
-                            If Not enteredPass = Constants.reportPassword Then
-                                Exit Sub
-                            End If
-                        Else
-                            'its the god pass..
+                        enteredPass = ""
+                        ' The form is hidden while the modal password dialog is open and shown
+                        ' again afterwards. A wrong password ends the edit with nothing saved.
+                        Me.Hide()
+                        frmAdminPass.ShowDialog()
+                        Me.Show()
+                        enteredPass = frmAdminPass.thePass
+                        If Not enteredPass = Constants.reportPassword Then
+                            Exit Sub
                         End If
                     Catch ex As Exception
 

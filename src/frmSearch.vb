@@ -1478,18 +1478,14 @@ Public Class frmSearch
                     Me.Show()
 
                     If Constants.isAdmin = 0 Then
-                        If Constants.reportPassword <> "54321" Then
-                            Dim apass As String = ""
-                            Me.Hide()
-                            frmAdminPass.ShowDialog()
-                            Me.Show()
-                            apass = frmAdminPass.thePass
+                        Dim apass As String = ""
+                        Me.Hide()
+                        frmAdminPass.ShowDialog()
+                        Me.Show()
+                        apass = frmAdminPass.thePass
 
-                            If apass <> Constants.reportPassword Then
-                                Exit Sub
-                            End If
-
-
+                        If apass <> Constants.reportPassword Then
+                            Exit Sub
                         End If
 
                     End If

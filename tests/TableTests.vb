@@ -242,14 +242,21 @@ Public Class TableTests
         Assert.True(CardSale.Printed("Curry " & pin, "PayPal: $10.00", "Charity: $6.50"), "no receipt of both payments was printed")
     End Sub
 
+    ' By a staff member who is not a manager, who gives the report password first.
     <Fact>
     Public Sub ASentLinesQuantityIsChangedOnTheTable()
-        Dim pin As Integer = TheProgram.AddStaff()
+        Dim pin As Integer = TheProgram.AddStaff(admin:=0)
         AddProduct("Wine " & pin, 9)
         LogInToFloor(pin)
         Dim n As Integer = SendTableOrder(2, "Wine " & pin, 1)
         Dim orderID As Integer = LastOrder(n)
         Try
+            Dim asked As Boolean = False
+            Ui.Answer(Of frmAdminPass)(Sub(f)
+                                           asked = True
+                                           f.t_search_customer.Text = Common.Constants.reportPassword
+                                           f.btnOK.PerformClick()
+                                       End Sub)
             Ui.Answer(Of frmModifyLine)(Sub(f)
                                             f.btn_2.PerformClick()
                                             f.btnOK.PerformClick()
@@ -257,6 +264,7 @@ Public Class TableTests
             PressTable(n)
             Ui.Run(Sub() ClickRow(TheProgram.Main.dgTableCart, 0, twice:=True))
 
+            Assert.True(asked, "the report password was not asked")
             Assert.Equal(2, CInt(TestSupport.Sql("select t_qana from orderItems where t_orderID = @p0", orderID)))
             Assert.Equal(18.0, CDbl(TestSupport.Sql("select t_orderTotal from orders where t_orderID = @p0", orderID)), 2)
             Assert.Equal(2, Ui.Run(Function() CInt(TheProgram.Main.dgTableCart.Rows(0).Cells(1).Value)))
