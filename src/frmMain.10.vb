@@ -600,9 +600,10 @@ bypass:
 
             populateDatagridBG()
         Else
-            frmError.lblError.Text = "The Product ID you have entered (" + cartItem.t_productIDProperty + ")" + vbNewLine + _
+            frmError.lblError.Text = "The Product ID you have entered (" & productID & ")" + vbNewLine + _
                 " doesn't exist in the database!"
             frmError.btnCancel.Visible = False
+            hideThenShow(0)
         End If
 
         ' Promotions are applied only for customer IDs above 1001.

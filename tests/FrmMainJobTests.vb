@@ -107,6 +107,22 @@ Public Class FrmMainJobTests
 
         Assert.Equal({"Stew " & code & " x1 @7"}, CartLines())
         Assert.Empty(Ui.Unanswered)
+
+        ' A product stored after the caches were loaded is found by the search but is not in the
+        ' cache: the cart refuses it with its ID.
+        Dim lateID As Integer = AddProduct("Hash " & code, 4, code & "3")
+        Dim refusal As String = Nothing
+        Ui.Answer(Of frmBarcodeSearch)(Sub(f)
+                                           f.t_barcode.Text = code & "3"
+                                           f.doSearch()
+                                       End Sub)
+        Ui.Answer(Of frmError)(Sub(f)
+                                   refusal = f.lblError.Text
+                                   f.btnOK.PerformClick()
+                               End Sub)
+        Ui.Run(Sub() TheProgram.Press(Main.btnBarcodeSearch))
+        Assert.Contains("(" & lateID & ")", refusal)
+        Assert.Equal({"Stew " & code & " x1 @7"}, CartLines())
         Ui.Run(Sub() Main.showNumpad())
     End Sub
 
