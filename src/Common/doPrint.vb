@@ -46,6 +46,8 @@ Public Class doPrint
             End If
 
             rptDoc.PrintToPrinter(1, False, 0, 2)
+            rptDoc.Close()
+            rptDoc.Dispose()
         Catch ex As Exception
             ' Any exception from this block shows the installation advice and opens the download
             ' page, whatever its cause.
@@ -188,6 +190,8 @@ Public Class doPrint
                     End If
 
                     rptDoc.PrintToPrinter(1, False, 0, 2)
+                    rptDoc.Close()
+                    rptDoc.Dispose()
                 End If
 
             End If
@@ -217,6 +221,8 @@ Public Class doPrint
             rptDoc.SetDataSource(theText)
 
             rptDoc.PrintToPrinter(1, False, 0, 2)
+            rptDoc.Close()
+            rptDoc.Dispose()
         Catch ex As Exception
         End Try
     End Function
@@ -248,6 +254,8 @@ Public Class doPrint
             End If
 
             rptDoc.PrintToPrinter(1, False, 0, 2)
+            rptDoc.Close()
+            rptDoc.Dispose()
 
         Catch ex As Exception
 

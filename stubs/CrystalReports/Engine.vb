@@ -44,6 +44,15 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Private Shared jobNumber As Integer
+
+        ' Closing (or disposing) the document releases the data it was given.
+        Public Sub Close()
+            _data = Nothing
+        End Sub
+
+        Public Sub Dispose()
+            Close()
+        End Sub
     End Class
 
     Public Class ReportClass
