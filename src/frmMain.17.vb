@@ -81,8 +81,8 @@ Partial Public Class frmMain
                         ' printToZebra instead. Zebra slots write no kitchen display log entry
                         ' here.
                         If (UCase(optionsDTO.T_printerNameProperty).ToString.Trim().Contains("ZEBRA") Or UCase(optionsDTO.T_printerNameProperty).ToString.Trim().Contains("ZEBRA1")) = False Then
-                            ' If givenProperty is not numeric, CDbl throws. The outer Catch then
-                            ' skips this slot and every slot after it.
+                            ' givenProperty is a Double, so CDbl cannot throw here. The printer
+                            ' calls catch their own errors, so a failed printer skips no other slot.
                             printReceipt_DTO = printSmallReceiptNetwork(0, theNewOrderID, "Customer Paid: " & String.Format("{0:C}", CDbl(givenProperty)), "", appendOrderItemsLastID, appendOrderItemsLastID_2)
                             doPrint.printReceipt_DTO = printReceipt_DTO
                             ' For slots 0 and 1 the paper ticket is skipped when isPrinterDisplay
