@@ -343,17 +343,38 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Records a partial payment for every item of the selected bill and takes its amount off the
-    ''' remaining total.
-    ''' </summary>
-    ''' <summary>
-    ''' Whether payThisOnly would refuse the selected bill: an empty bill, or one that is the whole
-    ''' order or leaves no items. The refusal is shown as payThisOnly shows it.
+    ''' Whether payThisOnly refuses the selected bill: an empty bill, or one that is the whole order
+    ''' or leaves no items. The card buttons ask it before a terminal charges the card.
     ''' </summary>
     Private Function isPartialPayRefused() As Boolean
-        If (splitLevelSelected = 1 AndAlso theMainDG1.Count = 0) Or (splitLevelSelected = 2 AndAlso theMainDG2.Count = 0) Or (splitLevelSelected = 3 AndAlso theMainDG3.Count = 0) Or (splitLevelSelected = 4 AndAlso theMainDG4.Count = 0) Then
+        If splitLevelSelected = 1 Then
+            ' An empty selected bill is refused without a message.
+            If theMainDG1.Count = 0 Then
+                Return True
+            End If
+        ElseIf splitLevelSelected = 2 Then
+            If theMainDG2.Count = 0 Then
+                Return True
+            End If
+        ElseIf splitLevelSelected = 3 Then
+            If theMainDG3.Count = 0 Then
+                Return True
+            End If
+        ElseIf splitLevelSelected = 4 Then
+            If theMainDG4.Count = 0 Then
+                Return True
+            End If
+        End If
+
+        ' A bill equal to the whole order total is refused, since only partial payments go through
+        ' payThisOnly.
+        If CDbl(lblSplitSelectedBill.Text) = CDbl(lblSplitOrderTotal.Text) Then
+            frmInformation.lblInformation.Text = "Only partial payments are allowed."
+            hideThenShow(1)
             Return True
         End If
+
+        ' Also refused when theMainDG holds no items.
         If CDbl(lblSplitSelectedBill.Text) = CDbl(lblSplitOrderTotal.Text) Or theMainDG.Count = 0 Then
             frmInformation.lblInformation.Text = "Only partial payments are allowed."
             hideThenShow(1)
@@ -362,38 +383,12 @@ Partial Public Class frmMain
         Return False
     End Function
 
+    ''' <summary>
+    ''' Records a partial payment for every item of the selected bill and takes its amount off the
+    ''' remaining total.
+    ''' </summary>
     Public Sub payThisOnly()
-        If splitLevelSelected = 1 Then
-            ' An empty selected bill returns without recording anything.
-            If theMainDG1.Count = 0 Then
-                Return
-            End If
-        ElseIf splitLevelSelected = 2 Then
-            If theMainDG2.Count = 0 Then
-                Return
-            End If
-        ElseIf splitLevelSelected = 3 Then
-            If theMainDG3.Count = 0 Then
-                Return
-            End If
-        ElseIf splitLevelSelected = 4 Then
-            If theMainDG4.Count = 0 Then
-                Return
-            End If
-        End If
-
-        ' A bill equal to the whole order total is refused, since only partial payments go through
-        ' here.
-        If CDbl(lblSplitSelectedBill.Text) = CDbl(lblSplitOrderTotal.Text) Then
-            frmInformation.lblInformation.Text = "Only partial payments are allowed."
-            hideThenShow(1)
-            Return
-        End If
-
-        ' Also refused when theMainDG holds no items.
-        If CDbl(lblSplitSelectedBill.Text) = CDbl(lblSplitOrderTotal.Text) Or theMainDG.Count = 0 Then
-            frmInformation.lblInformation.Text = "Only partial payments are allowed."
-            hideThenShow(1)
+        If isPartialPayRefused() Then
             Return
         End If
 
